@@ -1,0 +1,50 @@
+Partial Class myHome
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenOldPresentationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AddSongToThemeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GB3 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdHideGB3 As System.Windows.Forms.Button
+    Friend WithEvents cmdRemoveFromTheme As System.Windows.Forms.Button
+    Friend WithEvents cmdAdd2Theme As System.Windows.Forms.Button
+    Friend WithEvents themeList As System.Windows.Forms.CheckedListBox
+    Friend WithEvents songList As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdUncheck As System.Windows.Forms.Button
+    Friend WithEvents cmdPreview2 As System.Windows.Forms.Button
+    Friend WithEvents btnAddCat As System.Windows.Forms.Button
+    Friend WithEvents FindSongToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents SearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents searchPanel As System.Windows.Forms.Panel
+    Friend WithEvents btnSrch As System.Windows.Forms.Button
+    Friend WithEvents txtSearch As System.Windows.Forms.TextBox
+    Friend WithEvents btnHide As System.Windows.Forms.Button
+    Friend WithEvents btnSearch As System.Windows.Forms.Button
+    Friend WithEvents RTB2 As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTB1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents txtReplace As System.Windows.Forms.TextBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents btnUpdateLyrics As System.Windows.Forms.Button
+    Friend WithEvents btnLyrics As System.Windows.Forms.Button
+    Friend WithEvents cmdCompare As System.Windows.Forms.Button
+    Friend WithEvents wordPanel As System.Windows.Forms.Panel
+    Friend WithEvents themeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents cmdWordSearch As System.Windows.Forms.Button
+    Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdIndexAll As System.Windows.Forms.Button
+    Friend WithEvents cmdIndexSingle As System.Windows.Forms.Button
+    Friend WithEvents cmdTextThemeSearch As System.Windows.Forms.Button
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents AddWordToIndexToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndexSelectedSongToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndexAllSongsToWordToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents keyBox As System.Windows.Forms.ComboBox
+    Friend WithEvents PBKey As System.Windows.Forms.PictureBox
+    Friend WithEvents lblPBkey As System.Windows.Forms.Label
+    Friend WithEvents txtNumber As System.Windows.Forms.TextBox
+End Class
