@@ -83,8 +83,7 @@ Public Class frmProjector
         ' Any PowerPoint failure is swallowed. loadSlides2 then shows whatever images already
         ' exist.
         Try
-            Dim t As Type = Type.GetTypeFromCLSID(New Guid("91493441-5A91-11CF-8700-00AA0060263B"))
-            Dim oPPApp As PowerPoint.Application = Activator.CreateInstance(t)
+            Dim oPPApp As PowerPoint.Application = New PowerPoint.Application
             Dim poObjPresSet As PowerPoint.Presentations = oPPApp.Presentations
             Dim objPres As PowerPoint.Presentation
 
@@ -137,10 +136,9 @@ Public Class frmProjector
 
         Dim pptFileName As String
 
-        pptFileName = _installedDrive + "\tph_" + _userFormat + "\Blank_Presentation.ppt"
+        pptFileName = _installedDrive + "/tph_" + _userFormat + "/Blank_Presentation.ppt"
 
-        Dim t As Type = Type.GetTypeFromCLSID(New Guid("91493441-5A91-11CF-8700-00AA0060263B"))
-        Dim oPPApp As PowerPoint.Application = Activator.CreateInstance(t)
+        Dim oPPApp As PowerPoint.Application = New PowerPoint.Application
         Dim poObjPresSet As PowerPoint.Presentations = oPPApp.Presentations
         Dim objPres As PowerPoint.Presentation
 
@@ -172,9 +170,9 @@ Public Class frmProjector
 
             ' Under Option Compare Text this match ignores case.
             If _userFormat = ("16x9") Then
-                myPath = _installedDrive + "\tph_" + _userFormat + "\" + intial + "\" + selSong2 + "_" + _userFormat + ".ppt"
+                myPath = _installedDrive + "/tph_" + _userFormat + "/" + intial + "/" + selSong2 + "_" + _userFormat + ".ppt"
             Else
-                myPath = _installedDrive + "\tph_" + _userFormat + "\" + intial + "\" + selSong2 + ".ppt"
+                myPath = _installedDrive + "/tph_" + _userFormat + "/" + intial + "/" + selSong2 + ".ppt"
 
             End If
 

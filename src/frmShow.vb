@@ -114,7 +114,7 @@ Public Class frmShow
         Dim prevSlides As Integer = 0
         Dim RecPresSlides As Integer = 1
         Dim lastSong As Integer = Me.selectedSongs.Items.Count - 1
-        Dim blankPath As String = _installedDrive & "\tph_" & _userFormat & "\Blank_Presentation.ppt"
+        Dim blankPath As String = _installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt"
         Dim objPPT As New Microsoft.Office.Interop.PowerPoint.Application()
         ' Opening it as untitled means saving cannot overwrite the blank template.
         Dim objPres As Microsoft.Office.Interop.PowerPoint.Presentation = objPPT.Presentations.Open(blankPath, , , MsoTriState.msoTrue)
@@ -136,10 +136,10 @@ Public Class frmShow
             If _userFormat = "16x9" Then
                 ' For example, "Amazing Grace" in 16x9 becomes <drive>\tph_16x9\A\Amazing
                 ' Grace_16x9.ppt.
-                myPath = _installedDrive & "\tph_" & _userFormat & "\" & songFileDelim & "\" & _songTitle & "_" & _userFormat & ".ppt"
+                myPath = _installedDrive & "/tph_" & _userFormat & "/" & songFileDelim & "/" & _songTitle & "_" & _userFormat & ".ppt"
 
             Else
-                myPath = _installedDrive & "\tph_" & _userFormat & "\" & songFileDelim & "\" & _songTitle & ".ppt"
+                myPath = _installedDrive & "/tph_" & _userFormat & "/" & songFileDelim & "/" & _songTitle & ".ppt"
             End If
             objPPT.Visible = MsoTriState.msoTrue
             ' Adding the slide count and then clamping to it always gives the current last slide,

@@ -20,13 +20,13 @@ Public Class frmSong
         PBKey.SizeMode = PictureBoxSizeMode.Normal
         If My.Settings.multiSlidePreview = False Then
             PBKey.Visible = True
-            If File.Exists("C:\Program Files (x86)\SYLADEX\Key.jpg") = True Then
+            If File.Exists("C:\Program Files (x86)\PHSF\Key.jpg") = True Then
                 ' Bitmap.FromFile keeps Key.jpg locked until the image is disposed, so the image
                 ' must be disposed before the file can be deleted below.
                 PBKey.Image.Dispose()
             End If
             PBKey.Visible = False
-            Dim ff As New System.IO.FileInfo("C:\Program Files (x86)\SYLADEX\Key.jpg")
+            Dim ff As New System.IO.FileInfo("C:\Program Files (x86)\PHSF\Key.jpg")
             ' FileInfo.Delete does not throw when the file is already gone.
             ff.Delete()
         Else
@@ -192,8 +192,8 @@ Public Class frmSong
         If _sameSong = False Then
             If My.Settings.multiSlidePreview = False Then
                 showKey()
-                If File.Exists("C:\Program Files (x86)\SYLADEX\Key.jpg") = True Then
-                    PBKey.Image = System.Drawing.Bitmap.FromFile("C:\Program Files (x86)\SYLADEX\Key.jpg")
+                If File.Exists("C:\Program Files (x86)\PHSF\Key.jpg") = True Then
+                    PBKey.Image = System.Drawing.Bitmap.FromFile("C:\Program Files (x86)\PHSF\Key.jpg")
                     PBKey.Visible = True
                 End If
                 SlideBox.Visible = False
@@ -201,9 +201,9 @@ Public Class frmSong
             Else
                 showKey2()
                 loadSlides2()
-                If File.Exists("C:\Program Files (x86)\SYLADEX\Temp\Key1.jpg") = True Then
+                If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key1.jpg") = True Then
                     ' The stream is closed right after loading so Key1.jpg is not held open.
-                    _myFileStream = New FileStream("C:\Program Files (x86)\SYLADEX\Temp\Key1.jpg", FileMode.Open, FileAccess.Read)
+                    _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\Key1.jpg", FileMode.Open, FileAccess.Read)
                     PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
                     _myFileStream.Close()
                     PBKey.Visible = True
@@ -216,16 +216,16 @@ Public Class frmSong
         ElseIf _sameSong = True Then
             If My.Settings.multiSlidePreview = False Then
                 showKey()
-                If File.Exists("C:\Program Files (x86)\SYLADEX\Key.jpg") = True Then
-                    PBKey.Image = System.Drawing.Bitmap.FromFile("C:\Program Files (x86)\SYLADEX\Key.jpg")
+                If File.Exists("C:\Program Files (x86)\PHSF\Key.jpg") = True Then
+                    PBKey.Image = System.Drawing.Bitmap.FromFile("C:\Program Files (x86)\PHSF\Key.jpg")
                     PBKey.Visible = True
                 End If
                 SlideBox.Visible = False
                 sldLabel.Visible = False
             Else
                 loadSlides2()
-                If File.Exists("C:\Program Files (x86)\SYLADEX\Temp\Key1.jpg") = True Then
-                    _myFileStream = New FileStream("C:\Program Files (x86)\SYLADEX\Temp\Key1.jpg", FileMode.Open, FileAccess.Read)
+                If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key1.jpg") = True Then
+                    _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\Key1.jpg", FileMode.Open, FileAccess.Read)
                     PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
                     _myFileStream.Close()
                     PBKey.Visible = True
@@ -267,8 +267,8 @@ Public Class frmSong
     Private Sub loadSlides2()
         Try
             For count As Integer = 1 To _totalSlides
-                If File.Exists("C:\Program Files (x86)\SYLADEX\Temp\Key" & count.ToString & ".jpg") = True Then
-                    _myFileStream = New FileStream("C:\Program Files (x86)\SYLADEX\Temp\Key" & count.ToString & ".jpg", FileMode.Open, FileAccess.Read)
+                If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & count.ToString & ".jpg") = True Then
+                    _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\Key" & count.ToString & ".jpg", FileMode.Open, FileAccess.Read)
                     PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
                     _myFileStream.Close()
                     PBKey.Visible = True
@@ -278,8 +278,8 @@ Public Class frmSong
             Next
         Catch
         End Try
-        If File.Exists("C:\Program Files (x86)\SYLADEX\Temp\Key1.jpg") = True Then
-            _myFileStream = New FileStream("C:\Program Files (x86)\SYLADEX\Temp\Key1.jpg", FileMode.Open, FileAccess.Read)
+        If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key1.jpg") = True Then
+            _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\Key1.jpg", FileMode.Open, FileAccess.Read)
             PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
             _myFileStream.Close()
             PBKey.Visible = True
@@ -412,9 +412,9 @@ Public Class frmSong
         firstChar = sourceLine.Substring(0, 1)
 
         If _userFormat = "16x9" Then
-            _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & firstChar & "\" & sourceLine & "_" & _userFormat & ".ppt" 'title plus format
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & firstChar & "/" & sourceLine & "_" & _userFormat & ".ppt" 'title plus format
         Else
-            _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & firstChar & "\" & sourceLine & ".ppt"
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & firstChar & "/" & sourceLine & ".ppt"
         End If
 
         sourceLine2 = ""
@@ -526,7 +526,7 @@ Public Class frmSong
     ''' Steps back one slide, wrapping from 1 to _totalSlides; with 5 slides, 1 goes to 5.
     ''' </summary>
     Private Sub goBack()
-        If File.Exists("C:\Program Files (x86)\SYLADEX\Temp\Key" & _totalSlideCount.ToString & ".jpg") Then
+        If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & _totalSlideCount.ToString & ".jpg") Then
             PBKey.Image.Dispose()
         End If
 
@@ -535,8 +535,8 @@ Public Class frmSong
             _totalSlideCount = _totalSlides
         End If
 
-        If File.Exists("C:\Program Files (x86)\SYLADEX\Temp\Key" & _totalSlideCount.ToString & ".jpg") = True Then
-            _myFileStream = New FileStream("C:\Program Files (x86)\SYLADEX\Temp\Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read)
+        If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & _totalSlideCount.ToString & ".jpg") = True Then
+            _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read)
             PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
             PBKey.Visible = True
             SlideBox.Visible = True
@@ -564,12 +564,12 @@ Public Class frmSong
             _totalSlideCount = _totalSlideCount + 1
         End If
         Dim Cnt As Integer = _totalSlideCount
-        If File.Exists("C:\Program Files (x86)\SYLADEX\Temp\Key" & Cnt.ToString & ".jpg") Then
+        If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & Cnt.ToString & ".jpg") Then
             PBKey.Image.Dispose()
         End If
 
-        If File.Exists("C:\Program Files (x86)\SYLADEX\Temp\Key" & _totalSlideCount.ToString & ".jpg") = True Then
-            _myFileStream = New FileStream("C:\Program Files (x86)\SYLADEX\Temp\Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read)
+        If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & _totalSlideCount.ToString & ".jpg") = True Then
+            _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read)
             PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
             PBKey.Visible = True
             SlideBox.Visible = True

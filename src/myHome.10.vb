@@ -34,14 +34,14 @@ Partial Public Class myHome
 
                 ComboBox1.SelectedIndex = counter
                 ' getTheme runs once before the loop; the per-song query then reads _themeID.
-                getTheme()
+                getThemeID()
 
                 For counter = 0 To comboBoxCount
                     ComboBox1.SelectedIndex = counter
 
                     _selThemeSong = ComboBox1.SelectedItem.ToString
 
-                    getTheSongID()
+                    getThemeSongID()
                     RTB2.Text = RTB2.Text + vbNewLine
 
                     Dim getThemeCMD As String

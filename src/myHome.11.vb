@@ -6,28 +6,28 @@ Partial Public Class myHome
 
     Public Sub buildMyFolders()
         ' The whole build is skipped when C:\tph_4x3 exists, even if C:\tph_16x9 is missing.
-        If Directory.Exists("C:\tph_4x3") = False Then
+        If Directory.Exists("C:/tph_4x3") = False Then
             Dim buildFolders As Integer = MsgBox("Your computer does Not have the correct folders e.g  C:\tph_4x3 Or C:\tph_16x9!  Will you allow the program to build them?  These are needed for the program to function.", MsgBoxStyle.YesNo, "Song Solution Required Folders Missing")
             ' 6 is the MsgBox value for Yes.
             If buildFolders = 6 Then
-                Directory.CreateDirectory("C:\tph_4x3")
+                Directory.CreateDirectory("C:/tph_4x3")
                 Dim sFolder As String
                 ' Folders are made only for the letters in this string. getSongToOpen takes the
                 ' folder from a title's first character, so only titles starting with one of these
                 ' letters map to a folder built here.
                 For Each c As Char In "ABCDEFGHIJKLMNOPRSTUVWYZ".ToCharArray
                     sFolder = c
-                    If Directory.Exists("C:\tph_4x3\" & sFolder) = False Then Directory.CreateDirectory("C:\tph_4x3\" & sFolder)
+                    If Directory.Exists("C:/tph_4x3/" & sFolder) = False Then Directory.CreateDirectory("C:/tph_4x3/" & sFolder)
                 Next
-                If Directory.Exists("C:\tph_4x3\Amen") = False Then Directory.CreateDirectory("C:\tph_4x3\Amen")
-                If Directory.Exists("C:\tph_4x3\FullSong") = False Then Directory.CreateDirectory("C:\tph_4x3\FullSong")
+                If Directory.Exists("C:/tph_4x3/Amen") = False Then Directory.CreateDirectory("C:/tph_4x3/Amen")
+                If Directory.Exists("C:/tph_4x3/FullSong") = False Then Directory.CreateDirectory("C:/tph_4x3/FullSong")
                 For Each c As Char In "ABCDEFGHIJKLMNOPRSTUVWYZ".ToCharArray
                     sFolder = c
-                    If Directory.Exists("C:\tph_4x3\FullSong\" & sFolder) = False Then Directory.CreateDirectory("C:\tph_4x3\FullSong\" & sFolder)
+                    If Directory.Exists("C:/tph_4x3/FullSong/" & sFolder) = False Then Directory.CreateDirectory("C:/tph_4x3/FullSong/" & sFolder)
                 Next
 
-                If Directory.Exists("C:\tph_16x9") = False Then
-                    Directory.CreateDirectory("C:\tph_16x9")
+                If Directory.Exists("C:/tph_16x9") = False Then
+                    Directory.CreateDirectory("C:/tph_16x9")
                 Else
                     ' An existing C:\tph_16x9 is reported but not treated as an error, and any
                     ' missing subfolders are still added below.
@@ -35,13 +35,13 @@ Partial Public Class myHome
                 End If
                 For Each c As Char In "ABCDEFGHIJKLMNOPRSTUVWYZ".ToCharArray
                     sFolder = c
-                    If Directory.Exists("C:\tph_16x9\" & sFolder) = False Then Directory.CreateDirectory("C:\tph_16x9\" & sFolder)
+                    If Directory.Exists("C:/tph_16x9/" & sFolder) = False Then Directory.CreateDirectory("C:/tph_16x9/" & sFolder)
                 Next
-                If Directory.Exists("C:\tph_16x9\Amen") = False Then Directory.CreateDirectory("C:\tph_16x9\Amen")
-                If Directory.Exists("C:\tph_16x9\FullSong") = False Then Directory.CreateDirectory("C:\tph_16x9\FullSong")
+                If Directory.Exists("C:/tph_16x9/Amen") = False Then Directory.CreateDirectory("C:/tph_16x9/Amen")
+                If Directory.Exists("C:/tph_16x9/FullSong") = False Then Directory.CreateDirectory("C:/tph_16x9/FullSong")
                 For Each c As Char In "ABCDEFGHIJKLMNOPRSTUVWYZ".ToCharArray
                     sFolder = c
-                    If Directory.Exists("C:\tph_16x9\FullSong\" & sFolder) = False Then Directory.CreateDirectory("C:\tph_16x9\FullSong\" & sFolder)
+                    If Directory.Exists("C:/tph_16x9/FullSong/" & sFolder) = False Then Directory.CreateDirectory("C:/tph_16x9/FullSong/" & sFolder)
                 Next
                 MsgBox("Folders are available in C:\tph_4x3 And C:\tph_16x9 . " & _
                        "You may move these to a different drive but you MUST set the Installed Path under: " & vbCrLf & vbCrLf & _
@@ -72,9 +72,9 @@ Partial Public Class myHome
         ' in 16x9 give D:\tph_16x9\A\Amazing Grace_16x9, and in 4x3 give D:\tph_4x3\A\Amazing
         ' Grace.
         If _userFormat = "16x9" Then
-            targetS = _installedDrive & "\tph_" & _userFormat & "\" & songLetter & "\" & targetS & "_" & _userFormat
+            targetS = _installedDrive & "/tph_" & _userFormat & "/" & songLetter & "/" & targetS & "_" & _userFormat
         Else
-            targetS = _installedDrive & "\tph_" & _userFormat & "\" & songLetter & "\" & targetS
+            targetS = _installedDrive & "/tph_" & _userFormat & "/" & songLetter & "/" & targetS
         End If
 
         Dim targetX = targetS & ".pptx"

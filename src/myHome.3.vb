@@ -301,14 +301,14 @@ Partial Public Class myHome
             Dim myPath As String
             ' The folder is the title's first character. For example, "Amazing Grace" gives
             ' ...\FullSong\A\Amazing Grace.ppt. An empty title throws and is caught.
-            myFolder = _installedDrive & "\tph_" & _userFormat & "\FullSong" & "\" & mySongTitle.Substring(0, 1)
-            myPath = myFolder & "\" & mySongTitle & ".ppt"
+            myFolder = _installedDrive & "/tph_" & _userFormat & "/FullSong" & "/" & mySongTitle.Substring(0, 1)
+            myPath = myFolder & "/" & mySongTitle & ".ppt"
 
             If File.Exists(myPath) Then
                 Process.Start(myPath)
             Else
                 ' If the .pptx file is missing too, Process.Start throws and the catch reports it.
-                myPath = myFolder & "\" & mySongTitle & ".pptx"
+                myPath = myFolder & "/" & mySongTitle & ".pptx"
                 Process.Start(myPath)
 
             End If
@@ -359,7 +359,7 @@ Partial Public Class myHome
         Dim i As String
         Dim s As String
         getUserPath()
-        _userFormat2 = "\tph_" & _userFormat & "\"
+        _userFormat2 = "/tph_" & _userFormat & "/"
         If Button5.Text = "Z-A" Then
             ComboBox1.Items.Clear()
             Dim ext As String
@@ -375,13 +375,13 @@ Partial Public Class myHome
                 Dim sp1 As String = CStr(c)
                 i = sp1
                 On Error Resume Next
-                For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "\")
+                For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
                     ' ".ppt".Contains(".pptx") is False, so only .ppt files are listed here.
                     If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
                         ' Strips the folder prefix, then the "_<format>.ppt" suffix, then any
                         ' plain ".ppt". For example, "...\tph_F\B\Be Thou_F.ppt" becomes "Be
                         ' Thou".
-                        line = Replace(j, _installedDrive & "\tph_" & _userFormat & "\" & i & "\", "")
+                        line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
                         line = Replace(line, "_" & _userFormat & ".ppt", "")
                         line = Replace(line, ".ppt", "")
                         ' A title already listed from another folder is added only once.
@@ -400,9 +400,9 @@ Partial Public Class myHome
             'do first the first 2 folders here
             i = "Amen"
             On Error Resume Next
-            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "\")
+            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
                 If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
-                    line = Replace(j, _installedDrive & "\tph_" & _userFormat & "\" & i & "\", "")
+                    line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
                     line = Replace(line, "_" & _userFormat & ".ppt", "")
                     line = Replace(line, ".ppt", "")
                     If ComboBox1.Items.Contains(line) = False Then
@@ -417,9 +417,9 @@ Partial Public Class myHome
             i = "A"
             s = _installedDrive
 
-            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "\")
+            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
                 If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
-                    line = Replace(j, _installedDrive & "\tph_" & _userFormat & "\" & i & "\", "")
+                    line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
                     line = Replace(line, "_" & _userFormat & ".ppt", "")
                     line = Replace(line, ".ppt", "")
                     If ComboBox1.Items.Contains(line) = False Then
@@ -446,10 +446,10 @@ Partial Public Class myHome
             i = "A"
 
             On Error Resume Next
-            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "\")
+            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
                 Dim line As String
                 If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
-                    line = Replace(j, _installedDrive & "\tph_" & _userFormat & "\" & i & "\", "")
+                    line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
                     line = Replace(line, "_" & _userFormat & ".ppt", "")
                     line = Replace(line, ".ppt", "")
                     If ComboBox1.Items.Contains(line) = False Then
@@ -462,10 +462,10 @@ Partial Public Class myHome
             Next j
             i = "Amen"
             On Error Resume Next
-            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "\")
+            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
                 Dim line As String
                 If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
-                    line = Replace(j, _installedDrive & "\tph_" & _userFormat & "\" & i & "\", "")
+                    line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
                     line = Replace(line, "_" & _userFormat & ".ppt", "")
                     line = Replace(line, ".ppt", "")
                     If ComboBox1.Items.Contains(line) = False Then
@@ -485,10 +485,10 @@ Partial Public Class myHome
                 Dim sp1 As String = CStr(c)
                 i = sp1
                 On Error Resume Next
-                For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "\")
+                For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
                     Dim line As String
                     If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
-                        line = Replace(j, _installedDrive & "\tph_" & _userFormat & "\" & i & "\", "")
+                        line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
                         line = Replace(line, "_" & _userFormat & ".ppt", "")
                         line = Replace(line, ".ppt", "")
                         If ComboBox1.Items.Contains(line) = False Then
@@ -520,11 +520,11 @@ ERRHNXT:
 
             ' Tries the .ppt blank first and falls back to .pptx. If that fails too, the catch
             ' shows the message.
-            myPath = _installedDrive & "\tph_" & _userFormat & "\Blank_Presentation.ppt"
+            myPath = _installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt"
             If File.Exists(myPath) Then
                 Process.Start(myPath)
             Else
-                myPath = _installedDrive & "\tph_" & _userFormat & "\Blank_Presentation.pptx"
+                myPath = _installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.pptx"
                 Process.Start(myPath)
 
             End If

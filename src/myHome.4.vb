@@ -25,14 +25,14 @@ Partial Public Class myHome
         Dim numSongs As Integer = 0  ' number of selected songs
         numSongs = selectedSongs.Items.Count - 1
 
-        If File.Exists(_installedDrive & "\tph_" & _userFormat & "\Blank_Presentation.ppt") = True Then
+        If File.Exists(_installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt") = True Then
         Else
             MsgBox("Please open PowerPoint and save a file called Blank_Presentation.ppt in your " & _
                 _installedDrive & "\tph_" & _userFormat & "folder.")
             Return
         End If
 
-        Dim fn As String = _installedDrive & "\tph_" & _userFormat & "\Blank_Presentation.ppt"
+        Dim fn As String = _installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt"
 
         Dim OPT As Microsoft.Office.Interop.PowerPoint.Application = New Microsoft.Office.Interop.PowerPoint.Application
 
@@ -68,9 +68,9 @@ Partial Public Class myHome
             ' suffix. For example, "Amazing Grace" in 16x9 gives <drive>\tph_16x9\A\Amazing
             ' Grace_16x9.ppt.
             If _userFormat = "16x9" Then
-                myPath = _installedDrive & "\tph_" & _userFormat & "\" & folderLetter & "\" & selectedsong & "_" & _userFormat & ".ppt"
+                myPath = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & selectedsong & "_" & _userFormat & ".ppt"
             Else
-                myPath = _installedDrive & "\tph_" & _userFormat & "\" & folderLetter & "\" & selectedsong & ".ppt"
+                myPath = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & selectedsong & ".ppt"
             End If
             OPT.Visible = MsoTriState.msoTrue
             OPT.WindowState = PpWindowState.ppWindowMaximized
@@ -490,10 +490,10 @@ Partial Public Class myHome
         Dim folderLetter As String = selectedsong.Substring(0, 1)
 
         If _userFormat = "16x9" Then
-            myPath = _installedDrive & "\tph_" & _userFormat & "\" & folderLetter & "\" & selectedsong & "_" & _userFormat & ".ppt"
+            myPath = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & selectedsong & "_" & _userFormat & ".ppt"
 
         Else
-            myPath = _installedDrive & "\tph_" & _userFormat & "\" & folderLetter & "\" & selectedsong & ".ppt"
+            myPath = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & selectedsong & ".ppt"
         End If
     End Sub
 

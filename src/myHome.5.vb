@@ -2,13 +2,12 @@ Option Compare Text
 Imports System.DirectoryServices
 Imports System.Data.OleDb
 Imports System.Object
-Imports System.String
 
 
 Partial Public Class myHome
     Inherits System.Windows.Forms.Form
 
-    Private Sub CalendarChange()
+    Private Sub CalendarChange() Handles RBAM.Click, RBPM.Click
 
         'Used to change the view when the Absense calendar is being used
         'Save the current setlist
@@ -119,7 +118,7 @@ Partial Public Class myHome
 
     End Sub
 
-    Private Sub RecycleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecycleToolStripMenuItem.Click
+    Private Sub RecycleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecycleToolStripMenuItem.Click, cmdRecycle.Click
 
         recycleSongs()
 
@@ -173,7 +172,7 @@ Partial Public Class myHome
                     'Remove the static service plan items
 
                     'Welcome and Announcements
-                    If InStr(addThis, "Welcome and Announcements" & " - " & "Welcome and Announcements", 1) <> 0 Then
+                    If InStr(addThis, "Welcome and Announcements" & " - " & "Welcome and Announcements", CompareMethod.Text) <> 0 Then
 
                         addThis = Replace(addThis, " - " & "Welcome and Announcements", "")
 
@@ -188,21 +187,21 @@ Partial Public Class myHome
 
                     'Lords Supper
 
-                    If InStr(addThis, "Lords Supper" & " - " & "Lords Supper", 1) <> 0 Then
+                    If InStr(addThis, "Lords Supper" & " - " & "Lords Supper", CompareMethod.Text) <> 0 Then
 
                         addThis = Replace(addThis, " - " & "Lords Supper", "")
 
                     End If
 
                     'Collection
-                    If InStr(addThis, "Collection" & " - " & "Collection", 1) <> 0 Then
+                    If InStr(addThis, "Collection" & " - " & "Collection", CompareMethod.Text) <> 0 Then
 
                         addThis = Replace(addThis, " - " & "Collection", "")
 
                     End If
 
                     'Sermon
-                    If InStr(addThis, "Sermon" & " - " & "Sermon", 1) <> 0 Then
+                    If InStr(addThis, "Sermon" & " - " & "Sermon", CompareMethod.Text) <> 0 Then
 
                         addThis = Replace(addThis, " - " & "Sermon", "", 1, , 1)
 
@@ -444,7 +443,7 @@ TheEnd:
                 ' Removing with the preceding line feed first avoids leaving an empty line.
                 ' Otherwise the song is the first line and goes with its trailing line feed, and
                 ' the bare removal covers a plan holding only this song.
-                If InStr(RTB1.Text, rmvStr, 1) <> 0 Then
+                If InStr(RTB1.Text, rmvStr, CompareMethod.Text) <> 0 Then
 
                     selectedSongs.FindString(_songTitle)
                     selectedSongs.Items.Remove(_songTitle)

@@ -27,14 +27,14 @@ Partial Public Class myHome
             Dim sld As Integer = 1
             ' Without the blank file nothing is built. PowerPoint is started so the user can
             ' create the file, and the procedure exits.
-            If System.IO.File.Exists(_installedDrive & "\tph_" & _userFormat & "\Blank_Presentation.ppt") Then
+            If System.IO.File.Exists(_installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt") Then
             Else
                 MsgBox("Please open PowerPoint and save a file called Blank_Presentation.ppt in your " & _installedDrive & "\tph_" & _userFormat & "folder.")
                 System.Diagnostics.Process.Start("Powerpnt.exe")
                 Exit Sub
             End If
 
-            Dim BlankPresentation As String = _installedDrive & "\tph_" & _userFormat & "\Blank_Presentation.ppt"
+            Dim BlankPresentation As String = _installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt"
             Dim pptApplication As New PowerPoint.Application()
             ' Arguments are file, ReadOnly, Untitled and WithWindow. The result is saved under
             ' another path, so Blank_Presentation.ppt itself is not written by this procedure.
@@ -54,9 +54,9 @@ Partial Public Class myHome
                 ' Other formats have no suffix. An empty title makes Substring throw.
                 Dim directory As String = t.Substring(0, 1)
                 If _userFormat = "16x9" Then
-                    myPath = _installedDrive & "\tph_" & _userFormat & "\" & directory & "\" & t & "_" & _userFormat & ".ppt"
+                    myPath = _installedDrive & "/tph_" & _userFormat & "/" & directory & "/" & t & "_" & _userFormat & ".ppt"
                 Else
-                    myPath = _installedDrive & "\tph_" & _userFormat & "\" & directory & "\" & t & ".ppt"
+                    myPath = _installedDrive & "/tph_" & _userFormat & "/" & directory & "/" & t & ".ppt"
                 End If
                 pptApplication.Visible = MsoTriState.msoTrue
                 pptApplication.WindowState = PowerPoint.PpWindowState.ppWindowMaximized
@@ -318,7 +318,7 @@ Partial Public Class myHome
 
         Next
     End Sub
-    Private Sub cmdUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
+    Private Sub cmdUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click, cmdFirstLast.Click
 
         getFirstAndLast()
     End Sub
@@ -338,14 +338,14 @@ Partial Public Class myHome
             Dim j As Integer
             Dim w As Integer = 0
             Dim sld As Integer = 1
-            If System.IO.File.Exists(_installedDrive & "\tph_" & _userFormat & "\Blank_Presentation.ppt") Then
+            If System.IO.File.Exists(_installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt") Then
             Else
                 MsgBox("Please open PowerPoint and save a file called Blank_Presentation.ppt in your " & _installedDrive & "\tph_" & _userFormat & "folder.")
                 System.Diagnostics.Process.Start("Powerpnt.exe")
                 Exit Sub
             End If
 
-            Dim BlankPresentation As String = _installedDrive & "\tph_" & _userFormat & "\Blank_Presentation.ppt"
+            Dim BlankPresentation As String = _installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt"
             Dim pptApplication As New PowerPoint.Application()
             Dim multiPresentation As PowerPoint.Presentation = pptApplication.Presentations.Open(BlankPresentation, MsoTriState.msoFalse, MsoTriState.msoFalse, MsoTriState.msoTrue)
             Dim lastNumber As String = _songNumber
@@ -362,9 +362,9 @@ Partial Public Class myHome
                 Dim directory As String = t.Substring(0, 1)
 
                 If _userFormat = "16x9" Then
-                    myPath = _installedDrive & "\tph_" & _userFormat & "\" & directory & "\" & t & "_" & _userFormat & ".ppt"
+                    myPath = _installedDrive & "/tph_" & _userFormat & "/" & directory & "/" & t & "_" & _userFormat & ".ppt"
                 Else
-                    myPath = _installedDrive & "\tph_" & _userFormat & "\" & directory & "\" & t & ".ppt"
+                    myPath = _installedDrive & "/tph_" & _userFormat & "/" & directory & "/" & t & ".ppt"
                 End If
 
                 pptApplication.Visible = MsoTriState.msoTrue

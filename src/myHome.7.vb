@@ -345,7 +345,7 @@ Partial Public Class myHome
                 ' getTheme is called only after _selTheme holds this theme. The insert below uses
                 ' _themeID.
                 _selTheme = selItem.ToString
-                getTheme()
+                getThemeID()
 
                 Try
                     ' The OLE DB "?" placeholders are matched by position, not by name, so
@@ -446,9 +446,9 @@ Partial Public Class myHome
             ' format "16x9" and song "Amazing Grace" give C:\tph_16x9\A\Amazing Grace_16x9.ppt,
             ' while other formats end in "Amazing Grace.ppt".
             If _userFormat = "16x9" Then
-                pptloc = _installedDrive & "\tph_" & _userFormat & "\" & songFirstChar & "\" & Text & "_" & _userFormat & ".ppt"
+                pptloc = _installedDrive & "/tph_" & _userFormat & "/" & songFirstChar & "/" & Text & "_" & _userFormat & ".ppt"
             Else
-                pptloc = _installedDrive & "\tph_" & _userFormat & "\" & songFirstChar & "\" & Text & ".ppt"
+                pptloc = _installedDrive & "/tph_" & _userFormat & "/" & songFirstChar & "/" & Text & ".ppt"
             End If
 
             If File.Exists(pptloc) = True Then

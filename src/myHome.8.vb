@@ -32,9 +32,9 @@ Partial Public Class myHome
                 ' the song's first letter. With "16x9" the format is also added to the file name,
                 ' e.g. X:\tph_16x9\A\Amazing Grace_16x9.ppt. Any other format gives
                 ' X:\tph_4x3\A\Amazing Grace.ppt.
-                _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & sub1 & "\" & letterCase & "_" & _userFormat & ".ppt"
+                _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & sub1 & "/" & letterCase & "_" & _userFormat & ".ppt"
             Else
-                _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & sub1 & "\" & letterCase & ".ppt"
+                _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & sub1 & "/" & letterCase & ".ppt"
             End If
             Try
                 Dim ppApp As PowerPoint.Application = New PowerPoint.Application
@@ -137,9 +137,9 @@ Partial Public Class myHome
         Dim sub1 As String = letterCase.Substring(0, 1)
         Dim done As Boolean = True
         If _userFormat = "16x9" Then
-            _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & sub1 & "\" & letterCase & "_" & _userFormat & ".ppt"
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & sub1 & "/" & letterCase & "_" & _userFormat & ".ppt"
         Else
-            _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & sub1 & "\" & letterCase & ".ppt"
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & sub1 & "/" & letterCase & ".ppt"
         End If
         Try
             Dim ppApp As PowerPoint.Application = New PowerPoint.Application
@@ -152,7 +152,7 @@ Partial Public Class myHome
             _selTheme = themeComboBox.SelectedItem.ToString
             ' The row is read back by _themeID so the search uses the theme text exactly as stored
             ' in the themes table.
-            getTheme()
+            getThemeID()
             Try
                 SQLConn.Close()
                 Dim SqlString As String = "SELECT themeID, theme FROM themes WHERE themeID = " & _themeID
@@ -304,9 +304,9 @@ closePresentation:
                 RTB1.Text = "Indexing: " & selSongName
                 selLetter = selSongName.Substring(0, 1)
                 If _userFormat = "16x9" Then
-                    _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & selLetter & "\" & selSongName & "_" & _userFormat & ".ppt"
+                    _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & selLetter & "/" & selSongName & "_" & _userFormat & ".ppt"
                 Else
-                    _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & selLetter & "\" & selSongName & ".ppt"
+                    _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & selLetter & "/" & selSongName & ".ppt"
                 End If
                 Try
                     deep = ""

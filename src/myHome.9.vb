@@ -6,7 +6,6 @@ Imports System.Runtime.InteropServices.Marshal
 Imports Microsoft.Office.Interop.PowerPoint.Shape
 Imports System.Data.OleDb
 Imports System.String
-Imports System.Collections.IEnumerable
 
 
 Partial Public Class myHome
@@ -452,9 +451,9 @@ Partial Public Class myHome
         ' throws in Substring.
         strFolder = strSongTitle.Substring(0, 1)
         If _userFormat = "16x9" Then
-            _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & strFolder & "\" & strSongTitle & "_" & _userFormat & ".ppt"
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & strFolder & "/" & strSongTitle & "_" & _userFormat & ".ppt"
         Else
-            _selThemeSong = _installedDrive & "\tph_" & _userFormat & "\" & strFolder & "\" & strSongTitle & ".ppt"
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & strFolder & "/" & strSongTitle & ".ppt"
         End If
 
         strFName = ""
