@@ -12,7 +12,7 @@ Partial Public Class myHome
         f.Show()
     End Sub
 
-    Private Sub UpdateSongToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UpdateSongToolStripMenuItem.Click, EditSongVersesToolStripMenuItem.Click, cmdFirstLine.Click, cmdNumber.Click
+    Private Sub UpdateSongToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UpdateSongToolStripMenuItem.Click, EditSongVersesToolStripMenuItem.Click, EditSongFirstLineToolStripMenuItem.Click, cmdFirstLine.Click, cmdNumber.Click
         If ComboBox1.SelectedItem = "" Then
             MsgBox("Please select a song.", , "No Song Selected")
             Exit Sub
@@ -20,7 +20,7 @@ Partial Public Class myHome
         ' frmSong focuses the box that the flag names.
         _addingNewSong = False
         _chgNumberVerses = sender Is EditSongVersesToolStripMenuItem
-        _chgFirstLine = sender Is cmdFirstLine
+        _chgFirstLine = sender Is cmdFirstLine OrElse sender Is EditSongFirstLineToolStripMenuItem
         _chgSongNumber = sender Is cmdNumber
         _newSong = ComboBox1.SelectedItem.ToString
         Dim f As New frmSong

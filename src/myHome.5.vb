@@ -308,7 +308,7 @@ Partial Public Class myHome
 
     End Sub
 
-    Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+    Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click, SaveToolStripMenuItem.Click
 
         Dim checkDate As Integer
 

@@ -15,7 +15,7 @@ Public Class ProgramRun
     Public Const Database As String = "C:\Program Files (x86)\PHSF\PHSF.accdb"
     Public Const TempFolder As String = "C:\Program Files (x86)\PHSF\Temp\"
 
-    ''' <summary>Each song: 2 verses of 2 slides, a credit line on its first slide.</summary>
+    ''' <summary>Each song: 2 verses of 2 slides, a credit line on its second slide.</summary>
     Public Shared ReadOnly Songs As String() = {"Amazing Grace", "Be Thou My Vision", "Holy Holy Holy", "Zion Stands"}
 
     Public ReadOnly Folder As String
@@ -51,7 +51,7 @@ Public Class ProgramRun
         Directory.CreateDirectory(Library)
         File.WriteAllText(Library & "Blank_Presentation.ppt", "")
         For Each title In Songs
-            WriteSong(title, "1. " & title & " first line" & vbLf & "---" & vbLf & title & " verse one end" & vbLf & "Words by A. Writer" & vbLf & "---" & vbLf & "2. " & title & " second verse" & vbLf & "---" & vbLf & title & " verse two end")
+            WriteSong(title, "1. " & title & " first line" & vbLf & "---" & vbLf & title & " verse one end" & vbLf & "Copyright Public Domain" & vbLf & "---" & vbLf & "2. " & title & " second verse" & vbLf & "---" & vbLf & title & " verse two end")
         Next
         dialogTimer.Start()
         If start Then Open()
@@ -108,8 +108,12 @@ Public Class ProgramRun
 
     ''' <summary>Runs SQL on the program's database file, outside the program.</summary>
     Public Shared Function Query(sql As String, ParamArray values() As Object) As List(Of Object())
+        Return QueryFile(Database, sql, values)
+    End Function
+
+    Public Shared Function QueryFile(databaseFile As String, sql As String, ParamArray values() As Object) As List(Of Object())
         Dim rows As New List(Of Object())
-        Using conn As New SqliteConnection("Data Source=" & Database)
+        Using conn As New SqliteConnection("Data Source=" & databaseFile)
             conn.Open()
             Using cmd As New SqliteCommand(sql, conn)
                 For Each v In values
@@ -132,6 +136,28 @@ Public Class ProgramRun
         Query("INSERT INTO songs (songNumber, songTitle, firstLine, Active, numberSlides, numberVerses, verse1, verse2, verse3, verse4, verse5, verse6, verse7, verse8, verse9, verse10, songKey, startNote, useCCLI, link) VALUES (?, ?, ?, 1, ?, ?, 1, 1, 1, 1, 1, 1, 1, 1, 1, 0, ?, 'D', ?, 'none')",
               number, title, title, slides, verses, key, If(useCCLI, 1, 0))
     End Sub
+
+    ''' <summary>Adds a user through Add User and chooses it in the user box.</summary>
+    Public Sub ChooseUser(name As String)
+        Answer(name)
+        Home.AddUserToolStripMenuItem.PerformClick()
+        Home.ComboBox2.SelectedItem = name
+    End Sub
+
+    ''' <summary>Adds songs to the plan as a user does: choose in the song list, then Button8.</summary>
+    Public Sub AddToPlan(ParamArray titles() As String)
+        For Each title In titles
+            Home.ComboBox1.SelectedItem = title
+            Home.Button8.PerformClick()
+        Next
+    End Sub
+
+    ''' <summary>The last Sunday, today included.</summary>
+    Public Shared ReadOnly Property Sunday As Date
+        Get
+            Return Today.AddDays(-Today.DayOfWeek)
+        End Get
+    End Property
 
     ''' <summary>Calls one of the form's own private procedures or handlers.</summary>
     Public Shared Function Invoke(target As Object, name As String, ParamArray args() As Object) As Object
