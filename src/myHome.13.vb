@@ -136,4 +136,39 @@ Partial Public Class myHome
             {cmdLeave, "Close without changing the date"}}
         ToolTip1.SetToolTip(sender, tips(sender))
     End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        ' All Verses: every verse the song has.
+        For Each verseBox In {chk1, chk2, chk3, chk4, chk5, chk6, chk7, chk8, chk9, chk10}
+            verseBox.Checked = verseBox.Enabled
+        Next
+    End Sub
+
+    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
+        ' All Songs: the whole library again after a search.
+        Button5.Text = "A-Z"
+        Button5.PerformClick()
+    End Sub
+
+    Private Sub Label6_Click(sender As Object, e As EventArgs) Handles Label6.Click
+        ComboBox2.Focus()
+    End Sub
+
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+        RTB1.SelectAll()
+    End Sub
+
+    Private Sub AMToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AMToolStripMenuItem.Click
+        ' The morning plan of DTP1's date, whoever saved it.
+        RBAM.Checked = True
+        CalendarChange()
+    End Sub
+
+    Private Sub RTB2_TextChanged(sender As Object, e As EventArgs) Handles RTB2.TextChanged
+        btnUpdateLyrics.Enabled = RTB2.Text <> ""
+    End Sub
+
+    Private Sub txtSearch_TextChanged(sender As Object, e As EventArgs) Handles txtSearch.TextChanged
+        lblSongsCounted.Text = ""
+    End Sub
 End Class
