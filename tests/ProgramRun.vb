@@ -29,8 +29,15 @@ Public Class ProgramRun
     Private Shared ReadOnly moduleFields As FieldInfo() = GetType(myHome).Assembly.GetType("ZenleLia.Module1").GetFields(BindingFlags.Public Or BindingFlags.Static)
     Private Shared ReadOnly startValues As Object() = moduleFields.Select(Function(f) copyOf(f.GetValue(Nothing))).ToArray()
 
+    ''' <summary>Every user setting back to its default (Mono's Reset keeps the saved ones).</summary>
     Private Shared Function resetSettings() As Boolean
-        Global.ZenleLia.My.MySettings.Default.Reset()
+        Dim settings = Global.ZenleLia.My.MySettings.Default
+        For Each p As Configuration.SettingsProperty In settings.Properties
+            If p.Attributes.Contains(GetType(Configuration.UserScopedSettingAttribute)) Then
+                settings(p.Name) = ComponentModel.TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(CStr(p.DefaultValue))
+            End If
+        Next
+        settings.Save()
         Return True
     End Function
 
