@@ -62,10 +62,10 @@ Public Class frmReg
             Dim uri As String = "https://www.keyserver.example/PHSF/verify/" + verify
 
             Dim baseFolder As String = "C:\Program Files (x86)\PHSF\"
-            Dim localFile As String = System.IO.Path.GetFullPath(System.IO.Path.Combine(baseFolder, verify))
+            Dim localFile As String = System.IO.Path.GetFullPath(baseFolder & verify)
             ' Names that resolve outside baseFolder, such as ones containing "..\", are turned
             ' away with the same message as a wrong key.
-            If Not localFile.StartsWith(baseFolder, StringComparison.OrdinalIgnoreCase) Then
+            If Not localFile.StartsWith(System.IO.Path.GetFullPath(baseFolder), StringComparison.OrdinalIgnoreCase) Then
                 MsgBox("Invalid Key Entered!  Please check your entries." + vbNewLine + vbNewLine + "You may try copying and pasting these entries for better accuracy.", MsgBoxStyle.OkOnly, "Invalid Key")
                 Exit Sub
             End If

@@ -167,14 +167,15 @@ Public Class frmReport
 
         ' Be sure to put a PrintDocument component on your form
         Dim printDlg As New PrintDialog()
-        printDlg.Document = Me.PrintDocument1
+        ' The preview holds PrintDocument1, so the print goes through a document of its own.
+        printDlg.Document = PreparePrintDocument()
         Dim result As DialogResult = printDlg.ShowDialog()
 
         ' A preview pass consumes stringToPrint, so it is reloaded before printing.
         stringToPrint = RTB1.Text
 
         If result = DialogResult.OK Then
-            Me.PrintDocument1.Print()
+            printDlg.Document.Print()
         End If
 
     End Sub

@@ -99,7 +99,9 @@ Partial Public Class myHome
         getDisplaySetting()
     End Sub
     Private Sub CloseToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CloseToolStripMenuItem.Click
-        End
+        ' End skips the Closing handler, so the item exits the way the Exit button does, which
+        ' clears the preview files first.
+        cmdClose_Click(sender, e)
     End Sub
 
     Private Sub FontToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles FontToolStripMenuItem.Click

@@ -230,7 +230,7 @@ Partial Public Class myHome
                     End If
 
                     'Remove line feeds
-                    addThis = Replace(addThis, vbNewLine, "")
+                    addThis = Replace(addThis, Environment.NewLine, "")
 
                     Try
 
@@ -841,11 +841,7 @@ TheEnd:
 
             RTB1.Text = OldText
 
-            If RTB1.Text = "" Then
-
-                selectedSongs.Items.Clear()
-
-            End If
+            selectedSongs.Items.Clear()
 
             ' _selSongList is read up to index 100 and stops at the first empty slot. Each slot is
             ' cleared as it is copied, so the list is restored only once.
