@@ -1,0 +1,393 @@
+Imports System.ComponentModel
+Imports System.Drawing
+Imports ZenleLia
+
+''' <summary>
+''' Saving and reusing plans, the printouts and reports, the license, closing, and the edit and
+''' mode menus, through the main window as a user works them.
+''' </summary>
+Public Class PlanTests
+
+    Private Shared ReadOnly PreviewFiles As String() = {"C:\Program Files (x86)\PHSF\Key.jpg", ProgramRun.TempFolder & "Key1.jpg",
+        ProgramRun.TempFolder & "Key2.jpg", ProgramRun.TempFolder & "CurPres.ppt", ProgramRun.TempFolder & "CurPresMarked.ppt"}
+
+    Private Shared Function Day(value As Date) As String
+        Return value.ToString("yyyy-MM-dd HH:mm:ss")
+    End Function
+
+    Private Shared Function Column(sql As String, ParamArray values() As Object) As String()
+        Return ProgramRun.Query(sql, values).Select(Function(r) r(0).ToString).ToArray()
+    End Function
+
+    ''' <summary>Clicks button on the next dialog titled title (PrintDialog, SaveFileDialog), after fill.</summary>
+    Private Shared Sub AnswerDialog(title As String, button As String, Optional fill As Action(Of Form) = Nothing)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Text = title)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   If fill IsNot Nothing Then fill(dialog)
+                                   dialog.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>The jobs the PDF printer has had.</summary>
+    Private Shared Function PdfJobs() As Integer
+        Using lpstat = Process.Start(New ProcessStartInfo("lpstat", "-W all -o PDF") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim lines = lpstat.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            lpstat.WaitForExit()
+            Return lines.Length
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Starts the built program in a child process in the working directory, clicks control once
+    ''' the window shows, and returns the exit code. End ends that process, not the tests.
+    ''' </summary>
+    Private Shared Function RunChild(control As String) As Integer
+        Dim bin = Path.GetDirectoryName(GetType(myHome).Assembly.Location)
+        File.WriteAllText("child.cs",
+            "using System.Reflection; using System.Windows.Forms;" & vbLf &
+            "var home = new ZenleLia.myHome();" & vbLf &
+            "var control = typeof(ZenleLia.myHome).GetProperty(""" & control & """, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(home, null);" & vbLf &
+            "home.Shown += (s, e) => control.GetType().GetMethod(""PerformClick"").Invoke(control, null);" & vbLf &
+            "Application.Run(home);" & vbLf & "Environment.Exit(2);" & vbLf)
+        Dim start As New ProcessStartInfo("csharp", "-r:System.Windows.Forms -r:""" & Path.Combine(bin, "ZenleLia.exe") & """ child.cs") With {.UseShellExecute = False}
+        start.EnvironmentVariables("MONO_PATH") = bin
+        Using child = Process.Start(start)
+            If Not child.WaitForExit(60000) Then
+                child.Kill()
+                Return -1
+            End If
+            Return child.ExitCode
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AUserAddedIsListedAndSavesThePlanWithAHistoryRowPerSong()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            run.Home.DTP1.Value = ProgramRun.Sunday
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            run.Home.cmdSave.PerformClick()
+            Assert.Equal("Please Select a user!", run.Shown.Last())
+            Assert.Empty(ProgramRun.Query("SELECT serviceID FROM servicePlan"))
+
+            run.Answer("Ann")
+            run.Home.AddUserToolStripMenuItem.PerformClick()
+            Assert.Contains("Ann", run.Home.ComboBox2.Items.Cast(Of String)())
+            run.Home.ComboBox2.SelectedItem = "Ann"
+            run.Home.cmdSave.PerformClick()
+            Assert.Equal("Plan Saved for Ann", run.Shown.Last())
+            Dim ann = Column("SELECT userID FROM users WHERE userName = 'Ann'").Single()
+            Assert.Equal({ann}, Column("SELECT userID FROM servicePlan WHERE usedDate = ?", Day(ProgramRun.Sunday)))
+            Assert.Equal({"Amazing Grace", "Holy Holy Holy"}, Column("SELECT songTitle FROM history INNER JOIN songs ON songs.songID = history.songID WHERE userID = ? AND usedDate = ? AND AM = 1 ORDER BY usedID", ann, Day(ProgramRun.Sunday)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveRefusesAnEmptyPlanAndAWeekdayThatTheUserDeclines()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            run.ChooseUser("Ann")
+            run.Home.cmdSave.PerformClick()
+            Assert.Equal("No entries have been made.  There Is Nothing To save.", run.Shown.Last())
+
+            Dim monday = ProgramRun.Sunday.AddDays(1)
+            run.Home.DTP1.Value = monday
+            run.AddToPlan("Amazing Grace")
+            run.Answer("No")
+            run.Home.cmdSave.PerformClick()
+            Assert.Equal("Save Canceled", run.Shown.Last())
+            Assert.Empty(ProgramRun.Query("SELECT serviceID FROM servicePlan"))
+            Assert.Empty(ProgramRun.Query("SELECT usedID FROM history"))
+            run.Answer("Yes")
+            run.Home.cmdSave.PerformClick()
+            Assert.Equal("Plan Saved for Ann", run.Shown.Last())
+            Assert.Single(ProgramRun.Query("SELECT usedID FROM history WHERE usedDate = ?", Day(monday)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SongUseOpensThatDaysPlanAndButton6ReturnsToTheWorkingPlan()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            ProgramRun.AddSongRow("Zion Stands", "40")
+            run.ChooseUser("Ann")
+            Dim past = ProgramRun.Sunday.AddDays(-7)
+            run.Home.DTP1.Value = past
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            run.Home.cmdSave.PerformClick()
+            run.Home.DTP1.Value = Today
+            run.Home.cmdClear.PerformClick()
+            run.AddToPlan("Zion Stands")
+
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            Assert.Equal({past.ToShortDateString & "-Ann"}, run.Home.songUse.Items.Cast(Of String)())
+            run.Home.songUse.SelectedIndex = 0
+            Assert.StartsWith("This Worship plan was saved by Ann for: " & past.ToShortDateString, run.Home.RTB1.Text)
+            Assert.Contains("3 - Holy Holy Holy", run.Home.RTB1.Text)
+            Assert.True(run.Home.Button6.Visible)
+
+            run.Home.Button6.PerformClick()
+            Assert.Equal("40 - Zion Stands", run.Home.RTB1.Text)
+            Assert.Equal({"Zion Stands"}, run.Home.selectedSongs.Items.Cast(Of String)())
+            Assert.Equal(Today, run.Home.DTP1.Value.Date)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecycleTurnsAPastPlanIntoTheWorkingListThatSavesForANewDate()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            run.ChooseUser("Ann")
+            Dim past = ProgramRun.Sunday.AddDays(-7)
+            run.Home.DTP1.Value = past
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            run.Home.cmdSave.PerformClick()
+            run.Home.cmdClear.PerformClick()
+            run.Home.DTP1.Value = past.AddDays(-7)
+            run.Home.DTP1.Value = past
+
+            run.Home.cmdRecycle.PerformClick()
+            Assert.Equal({"Amazing Grace", "Holy Holy Holy"}, run.Home.selectedSongs.Items.Cast(Of String)())
+            Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy"}, run.Home.RTB1.Lines.Where(Function(l) l <> "").ToArray())
+            run.Home.DTP1.Value = ProgramRun.Sunday
+            run.Home.cmdSave.PerformClick()
+            Assert.Equal("Plan Saved for Ann", run.Shown.Last())
+            Assert.Equal(2, ProgramRun.Query("SELECT usedID FROM history WHERE usedDate = ?", Day(ProgramRun.Sunday)).Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SongLeaderListIsPreviewedZoomedAndPrintedOnThePdfPrinter()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12", "G")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3", "Eb")
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            run.Home.ReportToolStripMenuItem1.PerformClick()
+            run.Home.SongLeaderListToolStripMenuItem.PerformClick()
+            Dim report = Application.OpenForms.OfType(Of frmReport)().Single()
+            Assert.Equal(2, Module1._numLines)
+            Assert.Equal({"12 - Amazing Grace G-D", "3 - Holy Holy Holy Eb-D"},
+                         Enumerable.Range(0, 2).Select(Function(i) Module1._rSongNumber(i) & " - " & Module1._rSong(i) & " " & Module1._rKey(i) & "-" & Module1._rStartNote(i)))
+            Dim pages As Integer = 0
+            AddHandler report.PrintDocument1.PrintPage, Sub() pages += 1
+            report.PrintPreviewControl1.InvalidatePreview()
+            ProgramRun.Pump()
+            Assert.Equal(1, pages)
+
+            report.ToolStripButton3.PerformClick()
+            Assert.Equal(1.01, report.PrintPreviewControl1.Zoom, 3)
+            report.ToolStripButton4.PerformClick()
+            report.ToolStripButton4.PerformClick()
+            Assert.Equal(0.81, report.PrintPreviewControl1.Zoom, 3)
+
+            Dim jobs = PdfJobs()
+            AnswerDialog("Print", "OK")
+            report.ToolStripButton2.PerformClick()
+            Assert.Equal(jobs + 1, PdfJobs())
+            report.ToolStripButton5.PerformClick()
+            Assert.True(report.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MissingSongAndUserReportsShowAndTheReportIsSavedToAFile()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            run.Home.ReportToolStripMenuItem1.PerformClick()
+            run.Home.SongsMissingFromDatabaseToolStripMenuItem.PerformClick()
+            Assert.Equal({"2 Song Files Missing From The Database", "Be Thou My Vision", "Zion Stands"},
+                         Application.OpenForms.OfType(Of frmReport)().Single().RTB1.Lines.Select(Function(l) l.Trim()).Where(Function(l) l <> ""))
+            Application.OpenForms.OfType(Of frmReport)().Single().Close()
+
+            run.ChooseUser("Ann")
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            run.Home.cmdSave.PerformClick()
+            run.Home.UserReportToolStripMenuItem.PerformClick()
+            Dim report = Application.OpenForms.OfType(Of frmReport)().Single()
+            Assert.StartsWith("2 Songs Used By Ann", report.RTB1.Text)
+
+            Dim saved = Path.Combine(run.Folder, "report.doc")
+            AnswerDialog("Save As", "Save", Sub(d) d.Controls.OfType(Of ComboBox).Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = saved)
+            report.ToolStripButton1.PerformClick()
+            Assert.Equal(report.RTB1.Text, File.ReadAllText(saved))
+            Assert.Contains("Holy Holy Holy - 1", File.ReadAllText(saved))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithTheWordPreferenceThePlanListAndReportsGoToWord()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.Query("INSERT INTO history (songID, usedDate, userID, AM) SELECT songID, ?, 1, 1 FROM songs", Day(Today.AddMonths(-1)))
+            run.AddToPlan("Amazing Grace")
+            run.Home.WorshipPlanToolStripMenuItem.PerformClick()
+            Assert.Equal("12 - Amazing Grace", Clipboard.GetText())
+
+            run.Home.WordToolStripMenuItem.PerformClick()
+            run.Home.SongLeaderListToolStripMenuItem.PerformClick()
+            run.Home.PreviousSixMonthToolStripMenuItem.PerformClick()
+            Assert.Empty(run.Shown)
+            Assert.Empty(Application.OpenForms.OfType(Of frmReport)())
+            Assert.Null(Module1._mySongLeaderList)
+            run.Home.ReportToolStripMenuItem1.PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SubscribeOpensTheLicenseFormWhichRefusesTheKeyAndFreeModeStays()
+        Using run As New ProgramRun()
+            run.Home.Close()
+            ProgramRun.Query("UPDATE userSettings SET instDate = ? WHERE ID = 1", Day(Today.AddMonths(-7)))
+            run.Open()
+            run.Answer("No")
+            Assert.Throws(Of Win32Exception)(Sub() run.Home.btnSubscribe.PerformClick())
+            run.Answer("Yes")
+            run.Home.btnSubscribe.PerformClick()
+            Dim reg = Application.OpenForms.OfType(Of frmReg)().Single()
+            Assert.Equal("An internet connection is necessary to verify your license.  Checking...", run.Shown.Last())
+            Assert.Equal("Free Trial Ended", reg.txtKey.Text)
+            Assert.False(run.Home.MenuStrip1.Enabled)
+            Threading.Thread.Sleep(300)
+            ProgramRun.Pump()
+            Assert.False(reg.cmdEnter.Enabled)
+
+            ' Update stays disabled without the status page; were it loaded, the key server is out of reach.
+            reg.txtName.Text = "Ann"
+            reg.txtKey.Text = "ABCD-1234"
+            reg.cmdEnter.Enabled = True
+            reg.cmdEnter.PerformClick()
+            Assert.Equal("Unable to verify, please check your network/internet connection.", run.Shown.Last())
+            Assert.Equal("lairTeerF", Column("SELECT license FROM userSettings WHERE ID = 1").Single())
+            reg.Close()
+            run.Home.Close()
+            run.Open()
+            Assert.Contains("FREE VERSION", run.Home.Text)
+            run.Home.AddLicenseCodeToolStripMenuItem.PerformClick()
+            Assert.Single(Application.OpenForms.OfType(Of frmReg)())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheWindowTheCloseItemAndExitClearThePreviewFiles()
+        Using run As New ProgramRun()
+            For Each f In PreviewFiles
+                File.WriteAllText(f, "")
+            Next
+            run.Home.Close()
+            Assert.DoesNotContain(PreviewFiles, AddressOf File.Exists)
+
+            For Each control In {"cmdClose", "CloseToolStripMenuItem"}
+                For Each f In PreviewFiles
+                    File.WriteAllText(f, "")
+                Next
+                Assert.Equal(0, RunChild(control))
+                Assert.DoesNotContain(PreviewFiles, AddressOf File.Exists)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASongAddedThroughTheSongFormIsFoundByItsTitle()
+        Using run As New ProgramRun()
+            run.Home.ComboBox1.SelectedItem = "Be Thou My Vision"
+            run.Home.AddSongToolStripMenuItem.PerformClick()
+            Dim song = Application.OpenForms.OfType(Of frmSong)().Single()
+            Assert.Equal("Be Thou My Vision", song.txtTitle.Text)
+            song.txtNumber.Text = "7"
+            song.txtKey.Text = "Eb"
+            song.txtNote.Text = "G"
+            song.txtVerses.Text = "2"
+            song.txtSlides.Text = "4"
+            song.cmdAdd.PerformClick()
+            Assert.Equal("Be Thou My Vision added to your database", run.Shown.Last())
+            song.Close()
+
+            run.Home.ComboBox1.SelectedItem = "Zion Stands"
+            run.Home.ComboBox1.SelectedItem = "Be Thou My Vision"
+            Assert.Equal("7", run.Home.txtNumber.Text)
+            Assert.Equal({"Eb", "G", "2", "4"}, ProgramRun.Query("SELECT songKey, startNote, numberVerses, numberSlides FROM songs WHERE songTitle = 'Be Thou My Vision'").Single().Select(Function(v) v.ToString))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AMovedPlanIsFoundOnItsNewDateAndADeletedPlanIsGone()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            run.ChooseUser("Ann")
+            run.Home.DTP1.Value = ProgramRun.Sunday
+            run.AddToPlan("Amazing Grace")
+            run.Home.cmdSave.PerformClick()
+
+            Dim moved = ProgramRun.Sunday.AddDays(-7)
+            run.Home.ChangeServiceDateToolStripMenuItem.PerformClick()
+            run.Home.DTPChange.Value = moved
+            run.Home.RBPM2.Checked = True
+            run.Home.cmdChangeDate.PerformClick()
+            Assert.Equal({"False"}, Column("SELECT AM FROM servicePlan WHERE usedDate = ?", Day(moved)))
+            Assert.Equal({"False"}, Column("SELECT AM FROM history WHERE usedDate = ?", Day(moved)))
+            Assert.Contains("This PM Worship plan was saved by Ann", run.Home.RTB1.Text)
+            Assert.Contains("12 - Amazing Grace", run.Home.RTB1.Text)
+
+            run.Answer("No")
+            run.Home.DeleteWorshipPlanToolStripMenuItem.PerformClick()
+            Assert.Single(ProgramRun.Query("SELECT serviceID FROM servicePlan"))
+            run.Answer("Yes")
+            run.Home.DeleteWorshipPlanToolStripMenuItem.PerformClick()
+            Assert.Empty(ProgramRun.Query("SELECT serviceID FROM servicePlan"))
+            Assert.Empty(ProgramRun.Query("SELECT usedID FROM history"))
+            Assert.Equal("", run.Home.RTB1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheVersePanelReflectsTheStoredVerses()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12", verses:=3)
+            ProgramRun.Query("UPDATE songs SET verse2 = 0")
+            run.AddToPlan("Amazing Grace")
+            run.Home.selectedSongs.SelectedIndex = 0
+            run.Home.cmdChoose.PerformClick()
+            Assert.True(run.Home.Panel1.Visible)
+            Assert.Equal("Amazing Grace", run.Home.songLbl.Text)
+            Dim boxes = {run.Home.chk1, run.Home.chk2, run.Home.chk3, run.Home.chk4, run.Home.chk5, run.Home.chk6, run.Home.chk7, run.Home.chk8, run.Home.chk9, run.Home.chk10}
+            Assert.Equal({True, False, True, True, True, True, True, True, True, False}, boxes.Select(Function(b) b.Checked))
+            Assert.Equal({True, True, True, False, False, False, False, False, False, False}, boxes.Select(Function(b) b.Enabled))
+            run.Home.cmdHide.PerformClick()
+            Assert.False(run.Home.Panel1.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DarkAndLightModesChangeTheColoursAndAreRemembered()
+        Using run As New ProgramRun()
+            run.Home.DarkToolStripMenuItem.PerformClick()
+            Assert.Equal(Color.Black, run.Home.BackColor)
+            Assert.Equal(Color.White, run.Home.cmdClose.ForeColor)
+            run.Home.Close()
+            run.Open()
+            ' Xvfb has no window manager to activate the window, so the test raises Activated.
+            ProgramRun.Invoke(run.Home, "OnActivated", EventArgs.Empty)
+            Assert.Equal(Color.Black, run.Home.BackColor)
+            Assert.Equal(Color.Black, run.Home.cmdClose.BackColor)
+            Assert.True(run.Home.DarkToolStripMenuItem.Checked)
+
+            run.Home.LightToolStripMenuItem.PerformClick()
+            Assert.Equal(SystemColors.Control, run.Home.BackColor)
+            Assert.Equal(SystemColors.ControlText, run.Home.cmdClose.ForeColor)
+            run.Home.Close()
+            run.Open()
+            ProgramRun.Invoke(run.Home, "OnActivated", EventArgs.Empty)
+            Assert.Equal(SystemColors.Control, run.Home.BackColor)
+            Assert.True(run.Home.LightToolStripMenuItem.Checked)
+        End Using
+    End Sub
+
+End Class
