@@ -42,19 +42,12 @@ Public Class PlanTests
     End Function
 
     ''' <summary>
-    ''' Starts the built program in a child process in the working directory, clicks control once
-    ''' the window shows, and returns the exit code. End ends that process, not the tests.
+    ''' Starts the test program in a child process in the working directory (see ChildRun), which
+    ''' clicks control once the window shows, and returns the exit code. End ends that process, not
+    ''' the tests.
     ''' </summary>
     Private Shared Function RunChild(control As String) As Integer
-        Dim bin = Path.GetDirectoryName(GetType(myHome).Assembly.Location)
-        File.WriteAllText("child.cs",
-            "using System.Reflection; using System.Windows.Forms;" & vbLf &
-            "var home = new ZenleLia.myHome();" & vbLf &
-            "var control = typeof(ZenleLia.myHome).GetProperty(""" & control & """, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(home, null);" & vbLf &
-            "home.Shown += (s, e) => control.GetType().GetMethod(""PerformClick"").Invoke(control, null);" & vbLf &
-            "Application.Run(home);" & vbLf & "Environment.Exit(2);" & vbLf)
-        Dim start As New ProcessStartInfo("csharp", "-r:System.Windows.Forms -r:""" & Path.Combine(bin, "ZenleLia.exe") & """ child.cs") With {.UseShellExecute = False}
-        start.EnvironmentVariables("MONO_PATH") = bin
+        Dim start As New ProcessStartInfo("mono", """" & GetType(PlanTests).Assembly.Location & """ " & control) With {.UseShellExecute = False}
         Using child = Process.Start(start)
             If Not child.WaitForExit(60000) Then
                 child.Kill()

@@ -185,3 +185,18 @@ Public Class ProgramRun
         End Try
     End Sub
 End Class
+
+''' <summary>
+''' The test program is also a child program for the jobs that end the process with End: started
+''' with a control's name, it opens the main window in the working directory and clicks that
+''' control once the window shows.
+''' </summary>
+Public Module ChildRun
+    Public Sub Main(args() As String)
+        Dim home As New myHome()
+        Dim control = GetType(myHome).GetProperty(args(0), BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(home)
+        AddHandler home.Shown, Sub() control.PerformClick()
+        Application.Run(home)
+        Environment.Exit(2)
+    End Sub
+End Module
