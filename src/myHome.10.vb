@@ -321,8 +321,8 @@ Partial Public Class myHome
 
                 getThemeID()
 
-                'Add a space to each side of the search text and a % on each end.
-                lookForSomeText = "% " & txtSearch.Text & " %"
+                'Add a space to each side of the search text, encode it as deepIndex is stored, and a % on each end.
+                lookForSomeText = "%" & encodeIndex(" " & txtSearch.Text & " ") & "%"
                 Dim sqlSearchTheme2 = "SELECT songID, songTitle, deepIndex FROM songs WHERE deepIndex LIKE ?"
 
                 Try

@@ -78,6 +78,7 @@ Partial Public Class myHome
                                         ' when Find returns Nothing.
                                         fndTextRange = oSearchRange.Find(_selTheme, .Start + .Length - 1)
                                     End With
+                                    Dim done As Boolean = False
                                     Try
                                         Dim SqlString As String = "SELECT themeSongsID FROM songsBytheme WHERE themeID = " & f & " AND songID = " & _selSongID
                                         SQLCMD = New OleDbCommand(SqlString, SQLConn)
@@ -88,13 +89,14 @@ Partial Public Class myHome
                                         Dim SQLResults As OleDbDataReader = SQLCMD.ExecuteReader
                                         SQLResults.Read()
                                         Dim key As String = SQLResults.Item(0)
-                                        Dim done As Boolean = True
+                                        done = True
                                         SQLConn.Close()
                                     Catch ex As Exception
-                                        Dim done As Boolean = False
                                     End Try
                                     Label7.Text = _themeID & " - " & _selTheme
                                     Try
+                                        ' A song already linked to this theme is not linked again.
+                                        If done = True Then Exit Try
                                         SQLConn.Close()
                                         ' OLE DB binds ? placeholders by position, not by name, so
                                         ' the Add calls must stay in the same order as the column

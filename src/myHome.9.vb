@@ -569,8 +569,8 @@ Partial Public Class myHome
             SQLConn.Open()
             SQLCMD = New OleDbCommand(updateIndex, SQLConn)
             ' LongVarWChar is used so lyrics longer than a short text field can be stored in
-            ' deepIndex.
-            SQLCMD.Parameters.Add("@deepIndex", OleDbType.LongVarWChar).Value = RTB2.Text
+            ' deepIndex, encoded as the lyric search looks for them.
+            SQLCMD.Parameters.Add("@deepIndex", OleDbType.LongVarWChar).Value = encodeIndex(RTB2.Text)
             SQLCMD.ExecuteNonQuery()
             SQLConn.Close()
         Catch ex As Exception
