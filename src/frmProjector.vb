@@ -125,6 +125,8 @@ Public Class frmProjector
 
     Private Sub generateFullShow()
 
+        ' The slide layout comes from the settings, as for the shows built in myHome.
+        getPositions()
         Dim totalSlides As Integer
 
         Dim h As Integer

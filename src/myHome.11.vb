@@ -316,6 +316,11 @@ Partial Public Class myHome
         If chkBoxVerses.Checked Then
             ' Marked verses are handled before the box is unchecked below.
             cmdMarked.PerformClick()
+        Else
+            ' The projector builds the full show from _projSongs, as cmdHx fills it.
+            For i = 0 To Math.Min(selectedSongs.Items.Count, 51) - 1
+                _projSongs(i) = selectedSongs.Items(i).ToString
+            Next
         End If
         _projSaved = False
         GB4Show.Visible = False

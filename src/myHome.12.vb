@@ -203,6 +203,7 @@ Partial Public Class myHome
             SQLCMD = New OleDb.OleDbCommand(setupDB, SQLConn)
             SQLCMD.ExecuteNonQuery()
             SQLConn.Close()
+            _userFormat = userFormat
             MsgBox("Settings Update to 4x3 Slide Format Successful", , "Song Solution")
         Catch ex As Exception
             MsgBox("Updating Settings " & ex.Message.ToString, , "Update Format Information")
@@ -222,6 +223,7 @@ Partial Public Class myHome
             SQLCMD = New OleDb.OleDbCommand(setupDB, SQLConn)
             SQLCMD.ExecuteNonQuery()
             SQLConn.Close()
+            _userFormat = userFormat
             MsgBox("Settings Update to 16x9 Slide Format Successful", , "Song Solution")
         Catch ex As Exception
             MsgBox("Updating Settings " & ex.Message.ToString, , "Update Format Information")
