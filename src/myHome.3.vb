@@ -369,7 +369,7 @@ Partial Public Class myHome
             Dim line As String
             ' The A and Amen folders are listed separately after this loop. In the ascending
             ' branch they come before the letter loop.
-            alphanum = "ZYWVUTSRQPONMLKJIHGFEDB".ToCharArray()
+            alphanum = "ZYWVUTSRPONMLKJIHGFEDCB".ToCharArray()
 
             For Each c As Char In alphanum
                 Dim sp1 As String = CStr(c)

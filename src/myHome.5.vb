@@ -432,9 +432,9 @@ TheEnd:
 
                 getSongNumber()
 
-                ' A song number of "0" is written in the plan as "000", so the removal text must
-                ' use the same form.
-                If _songNumber = "0" Then
+                ' A song number of "0", or none, is written in the plan as "000", so the removal
+                ' text must use the same form.
+                If _songNumber = "0" Or _songNumber = "" Then
                     _songNumber = "000"
                 End If
 
@@ -442,7 +442,9 @@ TheEnd:
 
                 ' Removing with the preceding line feed first avoids leaving an empty line.
                 ' Otherwise the song is the first line and goes with its trailing line feed, and
-                ' the bare removal covers a plan holding only this song.
+                ' the bare removal covers a plan holding only this song. Mono's RichTextBox keeps the
+                ' CR LF line ends the plan was written with, where Windows gives LF alone.
+                RTB1.Text = RTB1.Text.Replace(vbCrLf, vbLf)
                 If InStr(RTB1.Text, rmvStr, CompareMethod.Text) <> 0 Then
 
                     selectedSongs.FindString(_songTitle)
@@ -876,7 +878,9 @@ TheEnd:
 
             Dim z As Integer = selectedSongs.SelectedIndex - 1
             selectedSongs.Items.Insert(z, selectedSongs.SelectedItem)
-            selectedSongs.Items.RemoveAt(selectedSongs.SelectedIndex)
+            ' The old entry is now two below the copy. Mono's ListBox does not move the selection
+            ' down with the insert, so it is removed by its place, not by SelectedIndex.
+            selectedSongs.Items.RemoveAt(z + 2)
             ' Keeps the moved song selected at its new position.
             selectedSongs.SelectedIndex = z
 
@@ -915,7 +919,9 @@ TheEnd:
         ' a bare line feed, then the moved song's line is rewritten as itself followed by that
         ' song, so the two lines swap. The double line feed left behind is then removed.
         ' String.Replace is case-sensitive and replaces every occurrence, unlike the VB Replace
-        ' calls that pass a count of 1.
+        ' calls that pass a count of 1. The line ends are first made LF, as Windows' RichTextBox
+        ' gives them and Mono's does not.
+        RTB1.Text = RTB1.Text.Replace(vbCrLf, vbLf)
         RTB1.Text = RTB1.Text.Replace(secOldOneNCN, vbLf)
         RTB1.Text = RTB1.Text.Replace(newOneNC, "New Text" & vbCrLf & secOldOneNCN)
         RTB1.Text = RTB1.Text.Replace("New Text", newOneNC)
