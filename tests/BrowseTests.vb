@@ -1,0 +1,334 @@
+Imports System.ComponentModel
+Imports System.Drawing
+Imports System.Reflection
+Imports ZenleLia
+
+''' <summary>Browsing the song list, opening songs, building the plan and the window settings.</summary>
+Public Class BrowseTests
+
+    Private Shared Function Titles(run As ProgramRun) As String()
+        Return run.Home.ComboBox1.Items.Cast(Of Object)().Select(Function(o) o.ToString).ToArray()
+    End Function
+
+    Private Shared Function Lines(text As String) As String()
+        Return text.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    Private Shared Sub Press(control As Control, key As Keys)
+        ProgramRun.Invoke(control, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    ''' <summary>Clicks a button that hands a file to its default program, which Mono cannot do here.</summary>
+    Private Shared Sub ClickToOpen(button As Button)
+        Try
+            button.PerformClick()
+        Catch ex As Win32Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next file, font or colour dialog as a user does: types each text into the
+    ''' dialog's box of that name (name, text pairs), then clicks the named button until it closes.
+    ''' </summary>
+    Private Shared Sub AnswerDialog(button As String, ParamArray boxTexts() As String)
+        Dim timer As New Timer With {.Interval = 100}
+        Dim form As Form = Nothing
+        AddHandler timer.Tick,
+            Sub()
+                If form Is Nothing Then form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance) IsNot Nothing)
+                If form Is Nothing Then Exit Sub
+                If Not form.Visible Then
+                    timer.Stop()
+                    Exit Sub
+                End If
+                Dim dialog = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
+                Dim part = Function(name As String)
+                               Dim t = dialog.GetType()
+                               While t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing
+                                   t = t.BaseType
+                               End While
+                               Return CType(t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Control)
+                           End Function
+                ' A file dialog is first taken to the file's folder: the one it starts in (Mono's
+                ' Desktop) may not exist here, and Open then refuses.
+                If TypeOf dialog Is FileDialog Then
+                    part(boxTexts(0)).Text = Path.GetDirectoryName(boxTexts(1))
+                    CType(part(button), Button).PerformClick()
+                End If
+                For i = 0 To boxTexts.Length - 1 Step 2
+                    Dim box = part(boxTexts(i))
+                    If TypeOf box Is ListBox Then
+                        CType(box, ListBox).SelectedItem = boxTexts(i + 1)
+                    Else
+                        If TypeOf box Is TextBox Then ProgramRun.Invoke(box, "OnKeyPress", New KeyPressEventArgs(boxTexts(i + 1).Last()))
+                        box.Text = boxTexts(i + 1)
+                    End If
+                Next
+                CType(part(button), Button).PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
+    <Fact>
+    Public Sub Button5ListsTheLibraryZToAThenAToZ()
+        Using run As New ProgramRun()
+            ProgramRun.WriteSong("Come Thou Fount", "1. Come")
+            File.WriteAllText(ProgramRun.Library & "A/notes.txt", "not a song")
+            Assert.Equal("Z-A", run.Home.Button5.Text)
+            run.Home.Button5.PerformClick()
+            Assert.Equal({"Zion Stands", "Holy Holy Holy", "Come Thou Fount", "Be Thou My Vision", "Amazing Grace"}, Titles(run))
+            Assert.Equal("A-Z", run.Home.Button5.Text)
+            run.Home.Button5.PerformClick()
+            Assert.Equal({"Amazing Grace", "Be Thou My Vision", "Come Thou Fount", "Holy Holy Holy", "Zion Stands"}, Titles(run))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SongIsFoundByItsNumberAndEnterMovesToTheNextSong()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            run.Home.txtNumber.Text = "3"
+            Assert.Equal("Holy Holy Holy", run.Home.ComboBox1.Text)
+            Assert.Equal("Holy Holy Holy", run.Home.ComboBox1.SelectedItem)
+            Press(run.Home.txtNumber, Keys.Enter)
+            Assert.Equal("Zion Stands", run.Home.ComboBox1.SelectedItem)
+            run.Home.txtNumber.Text = "77"
+            Assert.Equal("", run.Home.ComboBox1.Text)
+            run.Home.txtNumber.Text = "x"
+            Assert.Equal("", run.Home.ComboBox1.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub KeyBoxListsTheSongsInThatKeyAndKeyListsAllAgain()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12", "G")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3", "D")
+            ProgramRun.AddSongRow("Zion Stands", "40", "Gm")
+            run.Home.keyBox.SelectedItem = "G"
+            Assert.Equal({"Amazing Grace", "Zion Stands"}, Titles(run))
+            run.Home.keyBox.SelectedItem = "Key"
+            Assert.Equal(ProgramRun.Songs, Titles(run))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckedSaveNumberStoresTheTypedNumberToTheEarlierSong()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            run.Home.chkBoxNumber.Checked = True
+            run.Home.txtNumber.Text = "99"
+            Assert.Equal("Amazing Grace", run.Home.ComboBox1.SelectedItem)
+            run.Home.ComboBox1.SelectedItem = "Holy Holy Holy"
+            Assert.Equal("99", ProgramRun.Query("SELECT songNumber FROM songs WHERE songTitle = 'Amazing Grace'")(0)(0))
+            Assert.Equal("3", ProgramRun.Query("SELECT songNumber FROM songs WHERE songTitle = 'Holy Holy Holy'")(0)(0))
+            Assert.False(run.Home.chkBoxNumber.Checked)
+            Assert.Equal("3", run.Home.txtNumber.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CmdSelectedAndPreviewOpenThePptThenThePptxThenReportAMissingSong()
+        Using run As New ProgramRun()
+            run.Home.cmdSelected.PerformClick()
+            Assert.Equal("Please select a song.", run.Shown.Last())
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            ClickToOpen(run.Home.cmdSelected)
+            Assert.Equal("C:/tph_4x3/A/Amazing Grace.ppt", Module1._songToOpen)
+
+            ProgramRun.WriteSong("Be Thou My Vision", "1. Be Thou", ".pptx")
+            run.Home.ComboBox1.SelectedItem = "Be Thou My Vision"
+            ClickToOpen(run.Home.cmdPreview)
+            Assert.Equal("C:/tph_4x3/B/Be Thou My Vision.ppt", Module1._songToOpen)
+            File.Delete(ProgramRun.Library & "B/Be Thou My Vision.ppt")
+            ClickToOpen(run.Home.cmdSelected)
+            Assert.Equal("C:/tph_4x3/B/Be Thou My Vision.pptx", Module1._songToOpen)
+
+            File.Delete(ProgramRun.Library & "B/Be Thou My Vision.pptx")
+            run.Home.cmdPreview.PerformClick()
+            Assert.Equal({"Be Thou My Vision Not found in your song files.", "Be Thou My Vision not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive."}, run.Shown.Skip(run.Shown.Count - 2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FullSongAndBlankPresentationNeedASongAndReportAFailedOpen()
+        Using run As New ProgramRun()
+            run.Home.cmdFull.PerformClick()
+            Assert.Equal("Please select a song.", run.Shown.Last())
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            run.Home.cmdFull.PerformClick()
+            Assert.StartsWith("Full Song Not Found In This Collection - ", run.Shown.Last())
+            run.Home.cmdBlank.PerformClick()
+            Assert.StartsWith("Check your installation path.", run.Shown.Last())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SixteenByNineLibraryIsListedAndOpenedByItsSuffixedFiles()
+        Using run As New ProgramRun()
+            Directory.CreateDirectory("C:/tph_16x9/H")
+            File.WriteAllText("C:/tph_16x9/H/Holy Holy Holy_16x9.ppt", "1. Holy")
+            ProgramRun.Query("UPDATE userSettings SET userFormat = '16x9'")
+            run.Home.Button5.PerformClick()
+            Assert.Equal({"Holy Holy Holy"}, Titles(run))
+            run.Home.ComboBox1.SelectedItem = "Holy Holy Holy"
+            ClickToOpen(run.Home.cmdSelected)
+            Assert.Equal("C:/tph_16x9/H/Holy Holy Holy_16x9.ppt", Module1._songToOpen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FileOpenReadsATextFileIntoThePlan()
+        Using run As New ProgramRun()
+            Dim planFile = Path.Combine(run.Folder, "plan.txt")
+            File.WriteAllText(planFile, "12 - Amazing Grace" & vbLf & "3 - Holy Holy Holy")
+            AnswerDialog("openSaveButton", "fileNameComboBox", planFile)
+            run.Home.OpenToolStripMenuItem.PerformClick()
+            Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy"}, Lines(run.Home.RTB1.Text))
+
+            AnswerDialog("openSaveButton", "fileNameComboBox", Path.Combine(run.Folder, ProgramRun.Library & "A/Amazing Grace.ppt"))
+            run.Home.OpenOldPresentationToolStripMenuItem.PerformClick()
+            Assert.Empty(run.Shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PlanIsBuiltWithTheButtonsAndTheKeysAndSongsWithoutANumberShow000()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "0")
+            run.AddToPlan("Amazing Grace")
+            run.Home.ComboBox1.SelectedItem = "Be Thou My Vision"
+            Press(run.Home.ComboBox1, Keys.Enter)
+            run.Home.ComboBox1.SelectedItem = "Holy Holy Holy"
+            Press(run.Home.ComboBox1, Keys.Right)
+            run.Home.ComboBox1.SelectedItem = "Zion Stands"
+            Press(run.Home.ComboBox1, Keys.Enter)
+            Assert.Equal({"12 - Amazing Grace", "000 - Be Thou My Vision", "000 - Holy Holy Holy", "000 - Zion Stands"}, Lines(run.Home.RTB1.Text))
+            Assert.Equal({"Amazing Grace", "Be Thou My Vision", "Holy Holy Holy", "Zion Stands"}, run.Home.selectedSongs.Items.Cast(Of String)())
+
+            run.Home.Button9.PerformClick()
+            Assert.Equal({"12 - Amazing Grace", "000 - Be Thou My Vision", "000 - Holy Holy Holy"}, Lines(run.Home.RTB1.Text))
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            Press(run.Home.ComboBox1, Keys.Left)
+            Assert.Equal({"000 - Be Thou My Vision", "000 - Holy Holy Holy"}, Lines(run.Home.RTB1.Text))
+            run.Home.ComboBox1.SelectedItem = "Be Thou My Vision"
+            Press(run.Home.ComboBox1, Keys.Control Or Keys.Z)
+            Assert.Equal({"000 - Holy Holy Holy"}, Lines(run.Home.RTB1.Text))
+            Assert.Equal({"Holy Holy Holy"}, run.Home.selectedSongs.Items.Cast(Of String)())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CmdUpMovesTheSongUpAndCopyAndClearTakeTheWholePlan()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            run.AddToPlan("Amazing Grace", "Be Thou My Vision", "Holy Holy Holy")
+            run.Home.selectedSongs.SelectedIndex = 2
+            run.Home.cmdUp.PerformClick()
+            Assert.Equal({"Amazing Grace", "Holy Holy Holy", "Be Thou My Vision"}, run.Home.selectedSongs.Items.Cast(Of String)())
+            Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy", "000 - Be Thou My Vision"}, Lines(run.Home.RTB1.Text))
+            Assert.Equal("Holy Holy Holy", run.Home.selectedSongs.SelectedItem)
+
+            run.Home.cmdCopy.PerformClick()
+            Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy", "000 - Be Thou My Vision"}, Lines(Clipboard.GetText()))
+
+            run.Home.DTP1.Value = ProgramRun.Sunday.AddDays(-7)
+            run.Home.cmdClear.PerformClick()
+            Assert.Equal("", run.Home.RTB1.Text)
+            Assert.Empty(run.Home.selectedSongs.Items)
+            Assert.Equal(ProgramRun.Sunday.AddDays(-7), Module1._workingDate)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PlanFontsAreChosenSavedAndReset()
+        Using run As New ProgramRun()
+            Dim settings = Global.ZenleLia.My.MySettings.Default
+            AnswerDialog("okButton", "fontsizeListBox", "16")
+            run.Home.MyChoiceToolStripMenuItem.PerformClick()
+            Assert.Equal(16.0F, settings.rtbFont.Size)
+            Assert.Equal(16.0F, run.Home.RTB1.Font.Size)
+            Assert.Equal(16.0F, run.Home.selectedSongs.Font.Size)
+            Assert.Equal(166, run.Home.songUse.ColumnWidth)
+            run.Home.Close()
+            run.Open()
+            Assert.Equal(16.0F, run.Home.RTB1.Font.Size)
+
+            run.Home.DefaultToolStripMenuItem3.PerformClick()
+            Assert.Equal(settings.rtbDefault, settings.rtbFont)
+            Assert.Equal(12.0F, run.Home.ComboBox1.Font.Size)
+            Assert.Equal(150, run.Home.songUse.ColumnWidth)
+
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            run.Home.RTB1.Select(0, 5)
+            AnswerDialog("okButton", "fontsizeListBox", "20")
+            run.Home.SelectedTextToolStripMenuItem.PerformClick()
+            Assert.Equal(20.0F, run.Home.RTB1.SelectionFont.Size)
+            AnswerDialog("okButton", "redTextBox", "255", "greenTextBox", "0", "blueTextBox", "0")
+            run.Home.ColorToolStripMenuItem.PerformClick()
+            Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb, run.Home.RTB1.SelectionColor.ToArgb)
+            run.Home.RTB1.Select(8, 3)
+            Assert.Equal(12.0F, run.Home.RTB1.SelectionFont.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WindowSizePrintingAndKeyPreviewPreferencesAreStored()
+        Using run As New ProgramRun()
+            Dim settings = Global.ZenleLia.My.MySettings.Default
+            run.Home.FullScreenToolStripMenuItem1.PerformClick()
+            Assert.Equal(2, settings.userScreen)
+            run.Home.Close()
+            run.Open()
+            ProgramRun.Invoke(run.Home, "OnActivated", EventArgs.Empty)
+            Assert.True(run.Home.FullScreenToolStripMenuItem1.Checked)
+            run.Home.NormalToolStripMenuItem1.PerformClick()
+            Assert.Equal(0, settings.userScreen)
+            Assert.False(run.Home.FullScreenToolStripMenuItem1.Checked)
+
+            run.AddToPlan("Amazing Grace")
+            run.Home.ReportToolStripMenuItem1.PerformClick()
+            Assert.False(settings.useWord)
+            run.Home.SongLeaderListToolStripMenuItem.PerformClick()
+            Assert.Single(Application.OpenForms.OfType(Of frmReport)())
+            run.Home.WordToolStripMenuItem.PerformClick()
+            Assert.True(settings.useWord)
+            run.Home.SongLeaderListToolStripMenuItem.PerformClick()
+            Assert.Single(Application.OpenForms.OfType(Of frmReport)())
+
+            run.Home.MultipleToolStripMenuItem.PerformClick()
+            Assert.True(settings.multiSlidePreview)
+            run.Home.SingleToolStripMenuItem.PerformClick()
+            Assert.False(settings.multiSlidePreview)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BuildFileStructureMakesTheNestedFoldersOnlyWhenTheLibraryIsMissing()
+        Using run As New ProgramRun()
+            run.Home.BuildFileStructureToolStripMenuItem.PerformClick()
+            Assert.Empty(run.Shown)
+            Directory.Delete("C:/tph_4x3", True)
+            run.Answer("No")
+            run.Home.BuildFileStructureToolStripMenuItem.PerformClick()
+            Assert.Equal("Action Cancelled", run.Shown.Last())
+            Assert.False(Directory.Exists("C:/tph_4x3"))
+
+            run.Answer("Yes")
+            run.Home.BuildFileStructureToolStripMenuItem.PerformClick()
+            For Each folder In {"tph_4x3", "tph_16x9"}
+                For Each letter In {"A", "Z", "Amen", "FullSong/A", "FullSong/Z"}
+                    Assert.True(Directory.Exists(Path.Combine(run.Folder, "C:", folder, letter)), folder & "/" & letter)
+                Next
+            Next
+            Assert.False(Directory.Exists("C:/tph_4x3/Q"))
+            Assert.StartsWith("Folders are available", run.Shown.Last())
+        End Using
+    End Sub
+
+End Class
