@@ -26,21 +26,10 @@ Public Class BrowseTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Answers the next file, font or colour dialog as a user does: types each text into the
-    ''' dialog's box of that name (name, text pairs), then clicks the named button until it closes.
-    ''' </summary>
+    ''' <summary>Fills the named boxes of the next font or colour dialog, then clicks its named button.</summary>
     Private Shared Sub AnswerDialog(button As String, ParamArray boxTexts() As String)
-        Dim timer As New Timer With {.Interval = 100}
-        Dim form As Form = Nothing
-        AddHandler timer.Tick,
-            Sub()
-                If form Is Nothing Then form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance) IsNot Nothing)
-                If form Is Nothing Then Exit Sub
-                If Not form.Visible Then
-                    timer.Stop()
-                    Exit Sub
-                End If
+        ProgramRun.OnDialog(
+            Sub(form)
                 Dim dialog = form.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)
                 Dim part = Function(name As String)
                                Dim t = dialog.GetType()
@@ -49,12 +38,6 @@ Public Class BrowseTests
                                End While
                                Return CType(t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), Control)
                            End Function
-                ' A file dialog is first taken to the file's folder: the one it starts in (Mono's
-                ' Desktop) may not exist here, and Open then refuses.
-                If TypeOf dialog Is FileDialog Then
-                    part(boxTexts(0)).Text = Path.GetDirectoryName(boxTexts(1))
-                    CType(part(button), Button).PerformClick()
-                End If
                 For i = 0 To boxTexts.Length - 1 Step 2
                     Dim box = part(boxTexts(i))
                     If TypeOf box Is ListBox Then
@@ -65,8 +48,7 @@ Public Class BrowseTests
                     End If
                 Next
                 CType(part(button), Button).PerformClick()
-            End Sub
-        timer.Start()
+            End Sub)
     End Sub
 
     <Fact>
@@ -185,11 +167,11 @@ Public Class BrowseTests
         Using run As New ProgramRun()
             Dim planFile = Path.Combine(run.Folder, "plan.txt")
             File.WriteAllText(planFile, "12 - Amazing Grace" & vbLf & "3 - Holy Holy Holy")
-            AnswerDialog("openSaveButton", "fileNameComboBox", planFile)
+            ProgramRun.ChooseFile(planFile)
             run.Home.OpenToolStripMenuItem.PerformClick()
             Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy"}, Lines(run.Home.RTB1.Text))
 
-            AnswerDialog("openSaveButton", "fileNameComboBox", Path.Combine(run.Folder, ProgramRun.Library & "A/Amazing Grace.ppt"))
+            ProgramRun.ChooseFile(Path.Combine(run.Folder, ProgramRun.Library & "A/Amazing Grace.ppt"))
             run.Home.OpenOldPresentationToolStripMenuItem.PerformClick()
             Assert.Empty(run.Shown)
         End Using

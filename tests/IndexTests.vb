@@ -30,26 +30,6 @@ Public Class IndexTests
         Return box.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray()
     End Function
 
-    ''' <summary>Fills the next file or folder dialog once it shows.</summary>
-    Private Shared Sub OnDialog(fill As Action(Of Form))
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm")
-                               If f Is Nothing Then Return
-                               t.Stop()
-                               Try
-                                   fill(f)
-                               Finally
-                                   ' A dialog left unanswered is cancelled, so the test fails instead of waiting.
-                                   If f.DialogResult = DialogResult.None Then Click(f, "Cancel")
-                               End Try
-                           End Sub
-        t.Start()
-    End Sub
-
-    Private Shared Sub Click(dialog As Form, button As String)
-        dialog.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
-    End Sub
 
     ' ---- Job 1: start ----
 
@@ -265,16 +245,16 @@ Public Class IndexTests
         Using run As New ProgramRun()
             Directory.CreateDirectory("D:/tph_4x3/O")
             File.WriteAllText("D:/tph_4x3/O/O Worship The King.ppt", "O worship the King")
-            OnDialog(Sub(f) Click(f, "Cancel"))
+            ProgramRun.OnDialog(Sub(f) ProgramRun.Click(f, "Cancel"))
             run.Home.InstallFolderToolStripMenuItem.PerformClick()
             Assert.Equal("Path not changed due to Cancellation.", run.Shown.Last())
             Assert.Equal("C:", Module1._installedDrive)
 
             ' A Windows user's choice of the song folder D:\tph_4x3.
-            OnDialog(Sub(f)
+            ProgramRun.OnDialog(Sub(f)
                          Dim dialog = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
                          dialog.GetType().GetField("selectedPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(dialog, "D:\tph_4x3")
-                         Click(f, "OK")
+                         ProgramRun.Click(f, "OK")
                      End Sub)
             run.Home.InstallFolderToolStripMenuItem.PerformClick()
             Assert.StartsWith("Your Installation Drive is now set to D:.", run.Shown.Last())
@@ -297,19 +277,12 @@ Public Class IndexTests
             Directory.CreateDirectory(Path.GetDirectoryName(networkFile))
             File.Copy(ProgramRun.Database, networkFile)
             run.Answer("Yes")
-            OnDialog(Sub(f) Click(f, "Cancel"))
+            ProgramRun.OnDialog(Sub(f) ProgramRun.Click(f, "Cancel"))
             run.Home.UseNetworkDatabaseToolStripMenuItem.PerformClick()
             Assert.False(settings.networkDB)
 
             run.Answer("Yes")
-            OnDialog(Sub(f)
-                         ' Typed into the file name box: first the folder, which the dialog opens, then the file.
-                         Dim fileName = f.Controls.OfType(Of ComboBox).First(Function(b) b.GetType() Is GetType(ComboBox) AndAlso b.DropDownStyle = ComboBoxStyle.DropDown)
-                         fileName.Text = Path.GetDirectoryName(networkFile)
-                         Click(f, "Open")
-                         fileName.Text = Path.GetFileName(networkFile)
-                         Click(f, "Open")
-                     End Sub)
+            ProgramRun.ChooseFile(networkFile)
             run.Home.UseNetworkDatabaseToolStripMenuItem.PerformClick()
             Assert.True(settings.networkDB)
             Assert.Equal(networkFile, settings.dataBase)

@@ -19,18 +19,6 @@ Public Class PlanTests
         Return ProgramRun.Query(sql, values).Select(Function(r) r(0).ToString).ToArray()
     End Function
 
-    ''' <summary>Clicks button on the next dialog titled title (PrintDialog, SaveFileDialog), after fill.</summary>
-    Private Shared Sub AnswerDialog(title As String, button As String, Optional fill As Action(Of Form) = Nothing)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Text = title)
-                                   If dialog Is Nothing Then Return
-                                   timer.Stop()
-                                   If fill IsNot Nothing Then fill(dialog)
-                                   dialog.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
-                               End Sub
-        timer.Start()
-    End Sub
 
     ''' <summary>The jobs the PDF printer has had.</summary>
     Private Shared Function PdfJobs() As Integer
@@ -181,7 +169,7 @@ Public Class PlanTests
             Assert.Equal(0.81, report.PrintPreviewControl1.Zoom, 3)
 
             Dim jobs = PdfJobs()
-            AnswerDialog("Print", "OK")
+            ProgramRun.OnDialog(Sub(f) ProgramRun.Click(f, "OK"))
             report.ToolStripButton2.PerformClick()
             Assert.Equal(jobs + 1, PdfJobs())
             report.ToolStripButton5.PerformClick()
@@ -208,7 +196,7 @@ Public Class PlanTests
             Assert.StartsWith("2 Songs Used By Ann", report.RTB1.Text)
 
             Dim saved = Path.Combine(run.Folder, "report.doc")
-            AnswerDialog("Save As", "Save", Sub(d) d.Controls.OfType(Of ComboBox).Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = saved)
+            ProgramRun.ChooseFile(saved)
             report.ToolStripButton1.PerformClick()
             Assert.Equal(report.RTB1.Text, File.ReadAllText(saved))
             Assert.Contains("Holy Holy Holy - 1", File.ReadAllText(saved))

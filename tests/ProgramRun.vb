@@ -113,6 +113,46 @@ Public Class ProgramRun
         Next
     End Sub
 
+    ''' <summary>
+    ''' Runs fill on the next common dialog (file, folder, font, colour, print) once it shows. One
+    ''' that fill leaves open is cancelled, so a test fails rather than waits.
+    ''' </summary>
+    Public Shared Sub OnDialog(fill As Action(Of Form))
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm")
+                               If f Is Nothing Then Return
+                               t.Stop()
+                               Try
+                                   fill(f)
+                               Finally
+                                   If f.Visible AndAlso f.DialogResult = DialogResult.None Then Click(f, "Cancel")
+                               End Try
+                           End Sub
+        t.Start()
+    End Sub
+
+    Public Shared Sub Click(dialog As Form, button As String)
+        dialog.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next open or save dialog with fileName, as a user does: the dialog goes to its
+    ''' folder first, since Mono's dialog may start in a folder that does not exist, then the file.
+    ''' </summary>
+    Public Shared Sub ChooseFile(fileName As String)
+        OnDialog(Sub(f)
+                     Dim dialog = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                     Dim part = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+                     Dim nameBox As ComboBox = part("fileNameComboBox")
+                     Dim accept As Button = part("openSaveButton")
+                     Dim fileView = part("mwfFileView")
+                     fileView.GetType().GetMethod("ChangeDirectory", {GetType(Object), GetType(String)}).Invoke(fileView, {Nothing, Path.GetDirectoryName(fileName)})
+                     nameBox.Text = Path.GetFileName(fileName)
+                     accept.PerformClick()
+                 End Sub)
+    End Sub
+
     ''' <summary>Runs SQL on the program's database file, outside the program.</summary>
     Public Shared Function Query(sql As String, ParamArray values() As Object) As List(Of Object())
         Return QueryFile(Database, sql, values)

@@ -32,22 +32,6 @@ Public Class ShowTests
         Raise(box.TextBox, "OnLostFocus", EventArgs.Empty)
     End Sub
 
-    ''' <summary>Picks a file in the next open-file dialog.</summary>
-    Private Shared Sub ChooseFile(fileName As String)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick,
-            Sub()
-                Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm")
-                If dialog Is Nothing OrElse Not dialog.Visible Then Return
-                t.Stop()
-                ' As a user does: go to the file's folder first, then name the file.
-                For Each typed In {Path.GetDirectoryName(fileName), fileName}
-                    dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = typed
-                    dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
-                Next
-            End Sub
-        t.Start()
-    End Sub
 
     Private Shared Sub PlanOfTwo(run As ProgramRun)
         ProgramRun.AddSongRow("Amazing Grace", "12", useCCLI:=True)
@@ -188,7 +172,7 @@ Public Class ShowTests
             Dim saved As String = Path.Combine(run.Folder, "Easter.ppt")
             File.WriteAllText(saved, "Easter one" & vbLf & "---" & vbLf & "Easter two" & vbLf & "---" & vbLf & "Easter three")
             run.Home.cmdProjector.PerformClick()
-            ChooseFile(saved)
+            ProgramRun.ChooseFile(saved)
             run.Home.cmdSaved.PerformClick()
             Assert.Equal(3, Module1._totalSlides)
             Assert.True(File.Exists(Picture(3)))
