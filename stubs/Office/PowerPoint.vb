@@ -147,6 +147,7 @@ Namespace Microsoft.Office.Interop.PowerPoint
 
         ' Draws the slide on a white picture of ScaleWidth x ScaleHeight pixels (960 x 720 when
         ' not given): text in black at its place and size, autoshapes as boxes in their colours.
+        ' The file keeps the name the program gives it (Key1.jpg).
         Public Sub Export(FileName As String, FilterName As String, Optional ScaleWidth As Integer = 0,
                           Optional ScaleHeight As Integer = 0)
             If Not String.Equals(FilterName, "jpg", StringComparison.OrdinalIgnoreCase) Then Throw New NotSupportedException("Only jpg pictures are made here.")
@@ -157,9 +158,11 @@ Namespace Microsoft.Office.Interop.PowerPoint
                 For Each shape As Shape In Shapes.Items
                     shape.Draw(canvas, width / 720.0F, height / 540.0F)
                 Next
-                ' A FileStream takes the name as it is, so a name holding "\" is one file here.
+                ' A FileStream takes the name as it is, so a name holding "\" is one file here. The
+                ' picture is written as PNG data: the program reads it back by its content, and Mono's
+                ' picture boxes draw no picture decoded from JPEG on the screen.
                 Using stream As New FileStream(FileName, FileMode.Create)
-                    picture.Save(stream, ImageFormat.Jpeg)
+                    picture.Save(stream, ImageFormat.Png)
                 End Using
             End Using
         End Sub
