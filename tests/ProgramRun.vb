@@ -29,15 +29,17 @@ Public Class ProgramRun
     Private Shared ReadOnly moduleFields As FieldInfo() = GetType(myHome).Assembly.GetType("ZenleLia.Module1").GetFields(BindingFlags.Public Or BindingFlags.Static)
     Private Shared ReadOnly startValues As Object() = moduleFields.Select(Function(f) copyOf(f.GetValue(Nothing))).ToArray()
 
-    ''' <summary>Every user setting back to its default (Mono's Reset keeps the saved ones).</summary>
+    ''' <summary>
+    ''' Each run starts as a first start does, with no saved settings: Mono's settings file, in
+    ''' the folder that its settings provider names at the first read, is deleted and the
+    ''' settings are read again.
+    ''' </summary>
     Private Shared Function resetSettings() As Boolean
         Dim settings = Global.ZenleLia.My.MySettings.Default
-        For Each p As Configuration.SettingsProperty In settings.Properties
-            If p.Attributes.Contains(GetType(Configuration.UserScopedSettingAttribute)) Then
-                settings(p.Name) = ComponentModel.TypeDescriptor.GetConverter(p.PropertyType).ConvertFromInvariantString(CStr(p.DefaultValue))
-            End If
-        Next
-        settings.Save()
+        Dim firstRead = settings("ccli")
+        Dim folder = GetType(Configuration.SettingsBase).Assembly.GetType("System.Configuration.CustomizableFileSettingsProvider").GetField("userLocalPath", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        File.Delete(Path.Combine(folder, "user.config"))
+        settings.Reload()
         Return True
     End Function
 

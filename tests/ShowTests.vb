@@ -68,6 +68,7 @@ Public Class ShowTests
 
     <Fact>
     Public Sub MarkedShowHoldsTheChosenVersesTheLabelsAndTheMarkers()
+        ' A first start, with no saved settings: the defaults reach the show (shape 103, "ccli").
         Using run As New ProgramRun()
             PlanOfTwo(run)
             run.Home.selectedSongs.SelectedIndex = 0
