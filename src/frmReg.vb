@@ -40,7 +40,7 @@ Public Class frmReg
             txtKey.Text = "Free Trial Ended"
         End If
 
-        If _oldLicense = verify.Document.Title Then
+        If verify.Document IsNot Nothing AndAlso _oldLicense = verify.Document.Title Then
             MsgBox("You license appears to be current.  Please contact sales@licensecheck.example if you have a problem.", MsgBoxStyle.OkOnly, "Song Solution License Current")
 
         End If

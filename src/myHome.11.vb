@@ -81,13 +81,14 @@ Partial Public Class myHome
         targetS = targetS & ".ppt"
 
 
-        ' The .ppt file wins when both extensions exist. When neither exists, _songToOpen keeps
-        ' whatever value it had before.
+        ' The .ppt file wins when both extensions exist. When neither exists, _songToOpen is
+        ' emptied, so no song is handed over.
         If System.IO.File.Exists(targetS) = True Then
             _songToOpen = targetS
         ElseIf System.IO.File.Exists(targetX) = True Then
             _songToOpen = targetX
         Else
+            _songToOpen = ""
             MsgBox(ComboBox1.SelectedItem.ToString & " Not found in your song files.", MsgBoxStyle.OkOnly, "Song Not Found")
         End If
     End Sub

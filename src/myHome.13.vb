@@ -18,7 +18,11 @@ Partial Public Class myHome
         If q = MsgBoxResult.Yes Then
             enterLicense()
         Else
-            System.Diagnostics.Process.Start("https:\\www.songstore.example\ss_purchase.html")
+            Try
+                System.Diagnostics.Process.Start("https:\\www.songstore.example\ss_purchase.html")
+            Catch ex As Exception
+                MsgBox("Cannot open the purchase page - " & ex.Message, , "Song Solution")
+            End Try
         End If
 
     End Sub

@@ -216,7 +216,11 @@ Partial Public Class myHome
             ' If the resolved file does not exist, nothing happens.
             If File.Exists(_songToOpen) Then
 
-                Process.Start(_songToOpen)
+                Try
+                    Process.Start(_songToOpen)
+                Catch ex As Exception
+                    MsgBox("Cannot open " & _songToOpen & " - " & ex.Message, , "Song Solution")
+                End Try
 
             End If
         End If
@@ -237,7 +241,11 @@ Partial Public Class myHome
 
                 ' The file is opened in its default program and then also loaded through
                 ' PowerPoint automation to run the show.
-                Process.Start(_songToOpen)
+                Try
+                    Process.Start(_songToOpen)
+                Catch ex As Exception
+                    MsgBox("Cannot open " & _songToOpen & " - " & ex.Message, , "Song Solution")
+                End Try
 
 
                 Try

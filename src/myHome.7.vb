@@ -452,7 +452,11 @@ Partial Public Class myHome
             End If
 
             If File.Exists(pptloc) = True Then
-                Process.Start(pptloc)
+                Try
+                    Process.Start(pptloc)
+                Catch ex As Exception
+                    MsgBox("Cannot open " & pptloc & " - " & ex.Message, , "Song Solution")
+                End Try
                 Try
                     Dim SongSolution As PowerPoint.Application = New PowerPoint.Application
                     SongSolution.Visible = Core.MsoTriState.msoTrue

@@ -19,13 +19,6 @@ Public Class BrowseTests
     End Sub
 
     ''' <summary>Clicks a button that hands a file to its default program, which Mono cannot do here.</summary>
-    Private Shared Sub ClickToOpen(button As Button)
-        Try
-            button.PerformClick()
-        Catch ex As Win32Exception
-        End Try
-    End Sub
-
     ''' <summary>Fills the named boxes of the next font or colour dialog, then clicks its named button.</summary>
     Private Shared Sub AnswerDialog(button As String, ParamArray boxTexts() As String)
         ProgramRun.OnDialog(
@@ -118,18 +111,25 @@ Public Class BrowseTests
             run.Home.cmdSelected.PerformClick()
             Assert.Equal("Please select a song.", run.Shown.Last())
             run.Home.ComboBox1.SelectedItem = "Amazing Grace"
-            ClickToOpen(run.Home.cmdSelected)
-            Assert.Equal("C:/tph_4x3/A/Amazing Grace.ppt", Module1._songToOpen)
+            ' The desktop here opens no document: the program names the file and goes on.
+            run.Home.cmdSelected.PerformClick()
+            Assert.StartsWith("Cannot open C:/tph_4x3/A/Amazing Grace.ppt - ", run.Shown.Last())
 
             ProgramRun.WriteSong("Be Thou My Vision", "1. Be Thou", ".pptx")
             run.Home.ComboBox1.SelectedItem = "Be Thou My Vision"
-            ClickToOpen(run.Home.cmdPreview)
-            Assert.Equal("C:/tph_4x3/B/Be Thou My Vision.ppt", Module1._songToOpen)
+            run.Home.cmdPreview.PerformClick()
+            Assert.StartsWith("Cannot open C:/tph_4x3/B/Be Thou My Vision.ppt - ", run.Shown.Last())
             File.Delete(ProgramRun.Library & "B/Be Thou My Vision.ppt")
-            ClickToOpen(run.Home.cmdSelected)
-            Assert.Equal("C:/tph_4x3/B/Be Thou My Vision.pptx", Module1._songToOpen)
+            run.Home.cmdSelected.PerformClick()
+            Assert.StartsWith("Cannot open C:/tph_4x3/B/Be Thou My Vision.pptx - ", run.Shown.Last())
 
+            ' A song with no file hands over nothing, not the song opened before it.
             File.Delete(ProgramRun.Library & "B/Be Thou My Vision.pptx")
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            run.Home.cmdSelected.PerformClick()
+            run.Home.ComboBox1.SelectedItem = "Be Thou My Vision"
+            run.Home.cmdSelected.PerformClick()
+            Assert.Equal("Be Thou My Vision Not found in your song files.", run.Shown.Last())
             run.Home.cmdPreview.PerformClick()
             Assert.Equal({"Be Thou My Vision Not found in your song files.", "Be Thou My Vision not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive."}, run.Shown.Skip(run.Shown.Count - 2))
         End Using
@@ -157,8 +157,8 @@ Public Class BrowseTests
             run.Home.Button5.PerformClick()
             Assert.Equal({"Holy Holy Holy"}, Titles(run))
             run.Home.ComboBox1.SelectedItem = "Holy Holy Holy"
-            ClickToOpen(run.Home.cmdSelected)
-            Assert.Equal("C:/tph_16x9/H/Holy Holy Holy_16x9.ppt", Module1._songToOpen)
+            run.Home.cmdSelected.PerformClick()
+            Assert.StartsWith("Cannot open C:/tph_16x9/H/Holy Holy Holy_16x9.ppt - ", run.Shown.Last())
         End Using
     End Sub
 

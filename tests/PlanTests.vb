@@ -224,12 +224,17 @@ Public Class PlanTests
 
     <Fact>
     Public Sub SubscribeOpensTheLicenseFormWhichRefusesTheKeyAndFreeModeStays()
+        ' An error that leaves frmReg's Load would end the program; Mono raises it here.
+        Dim errors As New List(Of Exception)
+        Dim record As Threading.ThreadExceptionEventHandler = Sub(sender, e) errors.Add(e.Exception)
+        AddHandler Application.ThreadException, record
         Using run As New ProgramRun()
             run.Home.Close()
             ProgramRun.Query("UPDATE userSettings SET instDate = ? WHERE ID = 1", Day(Today.AddMonths(-7)))
             run.Open()
             run.Answer("No")
-            Assert.Throws(Of Win32Exception)(Sub() run.Home.btnSubscribe.PerformClick())
+            run.Home.btnSubscribe.PerformClick()
+            Assert.StartsWith("Cannot open the purchase page - ", run.Shown.Last())
             run.Answer("Yes")
             run.Home.btnSubscribe.PerformClick()
             Dim reg = Application.OpenForms.OfType(Of frmReg)().Single()
@@ -254,6 +259,8 @@ Public Class PlanTests
             run.Home.AddLicenseCodeToolStripMenuItem.PerformClick()
             Assert.Single(Application.OpenForms.OfType(Of frmReg)())
         End Using
+        RemoveHandler Application.ThreadException, record
+        Assert.Empty(errors)
     End Sub
 
     <Fact>
