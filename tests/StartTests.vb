@@ -14,4 +14,42 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AnErrorLeavingAClickShowsTheErrorDialogWhereContinueGoesOnAndQuitEnds()
+        Using run As New ProgramRun(start:=False)
+            ' Real mouse clicks, which the program's message loop takes as a user's.
+            Dim clickOn = Sub(target As Control)
+                              Dim spot = target.PointToScreen(New Drawing.Point(5, 5))
+                              Process.Start("xdotool", "mousemove " & spot.X & " " & spot.Y & " click 1")
+                          End Sub
+            Dim dialogs As New List(Of String)
+            Dim clicks As Integer = 0
+            Dim clock As New Timer With {.Interval = 200}
+            AddHandler clock.Tick,
+                Sub()
+                    Dim home = Application.OpenForms.OfType(Of myHome)().FirstOrDefault()
+                    Dim dialog = Application.OpenForms.OfType(Of ThreadExceptionDialog)().FirstOrDefault()
+                    If dialog IsNot Nothing AndAlso dialog.Visible AndAlso dialogs.Count < clicks Then
+                        dialogs.Add(String.Join(" ", dialog.Controls.OfType(Of Label)().Select(Function(l) l.Text)))
+                        ' Mono names Continue and Quit Ignore and Abort.
+                        Dim answer = If(dialogs.Count = 1, DialogResult.Ignore, DialogResult.Abort)
+                        clickOn(dialog.Controls.OfType(Of Button)().First(Function(b) b.DialogResult = answer))
+                    ElseIf home IsNot Nothing AndAlso home.Visible AndAlso dialog Is Nothing AndAlso dialogs.Count = clicks Then
+                        ' After Continue the main window still answers.
+                        If clicks = 1 Then home.cmdSelected.PerformClick()
+                        ' The song box clicked before a song is chosen.
+                        clicks += 1
+                        clickOn(home.ComboBox1)
+                    End If
+                End Sub
+            clock.Start()
+            Call New Global.ZenleLia.My.MyApplication().Run({})
+            clock.Stop()
+            Assert.Equal(2, dialogs.Count)
+            Assert.Contains("Object reference not set", dialogs(0))
+            Assert.Equal("Please select a song.", run.Shown.Single())
+            Assert.Empty(Application.OpenForms.OfType(Of myHome)())
+        End Using
+    End Sub
+
 End Class
