@@ -51,8 +51,8 @@ Public Class ShowTests
             run.Shown.Clear()
             run.Answer("45")
             run.Home.cmdGenerate.PerformClick()
-            ' The stand-in keeps the built show open in no window, so what shows is the walk
-            ' through the songs: the number asked for and stored, and the last song taken up.
+            ' Besides the built show's window, what shows is the walk through the songs: the
+            ' number asked for and stored, and the last song taken up.
             Assert.StartsWith("Would you like to enter a number for this song: Amazing Grace?", run.Shown.Last())
             Assert.Equal("45", ProgramRun.Query("SELECT songNumber FROM songs WHERE songTitle = 'Amazing Grace'")(0)(0))
             Assert.Equal("Holy Holy Holy", run.Home.selectedSongs.SelectedItem)
@@ -63,6 +63,26 @@ Public Class ShowTests
             File.Delete(ProgramRun.Library & "Blank_Presentation.ppt")
             run.Home.cmdGenerate.PerformClick()
             Assert.Equal("Please open PowerPoint and save a file called Blank_Presentation.ppt in your C:\tph_4x3folder.", run.Shown.Last())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CreateShowLeavesTheShowOpenInTheStandInsWindow()
+        Using run As New ProgramRun()
+            PlanOfTwo(run)
+            run.Home.cmdGenerate.PerformClick()
+            ' For a user the message loop goes idle once the click is handled, and the window catches up.
+            Application.RaiseIdle(EventArgs.Empty)
+            Dim window = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = "Blank_Presentation.ppt")
+            Assert.Equal(String.Join(vbCrLf, {
+                "1. Amazing Grace first line", "12", "ccli", " ",
+                "---", "Amazing Grace verse one end", "Copyright Public Domain",
+                "---", "2. Amazing Grace second verse",
+                "---", "Amazing Grace verse two end", "Next Song: 3", "[shape 103]",
+                "---", "1. Holy Holy Holy first line", "3", " ",
+                "---", "Holy Holy Holy verse one end", "Copyright Public Domain",
+                "---", "2. Holy Holy Holy second verse",
+                "---", "Holy Holy Holy verse two end", "[shape 103]"}), window.Controls(0).Text)
         End Using
     End Sub
 

@@ -1,5 +1,7 @@
 ' Stand-in for PowerPoint's object model (Microsoft.Office.Interop.PowerPoint): it opens and saves
-' presentations in a plain text format and draws slide pictures itself. No window is shown.
+' presentations in a plain text format and draws slide pictures itself. While Visible, an
+' Application shows a plain window of its own with the open presentations as read-only text in
+' that format; it runs no slide show.
 '
 ' A presentation file (.ppt or .pptx) is UTF-8 text. Slides are separated by a line holding only
 ' "---". Every other non-empty line is one shape on that slide: "[shape N]" is an autoshape of
@@ -16,6 +18,7 @@ Imports System.Drawing.Imaging
 Imports System.IO
 Imports System.Text
 Imports System.Text.RegularExpressions
+Imports System.Windows.Forms
 Imports Microsoft.Office.Core
 
 Namespace Microsoft.Office.Interop.PowerPoint
@@ -31,9 +34,11 @@ Namespace Microsoft.Office.Interop.PowerPoint
     End Enum
 
     Public Class Application
-        Public Property Visible As MsoTriState = MsoTriState.msoFalse
-        Public Property WindowState As PpWindowState = PpWindowState.ppWindowNormal
-        Public ReadOnly Property Presentations As New Presentations()
+        Private _visible As MsoTriState = MsoTriState.msoFalse
+        Private _windowState As PpWindowState = PpWindowState.ppWindowNormal
+        Private _window As Form
+
+        Public ReadOnly Property Presentations As New Presentations(Me)
         Public ReadOnly Property SlideShowWindows As New SlideShowWindows()
 
         ' The presentation opened last of those still open.
@@ -44,13 +49,75 @@ Namespace Microsoft.Office.Interop.PowerPoint
             End Get
         End Property
 
+        Public Property Visible As MsoTriState
+            Get
+                Return _visible
+            End Get
+            Set(value As MsoTriState)
+                _visible = value
+                UpdateWindow()
+            End Set
+        End Property
+
+        Public Property WindowState As PpWindowState
+            Get
+                Return _windowState
+            End Get
+            Set(value As PpWindowState)
+                _windowState = value
+                UpdateWindow()
+            End Set
+        End Property
+
         Public Sub Quit()
             Presentations.Items.Clear()
+            UpdateWindow()
+        End Sub
+
+        ' The window is open while Visible and a presentation is open, and is closed otherwise. It
+        ' is brought up to date now and whenever the program is idle, after the program's changes.
+        Friend Sub UpdateWindow()
+            If _visible = MsoTriState.msoFalse OrElse Presentations.Items.Count = 0 Then
+                If _window IsNot Nothing Then _window.Close()
+                Return
+            End If
+            If _window Is Nothing Then
+                _window = New Form With {.Width = 800, .Height = 600}
+                _window.Controls.Add(New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical, .Dock = DockStyle.Fill})
+                AddHandler Global.System.Windows.Forms.Application.Idle, AddressOf ShowPresentations
+                AddHandler _window.FormClosed, Sub()
+                                                   RemoveHandler Global.System.Windows.Forms.Application.Idle, AddressOf ShowPresentations
+                                                   _window = Nothing
+                                               End Sub
+            End If
+            ' PowerPoint numbers the states one past the form's.
+            _window.WindowState = CType(_windowState - 1, FormWindowState)
+            ShowPresentations(Nothing, EventArgs.Empty)
+            _window.Show()
+        End Sub
+
+        ' Titled with the active presentation's name; the text is what SaveAs writes, one
+        ' presentation after another with an empty line between.
+        Private Sub ShowPresentations(sender As Object, e As EventArgs)
+            If Presentations.Items.Count = 0 Then Return
+            Dim lines As New List(Of String)
+            For Each shown As Presentation In Presentations.Items
+                If lines.Count > 0 Then lines.Add("")
+                lines.AddRange(SlideFile.LinesOf(shown.Slides))
+            Next
+            Dim text As String = String.Join(vbCrLf, lines)
+            _window.Text = ActivePresentation.Name
+            If _window.Controls(0).Text <> text Then _window.Controls(0).Text = text
         End Sub
     End Class
 
     Public Class Presentations
         Friend ReadOnly Items As New List(Of Presentation)
+        Friend ReadOnly Owner As Application
+
+        Friend Sub New(owner As Application)
+            Me.Owner = owner
+        End Sub
 
         ' ReadOnly, Untitled and WithWindow change nothing here.
         Public Function Open(FileName As String, Optional [ReadOnly] As MsoTriState = MsoTriState.msoFalse,
@@ -58,6 +125,7 @@ Namespace Microsoft.Office.Interop.PowerPoint
                              Optional WithWindow As MsoTriState = MsoTriState.msoTrue) As Presentation
             Dim opened As New Presentation(Me, FileName)
             Items.Add(opened)
+            Owner.UpdateWindow()
             Return opened
         End Function
     End Class
@@ -92,6 +160,7 @@ Namespace Microsoft.Office.Interop.PowerPoint
 
         Public Sub Close()
             _owner.Items.Remove(Me)
+            _owner.Owner.UpdateWindow()
         End Sub
     End Class
 
@@ -374,6 +443,11 @@ Namespace Microsoft.Office.Interop.PowerPoint
         End Function
 
         Friend Sub Write(fileName As String, slides As Slides)
+            File.WriteAllLines(fileName, LinesOf(slides), New UTF8Encoding(False))
+        End Sub
+
+        ' The slides as the lines of a file.
+        Friend Function LinesOf(slides As Slides) As List(Of String)
             Dim lines As New List(Of String)
             For Each slide As Slide In slides.Items
                 If slide IsNot slides.Items(0) Then lines.Add("---")
@@ -381,8 +455,8 @@ Namespace Microsoft.Office.Interop.PowerPoint
                     lines.Add(If(shape.AutoShapeType <> 0, "[shape " & shape.AutoShapeType & "]", shape.Text))
                 Next
             Next
-            File.WriteAllLines(fileName, lines, New UTF8Encoding(False))
-        End Sub
+            Return lines
+        End Function
 
         ' The part of a path after its last "\" or "/".
         Friend Function NameOfFile(path As String) As String
