@@ -344,7 +344,8 @@ Module Module1
     End Function
 
     ''' <summary>
-    ''' Rewrites every stored deepIndex in its encoded form.
+    ''' Rewrites every deepIndex still stored plain in its encoded form. An encoded index holds
+    ''' no space (a space is stored as a double quote); a plain one always does.
     ''' </summary>
     Public Sub encryptIndex()
         Dim songIDs As New List(Of Integer)
@@ -355,8 +356,10 @@ Module Module1
             SQLConn.Open()
             Dim SQLreader As OleDbDataReader = SQLCMD.ExecuteReader
             While SQLreader.Read
-                songIDs.Add(SQLreader(0))
-                deepTexts.Add(SQLreader(1).ToString)
+                If SQLreader(1).ToString.Contains(" ") Then
+                    songIDs.Add(SQLreader(0))
+                    deepTexts.Add(SQLreader(1).ToString)
+                End If
             End While
             SQLConn.Close()
             For i = 0 To songIDs.Count - 1

@@ -17,16 +17,16 @@ Partial Public Class myHome
         v_dto = DTP1.Value.ToShortDateString
         newText = ""
 
-        ' Only a call made while the counter is 0 copies the working plan into OldText and
-        ' _emergencyText. Later date changes skip this, so browsing several dates does not
-        ' overwrite the copy.
+        ' OldText is taken only while no past plan is being viewed, as in the song-use view, so
+        ' Button6 brings back the working plan as the user left it. Only a call made while the
+        ' counter is 0 copies the plan into _emergencyText.
+        If Button6.Visible = False Then
+
+            OldText = RTB1.Text
+
+        End If
+
         If _calendarChange = 0 Then
-
-            If selectedSongs.Items.Count > 0 Then
-
-                OldText = RTB1.Text
-
-            End If
 
             If _emergencyText = "" Then
 
@@ -799,8 +799,9 @@ TheEnd:
             ' The header names the user from the last matching row.
             getHxUser()
 
+            ' The footer is the one CalendarChange writes, which recycleSongs stops before.
             RTB1.Text = "This Worship plan was saved by " & _userNameHx & " for: " & servicedate _
-            & vbNewLine & vbNewLine & newText
+            & vbNewLine & vbNewLine & newText & vbNewLine & vbNewLine & "Do NOT make changes if you plan to Recycle!"
 
         Catch ex As Exception
             MsgBox("Cannot find a record on this date." & ex.Message.ToString, , "No Worship Plan Exists")

@@ -415,8 +415,9 @@ closePresentation:
                     Catch ex As Exception
                     End Try
                     ' Progress is saved after the update and before pres.Close. A song whose Close
-                    ' fails is still recorded as finished.
-                    My.Settings.lyricsSong = f
+                    ' fails is still recorded as finished. The last song ends the run, so it is
+                    ' set back to 0 and the next run is not taken as interrupted.
+                    My.Settings.lyricsSong = If(f = finish, 0, f)
                     My.Settings.Save()
                     pres.Close()
                     deep = ""

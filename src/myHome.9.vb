@@ -18,7 +18,7 @@ Partial Public Class myHome
             SQLConn.Close()
             SQLCMD = New OleDbCommand(_selThemeSongID, SQLConn)
             ' _selThemeSong must hold a title before this is called. If no song matches, Item
-            ' throws and _selSongID keeps its previous value with no message.
+            ' throws and _selSongID is set to 0, which no song has, with no message.
             SQLCMD.Parameters.Add("@songTitle", OleDbType.VarChar).Value = _selThemeSong
             SQLConn.Open()
             Dim RDR = SQLCMD.ExecuteReader
@@ -26,6 +26,7 @@ Partial Public Class myHome
             _selSongID = RDR.Item(0)
             SQLConn.Close()
         Catch ex As Exception
+            _selSongID = 0
             SQLConn.Close()
         Finally
         End Try
@@ -558,12 +559,13 @@ Partial Public Class myHome
             SQLConn.Close()
         Catch ex As Exception
             MsgBox("Cannot find index for " & _selSongTitle + "-" + ex.Message.ToString, MsgBoxStyle.OkOnly, "Song Solution")
+            SQLConn.Close()
+            Exit Sub
         Finally
         End Try
         SQLConn.Close()
 
-        ' The song ID comes from the title lookup above. If that lookup fails, _selSongID still
-        ' holds the previously looked-up ID.
+        ' The song ID comes from the title lookup above; a failed lookup has already left.
         Dim updateIndex As String = "UPDATE songs SET deepIndex = ?  WHERE songID = " & _selSongID
         Try
             SQLConn.Open()
@@ -581,6 +583,7 @@ Partial Public Class myHome
     End Sub
 
     Private Sub btnLyrics_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLyrics.Click
+        Button4_Click_2(sender, e)
     End Sub
 
     Private Sub cmdWordSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWordSearch.Click

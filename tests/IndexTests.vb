@@ -197,10 +197,12 @@ Public Class IndexTests
             run.Home.AllSongsToolStripMenuItem.PerformClick()
             Assert.Equal(vbCrLf & " Zion Stands first line" & vbCrLf & "Zion Stands verse one end" & vbCrLf & " Zion Stands second verse" & vbCrLf & "Zion Stands verse two end", Lyrics("Zion Stands"))
             Assert.DoesNotContain("Copyright", Lyrics("Amazing Grace"))
-            Assert.Equal(3, settings.lyricsSong)
+            Assert.Equal(0, settings.lyricsSong)
 
             run.Home.Close()
             run.Open()
+            run.Home.btnSearch2.PerformClick()
+            run.Home.Button4.PerformClick()
             run.Home.btnThemSearch.PerformClick()
             run.Home.txtSearch.Text = "Holy Holy Holy verse two"
             run.Home.btnSearch.PerformClick()
@@ -235,6 +237,25 @@ Public Class IndexTests
                 run.Home.btnSearch.PerformClick()
                 Assert.Equal(search.EndsWith("one"), run.Home.ComboBox1.Items.Contains("Zion Stands"))
             Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ALyricSearchFindsTheSameSongsBeforeAndAfterEncrypt()
+        Using run As New ProgramRun()
+            AddSongRows()
+            run.Home.ComboBox1.SelectedItem = "Holy Holy Holy"
+            run.Home.SelectedSongToolStripMenuItem.PerformClick()
+            ' Lyric Search shows once the Theme Search panel is closed.
+            run.Home.btnSearch2.PerformClick()
+            run.Home.Button4.PerformClick()
+            run.Home.btnThemSearch.PerformClick()
+            run.Home.txtSearch.Text = "Holy verse two"
+            run.Home.btnSearch.PerformClick()
+            Assert.Equal({"Holy Holy Holy"}, Listed(run.Home.ComboBox1))
+            run.Home.EncryptToolStripMenuItem.PerformClick()
+            run.Home.btnSearch.PerformClick()
+            Assert.Equal({"Holy Holy Holy"}, Listed(run.Home.ComboBox1))
         End Using
     End Sub
 

@@ -145,6 +145,41 @@ Public Class PlanTests
     End Sub
 
     <Fact>
+    Public Sub RecycleOfAPlanOpenedFromTheSongUseListGivesThatPlansSongs()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            run.ChooseUser("Ann")
+            run.Home.DTP1.Value = ProgramRun.Sunday.AddDays(-7)
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            run.Home.cmdSave.PerformClick()
+            run.Home.DTP1.Value = Today
+            run.Home.cmdClear.PerformClick()
+
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            run.Home.songUse.SelectedIndex = 0
+            run.Home.cmdRecycle.PerformClick()
+            Assert.Equal({"Amazing Grace", "Holy Holy Holy"}, run.Home.selectedSongs.Items.Cast(Of String)())
+            Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy"}, run.Home.RTB1.Lines.Where(Function(l) l <> "").ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BackToWorkingPlanAfterADateChangeBringsBackThePlanAsItWasLeft()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            ' Remove from Plan takes the song still chosen in the list, Holy Holy Holy.
+            run.Home.Button9.PerformClick()
+            run.Home.DTP1.Value = ProgramRun.Sunday.AddDays(-7)
+            run.Home.Button6.PerformClick()
+            Assert.Equal({"Amazing Grace"}, run.Home.selectedSongs.Items.Cast(Of String)())
+            Assert.Equal("12 - Amazing Grace", run.Home.RTB1.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SongLeaderListIsPreviewedZoomedAndPrintedOnThePdfPrinter()
         Using run As New ProgramRun()
             ProgramRun.AddSongRow("Amazing Grace", "12", "G")
