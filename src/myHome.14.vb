@@ -82,6 +82,7 @@ Partial Public Class myHome
             SQLConn.Close()
             ComboBox2.Items.Remove(oldUser)
             ComboBox2.Text = "Choose User"
+            _userID = "0"
         Catch ex As Exception
             MsgBox("Cannot delete the user - " & ex.Message, , "Song Solution")
             SQLConn.Close()

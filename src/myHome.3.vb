@@ -368,6 +368,7 @@ Partial Public Class myHome
         Dim s As String
         getUserPath()
         _userFormat2 = "/tph_" & _userFormat & "/"
+        ' Each folder's files are taken in name order, as Windows lists them, or reversed for Z-A.
         If Button5.Text = "Z-A" Then
             ComboBox1.Items.Clear()
             Dim ext As String
@@ -383,7 +384,7 @@ Partial Public Class myHome
                 Dim sp1 As String = CStr(c)
                 i = sp1
                 On Error Resume Next
-                For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
+                For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/").OrderByDescending(Function(f) f, StringComparer.OrdinalIgnoreCase)
                     ' ".ppt".Contains(".pptx") is False, so only .ppt files are listed here.
                     If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
                         ' Strips the folder prefix, then the "_<format>.ppt" suffix, then any
@@ -408,7 +409,7 @@ Partial Public Class myHome
             'do first the first 2 folders here
             i = "Amen"
             On Error Resume Next
-            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
+            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/").OrderByDescending(Function(f) f, StringComparer.OrdinalIgnoreCase)
                 If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
                     line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
                     line = Replace(line, "_" & _userFormat & ".ppt", "")
@@ -425,7 +426,7 @@ Partial Public Class myHome
             i = "A"
             s = _installedDrive
 
-            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
+            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/").OrderByDescending(Function(f) f, StringComparer.OrdinalIgnoreCase)
                 If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
                     line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
                     line = Replace(line, "_" & _userFormat & ".ppt", "")
@@ -454,7 +455,7 @@ Partial Public Class myHome
             i = "A"
 
             On Error Resume Next
-            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
+            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/").OrderBy(Function(f) f, StringComparer.OrdinalIgnoreCase)
                 Dim line As String
                 If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
                     line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
@@ -470,7 +471,7 @@ Partial Public Class myHome
             Next j
             i = "Amen"
             On Error Resume Next
-            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
+            For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/").OrderBy(Function(f) f, StringComparer.OrdinalIgnoreCase)
                 Dim line As String
                 If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
                     line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")
@@ -493,7 +494,7 @@ Partial Public Class myHome
                 Dim sp1 As String = CStr(c)
                 i = sp1
                 On Error Resume Next
-                For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/")
+                For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/").OrderBy(Function(f) f, StringComparer.OrdinalIgnoreCase)
                     Dim line As String
                     If ext.Contains(IO.Path.GetExtension(j).ToLower()) Then
                         line = Replace(j, _installedDrive & "/tph_" & _userFormat & "/" & i & "/", "")

@@ -596,11 +596,13 @@ Partial Public Class myHome
         Dim separators() As Char = {"\"c}
         ' Only the text before the first backslash is kept: "D:\tph_4x3" and "C:\Users\x\tph_4x3"
         ' both become the drive. Song files must therefore sit in tph_<format> at the root of that
-        ' drive.
+        ' drive. A path with no backslash, as on Linux, keeps the folder that holds tph_<format>.
         Dim thewords() As String = words.Split(separators)
         _userPath = thewords(0)
+        If Path.GetFileName(_userPath).StartsWith("tph_") Then _userPath = Path.GetDirectoryName(_userPath)
         ' Now non-empty, this setting wins over the database value when getUserPath runs below.
         My.Settings.tphFiles = _userPath
+        My.Settings.Save()
 
 
         Try  'to save the new path

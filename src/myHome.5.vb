@@ -405,6 +405,8 @@ TheEnd:
 
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
 
+        ' Mono raises this with no selection while the chosen user is removed.
+        If ComboBox2.SelectedItem Is Nothing Then Exit Sub
         _userName = ComboBox2.SelectedItem.ToString
         ' The chosen user is kept in settings so it carries over to the next run.
         My.Settings.lastUser = _userName

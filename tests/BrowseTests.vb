@@ -46,15 +46,22 @@ Public Class BrowseTests
 
     <Fact>
     Public Sub Button5ListsTheLibraryZToAThenAToZ()
-        Using run As New ProgramRun()
+        Using run As New ProgramRun(start:=False)
+            ' Within a letter the songs come in name order, whatever order the folder holds them in.
+            For Each title In {"Awesome God", "Ancient Words", "All Hail", "Abide With Me"}
+                ProgramRun.WriteSong(title, "1. " & title)
+            Next
             ProgramRun.WriteSong("Come Thou Fount", "1. Come")
             File.WriteAllText(ProgramRun.Library & "A/notes.txt", "not a song")
+            run.Open()
+            Dim ascending = {"Abide With Me", "All Hail", "Amazing Grace", "Ancient Words", "Awesome God", "Be Thou My Vision", "Come Thou Fount", "Holy Holy Holy", "Zion Stands"}
+            Assert.Equal(ascending, Titles(run))
             Assert.Equal("Z-A", run.Home.Button5.Text)
             run.Home.Button5.PerformClick()
-            Assert.Equal({"Zion Stands", "Holy Holy Holy", "Come Thou Fount", "Be Thou My Vision", "Amazing Grace"}, Titles(run))
+            Assert.Equal(ascending.Reverse(), Titles(run))
             Assert.Equal("A-Z", run.Home.Button5.Text)
-            run.Home.Button5.PerformClick()
-            Assert.Equal({"Amazing Grace", "Be Thou My Vision", "Come Thou Fount", "Holy Holy Holy", "Zion Stands"}, Titles(run))
+            run.Home.Button11.PerformClick()
+            Assert.Equal(ascending, Titles(run))
         End Using
     End Sub
 

@@ -262,7 +262,7 @@ Public Class IndexTests
     ' ---- Job 17: files and database ----
 
     <Fact>
-    Public Sub InstallFolderKeepsTheDriveBeforeTheFirstBackslash()
+    Public Sub InstallFolderIsTheDriveOrTheFolderThatHoldsTheSongFolder()
         Using run As New ProgramRun()
             Directory.CreateDirectory("D:/tph_4x3/O")
             File.WriteAllText("D:/tph_4x3/O/O Worship The King.ppt", "O worship the King")
@@ -282,6 +282,16 @@ Public Class IndexTests
             Assert.Equal("D:", Module1._installedDrive)
             Assert.Equal("Song Files Installed on D:", run.Home.InstallFolderToolStripMenuItem.Text)
             Assert.Equal("D:", ProgramRun.Query("SELECT userPath FROM userSettings WHERE ID = 1")(0)(0))
+            Assert.Equal({"O Worship The King"}, Listed(run.Home.ComboBox1))
+
+            ' The same folder chosen on Linux, where its path holds no backslash.
+            ProgramRun.OnDialog(Sub(f)
+                         Dim dialog = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                         dialog.GetType().GetField("selectedPath", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(dialog, Path.Combine(run.Folder, "D:/tph_4x3"))
+                         ProgramRun.Click(f, "OK")
+                     End Sub)
+            run.Home.InstallFolderToolStripMenuItem.PerformClick()
+            Assert.Equal(Path.Combine(run.Folder, "D:"), Module1._installedDrive)
             Assert.Equal({"O Worship The King"}, Listed(run.Home.ComboBox1))
         End Using
     End Sub

@@ -69,6 +69,25 @@ Public Class PlanTests
     End Sub
 
     <Fact>
+    Public Sub DeleteUserTakesTheUserFromTheDatabaseAndTheBoxAndASaveThenAsksForAUser()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            run.Home.DTP1.Value = ProgramRun.Sunday
+            run.AddToPlan("Amazing Grace")
+            run.ChooseUser("Ann")
+            run.Answer("Yes")
+            run.Home.DeleteUserToolStripMenuItem.PerformClick()
+            Assert.Equal("Delete the user Ann?", run.Shown.Last())
+            Assert.Empty(ProgramRun.Query("SELECT userID FROM users"))
+            Assert.Empty(run.Home.ComboBox2.Items)
+            Assert.Equal("Choose User", run.Home.ComboBox2.Text)
+            run.Home.cmdSave.PerformClick()
+            Assert.Equal("Please Select a user!", run.Shown.Last())
+            Assert.Empty(ProgramRun.Query("SELECT serviceID FROM servicePlan"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SaveRefusesAnEmptyPlanAndAWeekdayThatTheUserDeclines()
         Using run As New ProgramRun()
             ProgramRun.AddSongRow("Amazing Grace", "12")
