@@ -122,7 +122,7 @@ Me.ToolStripButton3.Text = "Zoom In"
 'ToolStripButton4
 '
 Me.ToolStripButton4.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-Me.ToolStripButton4.Image = CType(resources.GetObject("ToolStripButton4.Image"), System.Drawing.Image)
+Me.ToolStripButton4.Image = Global.ZenleLia.My.Resources.Resources.Display_Remove
 Me.ToolStripButton4.ImageTransparentColor = System.Drawing.Color.Magenta
 Me.ToolStripButton4.Name = "ToolStripButton4"
 Me.ToolStripButton4.Size = New System.Drawing.Size(23, 22)

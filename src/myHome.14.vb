@@ -23,6 +23,8 @@ Partial Public Class myHome
         _chgFirstLine = sender Is cmdFirstLine OrElse sender Is EditSongFirstLineToolStripMenuItem
         _chgSongNumber = sender Is cmdNumber
         _newSong = ComboBox1.SelectedItem.ToString
+        ' frmSong's slide preview shows _songTitle.
+        _songTitle = _newSong
         Dim f As New frmSong
         f.Show()
     End Sub

@@ -1457,7 +1457,9 @@ Partial Class myHome
         '
         'NotifyIcon
         '
+        Me.NotifyIcon.Icon = Me.Icon
         Me.NotifyIcon.Text = "Worship Planner"
+        Me.NotifyIcon.Visible = True
         '
         'OpenFileDialog1
         '
@@ -1618,6 +1620,7 @@ Partial Class myHome
         Me.searchPanel.Controls.Add(Me.btnSrch)
         Me.searchPanel.Controls.Add(Me.btnHide)
         Me.searchPanel.Controls.Add(Me.lblSongsCounted)
+        Me.searchPanel.Controls.Add(Me.cmdTextThemeSearch)
         Me.searchPanel.Location = New System.Drawing.Point(8, 148)
         Me.searchPanel.Name = "searchPanel"
         Me.searchPanel.Size = New System.Drawing.Size(568, 68)
@@ -1679,7 +1682,6 @@ Partial Class myHome
         Me.wordPanel.BackColor = System.Drawing.SystemColors.Control
         Me.wordPanel.Controls.Add(Me.themeComboBox)
         Me.wordPanel.Controls.Add(Me.cmdWordSearch)
-        Me.wordPanel.Controls.Add(Me.cmdTextThemeSearch)
         Me.wordPanel.Controls.Add(Me.Button4)
         Me.wordPanel.Controls.Add(Me.Label7)
         Me.wordPanel.Controls.Add(Me.cmdIndexSingle)
@@ -1714,10 +1716,10 @@ Partial Class myHome
         '
         'cmdTextThemeSearch
         '
-        Me.cmdTextThemeSearch.Location = New System.Drawing.Point(304, 3)
+        Me.cmdTextThemeSearch.Location = New System.Drawing.Point(4, 36)
         Me.cmdTextThemeSearch.Name = "cmdTextThemeSearch"
         Me.cmdTextThemeSearch.Size = New System.Drawing.Size(130, 26)
-        Me.cmdTextThemeSearch.TabIndex = 2
+        Me.cmdTextThemeSearch.TabIndex = 5
         Me.cmdTextThemeSearch.Text = "Theme From Text"
         Me.cmdTextThemeSearch.UseVisualStyleBackColor = True
         Me.ToolTip1.SetToolTip(Me.cmdTextThemeSearch, "Make a theme from the lyric search text and index the songs that hold it")

@@ -36,6 +36,20 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub UpdateDatabaseGivesAnOlderDatabasesSongsTheYesNoColumnReadingNo()
+        Using run As New ProgramRun()
+            ' A song of a database from before the CCLI choice, whose songs have no useCCLI.
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            ProgramRun.Query("ALTER TABLE songs DROP COLUMN useCCLI")
+            run.Home.UpdateDatabaseToolStripMenuItem.PerformClick()
+            Assert.Equal("Database Update Complete", run.Shown.Last())
+            Assert.Equal(False, ProgramRun.Query("SELECT useCCLI FROM songs")(0)(0))
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            Assert.Equal("#12 - 2 verses KEY: G - D", run.Home.lblnumVerses.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ReportsCountEachSongsUsesSinceTheirDates()
         Using run As New ProgramRun()
             ProgramRun.AddSongRow("Amazing Grace", "12")

@@ -161,16 +161,21 @@ Public Class IndexTests
             ProgramRun.Query("UPDATE songs SET deepIndex = 'early in the morning our song' WHERE songTitle = 'Holy Holy Holy'")
             ProgramRun.Query("UPDATE songs SET deepIndex = 'things of grace are spoken' WHERE songTitle = 'Zion Stands'")
             run.Home.EncryptToolStripMenuItem.PerformClick()
+            ' Lyric Search shows once the theme panel is closed; a phrase searched there is made a theme.
             run.Home.SearchToolStripMenuItem.PerformClick()
-            ' txtSearch sits in the lyric search panel, which is hidden while the theme panel shows.
+            run.Home.Button4.PerformClick()
+            run.Home.btnThemSearch.PerformClick()
             For i = 1 To 2
                 run.Home.txtSearch.Text = "sweet the"
+                run.Home.btnSearch.PerformClick()
                 run.Home.cmdTextThemeSearch.PerformClick()
             Next
             Assert.Contains("sweet the", Listed(run.Home.themeComboBox))
             Assert.Equal({"Amazing Grace"}, Linked("sweet the"))
 
             AddThemes("grace", "morning", "sound of")
+            run.Home.btnHide.PerformClick()
+            run.Home.SearchToolStripMenuItem.PerformClick()
             For i = 1 To 2
                 run.Home.Button10.PerformClick()
             Next

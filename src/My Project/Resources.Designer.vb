@@ -65,10 +65,16 @@ Namespace My.Resources
         End Property
 
         '''<summary>
-        '''  A blank, fully transparent 24 x 24 bitmap that stands in for a missing image.
+        '''  A blank 24 x 24 bitmap that stands in for a missing image: a plain light square with a
+        '''  grey edge, so that the button or item that shows it can be seen.
         '''</summary>
         Private Function BlankBitmap() As System.Drawing.Bitmap
-            Return New System.Drawing.Bitmap(24, 24, Global.System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+            Dim blank As New System.Drawing.Bitmap(24, 24)
+            Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(blank)
+                g.Clear(System.Drawing.Color.Gainsboro)
+                g.DrawRectangle(System.Drawing.Pens.Gray, 0, 0, 23, 23)
+            End Using
+            Return blank
         End Function
 
         '''<summary>
@@ -93,6 +99,15 @@ Namespace My.Resources
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Friend ReadOnly Property Display_Add() As System.Drawing.Bitmap
+            Get
+                Return BlankBitmap()
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property Display_Remove() As System.Drawing.Bitmap
             Get
                 Return BlankBitmap()
             End Get

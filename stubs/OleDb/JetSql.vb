@@ -95,7 +95,9 @@ Namespace Global.System.Data.OleDb
     '''   (the same name twice is the same parameter);
     ''' - #m/d/yyyy# becomes date text, and so does quoted text that is stored in, or compared
     '''   with, a date column.
-    ''' Statements other than SELECT, INSERT, UPDATE and DELETE go through unchanged.
+    ''' Statements other than SELECT, INSERT, UPDATE and DELETE go through unchanged, except that a
+    ''' BIT column added by ALTER TABLE gets DEFAULT 0: Access's yes/no column reads No, not Null,
+    ''' in the rows already there.
     ''' </summary>
     Friend NotInheritable Class JetSql
 
@@ -180,6 +182,7 @@ Namespace Global.System.Data.OleDb
             Dim verb As String = If(words.Count > 0, words(0).Text.ToUpperInvariant(), "")
             Dim targets As New List(Of ColumnKind)()
             If verb <> "SELECT" AndAlso verb <> "INSERT" AndAlso verb <> "UPDATE" AndAlso verb <> "DELETE" Then
+                If verb = "ALTER" AndAlso words(words.Count - 1).IsWord("BIT") Then sql &= " DEFAULT 0"
                 Return New JetStatement(sql, targets, False)
             End If
 
