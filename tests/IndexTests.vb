@@ -224,7 +224,7 @@ Public Class IndexTests
             Assert.Equal("Holy Holy Holy indexed.", run.Shown.Last())
             Assert.Equal(vbCrLf & " Holy Holy Holy first line" & vbCrLf & "Holy Holy Holy verse one end" & vbCrLf & " Holy Holy Holy second verse" & vbCrLf & "Holy Holy Holy verse two end", Lyrics("Holy Holy Holy"))
 
-            ' Load shows btnThemSearch only once an All Songs index has run.
+            ' Load shows btnThemSearch only while an All Songs index run is unfinished.
             ProgramRun.Invoke(run.Home, "btnThemSearch_Click", Nothing, EventArgs.Empty)
             run.Home.ComboBox1.SelectedItem = "Zion Stands"
             run.Home.cmdCompare.PerformClick()
