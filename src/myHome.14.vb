@@ -8,6 +8,7 @@ Partial Public Class myHome
     Private Sub AddSongToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddSongToolStripMenuItem.Click
         _addingNewSong = True
         _newSong = If(ComboBox1.SelectedItem Is Nothing, "", ComboBox1.SelectedItem.ToString)
+        _songTitle = _newSong
         Dim f As New frmSong
         f.Show()
     End Sub
