@@ -1,4 +1,3 @@
-Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Reflection
 Imports ZenleLia
@@ -18,7 +17,6 @@ Public Class BrowseTests
         ProgramRun.Invoke(control, "OnKeyDown", New KeyEventArgs(key))
     End Sub
 
-    ''' <summary>Clicks a button that hands a file to its default program, which Mono cannot do here.</summary>
     ''' <summary>Fills the named boxes of the next font or colour dialog, then clicks its named button.</summary>
     Private Shared Sub AnswerDialog(button As String, ParamArray boxTexts() As String)
         ProgramRun.OnDialog(
