@@ -483,10 +483,12 @@ Partial Public Class myHome
     End Sub
 
     Private Sub ComboBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.Click
+        If ComboBox1.SelectedItem = "" Then
+            Exit Sub
+        End If
         Dim k As Integer = ComboBox1.SelectedIndex
         Dim selectedsong As String = ComboBox1.SelectedItem.ToString
-        ' Uses the same path rule as generateShow, so keep both in step. With no item selected,
-        ' SelectedItem is Nothing and ToString throws.
+        ' Uses the same path rule as generateShow, so keep both in step.
         Dim folderLetter As String = selectedsong.Substring(0, 1)
 
         If _userFormat = "16x9" Then

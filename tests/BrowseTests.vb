@@ -111,6 +111,14 @@ Public Class BrowseTests
     End Sub
 
     <Fact>
+    Public Sub ClickIntoTheEmptySongBoxRaisesNoError()
+        Using run As New ProgramRun()
+            Assert.Null(run.Home.ComboBox1.SelectedItem)
+            ProgramRun.Invoke(run.Home.ComboBox1, "OnClick", EventArgs.Empty)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CmdSelectedAndPreviewOpenThePptThenThePptxThenReportAMissingSong()
         Using run As New ProgramRun()
             run.Home.cmdSelected.PerformClick()

@@ -37,7 +37,8 @@ Public Class StartTests
                     ElseIf home IsNot Nothing AndAlso home.Visible AndAlso dialog Is Nothing AndAlso dialogs.Count = clicks Then
                         ' After Continue the main window still answers.
                         If clicks = 1 Then home.cmdSelected.PerformClick()
-                        ' The song box clicked before a song is chosen.
+                        ' A fault put into the song box's click stands for any error a handler leaves.
+                        If clicks = 0 Then AddHandler home.ComboBox1.Click, Sub() Throw New InvalidOperationException("A fault in a click")
                         clicks += 1
                         clickOn(home.ComboBox1)
                     End If
@@ -46,7 +47,7 @@ Public Class StartTests
             Call New Global.ZenleLia.My.MyApplication().Run({})
             clock.Stop()
             Assert.Equal(2, dialogs.Count)
-            Assert.Contains("Object reference not set", dialogs(0))
+            Assert.Contains("A fault in a click", dialogs(0))
             Assert.Equal("Please select a song.", run.Shown.Single())
             Assert.Empty(Application.OpenForms.OfType(Of myHome)())
         End Using
