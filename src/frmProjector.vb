@@ -250,8 +250,10 @@ Public Class frmProjector
 
             'Making the Song Number and Song Key have to different font sizes with CCLI
             count = objPres.Slides.Item(h).Shapes.Count
+            ' The blank label stands last and keeps its size, so count is the label before it.
+            If _key = False And Len(_songNumber) <= 4 Then count = count - 1
 
-            If _key = True Then
+            If _key = True And Len(_songNumber) <= 4 Then
 
                 Dim shape As PowerPoint.Shape = objPres.Slides.Item(h).Shapes(count)
                 Dim shapeFont As Office.Font2 = shape.TextFrame2.TextRange.Font
@@ -307,7 +309,7 @@ Public Class frmProjector
 
                 Else
 
-                    Dim shape As PowerPoint.Shape = objPres.Slides.Item(h).Shapes(count - 1)
+                    Dim shape As PowerPoint.Shape = objPres.Slides.Item(h).Shapes(count)
                     Dim shapeFont As Office.Font2 = shape.TextFrame2.TextRange.Font
                     shapeFont.Size = _songNumberFont
 

@@ -176,9 +176,8 @@ Public Class frmShow
             End With
             With objPres.Slides(RecPresSlides)
                 If _key Then
-                    ' Indexes 6 and 7 reach the number and key labels only when the song's first
-                    ' slide began with five shapes.
-                    With .Shapes(7)
+                    ' The key label was added last, just after the number label.
+                    With .Shapes(.Shapes.Count)
                         With .TextFrame2.TextRange.Font
                             .Size = _songNumberFont - 5
                         End With
@@ -186,7 +185,7 @@ Public Class frmShow
                 End If
             End With
             With objPres.Slides(RecPresSlides)
-                With .Shapes(6)
+                With .Shapes(If(_key, .Shapes.Count - 1, .Shapes.Count))
                     With .TextFrame2.TextRange.Font
                         .Size = _songNumberFont
                     End With

@@ -137,9 +137,11 @@ Partial Public Class myHome
             ' The sizes below pick shapes by counting back from the end of the collection, so they
             ' depend on exactly which labels the With block appended and in what order. Adding or
             ' reordering a label there shifts every index.
-            intShapes = POP.Slides(sns).Shapes.Count - 1
+            intShapes = POP.Slides(sns).Shapes.Count
+            ' The blank label stands last and keeps its size, so intShapes is the label before it.
+            If _key = False And Len(_songNumber) <= 4 Then intShapes = intShapes - 1
 
-            If _key = True Then
+            If _key = True And Len(_songNumber) <= 4 Then
 
                 Dim withShape1 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes)
                 withShape1.TextFrame2.TextRange.Font.Size = _songNumberFont - 5
@@ -159,10 +161,13 @@ Partial Public Class myHome
                 End If
             Else    'key = False
 
-                Dim withShape2 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes)
-                withShape2.TextFrame2.TextRange.Font.Size = 18
+                If _useCCLi = True Then
+                    Dim withShape2 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes)
+                    withShape2.TextFrame2.TextRange.Font.Size = 18
+                    intShapes = intShapes - 1
+                End If
 
-                Dim withShape4 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes - 1)
+                Dim withShape4 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes)
                 withShape4.TextFrame2.TextRange.Font.Size = _songNumberFont
 
 

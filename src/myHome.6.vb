@@ -107,8 +107,7 @@ Partial Public Class myHome
                     If _useCCLi Then .Shapes.AddLabel(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, 400, 483, 100, 30).TextFrame.TextRange.Text = My.Settings.ccli
 
                     If _key And Len(_songNumber) <= 4 Then .Shapes.AddLabel(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, _songNumberLeft - 200, 15, 60, 40).TextFrame.TextRange.Text = " " & _songKey & "/" & _startNote
-                    ' The single-space label stands in for the key. Without CCLI, it keeps the
-                    ' number label one before the last shape, as the final Else below expects.
+                    ' The single-space label stands in for the key.
                     If Not _key And Len(_songNumber) <= 4 Then .Shapes.AddLabel(Microsoft.Office.Core.MsoTextOrientation.msoTextOrientationHorizontal, _songNumberLeft - 200, 15, 60, 40).TextFrame.TextRange.Text = " "
 
 
@@ -119,8 +118,10 @@ Partial Public Class myHome
                 ' labels were added above. That order is the number, then CCLI if used, then the
                 ' key or blank label only when the number has at most four characters.
                 Dim cntShapes = multiPresentation.Slides(sld).Shapes.Count
+                ' The blank label stands last and keeps its size, so cntShapes is the label before it.
+                If Not _key And Len(_songNumber) <= 4 Then cntShapes = cntShapes - 1
 
-                If _key = True Then
+                If _key = True And Len(_songNumber) <= 4 Then
                     With multiPresentation.Slides(sld).Shapes(cntShapes)
                         With .TextFrame2.TextRange.Font
                             ' With the key shown, the key label is 5 points smaller than the song
@@ -159,7 +160,7 @@ Partial Public Class myHome
                         End With
                     End With
                 Else
-                    With multiPresentation.Slides(sld).Shapes(cntShapes - 1)
+                    With multiPresentation.Slides(sld).Shapes(cntShapes)
                         With .TextFrame2.TextRange.Font
                             .Size = _songNumberFont
                         End With
@@ -416,8 +417,10 @@ Partial Public Class myHome
 
 
                 Dim cntShapes = multiPresentation.Slides(sld).Shapes.Count
+                ' The blank label stands last and keeps its size, so cntShapes is the label before it.
+                If Not _key And Len(_songNumber) <= 4 Then cntShapes = cntShapes - 1
 
-                If _key = True Then
+                If _key = True And Len(_songNumber) <= 4 Then
                     With multiPresentation.Slides(sld).Shapes(cntShapes)
                         With .TextFrame2.TextRange.Font
                             .Size = _songNumberFont - 5
@@ -454,7 +457,7 @@ Partial Public Class myHome
                         End With
                     End With
                 Else
-                    With multiPresentation.Slides(sld).Shapes(cntShapes - 1)
+                    With multiPresentation.Slides(sld).Shapes(cntShapes)
                         With .TextFrame2.TextRange.Font
                             .Size = _songNumberFont
                         End With
