@@ -37,6 +37,7 @@ Public Class frmReport
                 ' In report mode the text comes from the clipboard, not from a parameter.
                 RTB1.Paste()
                 stringToPrint = RTB1.Text
+                documentContents = stringToPrint
             End If
             PrintPreviewControl1.Document = PrintDocument1
             PrintPreviewControl1.Zoom = 0.91
@@ -73,7 +74,7 @@ Public Class frmReport
 
 
                 ' Titles over 32 characters are cut at the first '-', then at the first '_', then
-                ' to five words plus "...". _rSong is overwritten, so later passes see the
+                ' to at most five words plus "...". _rSong is overwritten, so later passes see the
                 ' shortened title.
                 If (Len(_rSong(l)) > 32) Then
                     titles = _rSong(l).ToString.Split("-"c)
@@ -87,9 +88,7 @@ Public Class frmReport
                 End If
                 If (Len(_rSong(l)) > 32) Then
                     titles = _rSong(l).ToString.Split(" "c)
-                    _rSong(l) = titles(0).ToString & " " & titles(1).ToString _
-                    & " " & titles(2).ToString & " " & titles(3).ToString _
-                    & " " & titles(4).ToString & "..."
+                    _rSong(l) = String.Join(" ", titles, 0, Math.Min(5, titles.Length)) & "..."
 
                 End If
                 ' Option Compare Text makes these title comparisons case-insensitive.
@@ -151,6 +150,10 @@ Public Class frmReport
         Catch printError As Exception
 
         End Try
+        fontCount.Dispose()
+        fontSongNumber.Dispose()
+        fontRTB.Dispose()
+        sCPH.Dispose()
     End Sub
 
     ''' <summary>
@@ -186,7 +189,8 @@ ByVal e As EventArgs) Handles ToolStripButton3.Click
 
     Private Sub ToolStripButton4_Click(ByVal sender As Object, _
 ByVal e As EventArgs) Handles ToolStripButton4.Click
-        PrintPreviewControl1.Zoom = PrintPreviewControl1.Zoom - 0.1
+        ' Zooming out stops at a tenth, the mouse wheel's minimum.
+        PrintPreviewControl1.Zoom = Math.Max(PrintPreviewControl1.Zoom - 0.1, 0.1)
     End Sub
     Private Sub ToolStripButton5_Click(ByVal sender As Object, _
 ByVal e As EventArgs) Handles ToolStripButton5.Click

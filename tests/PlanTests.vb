@@ -200,14 +200,19 @@ Public Class PlanTests
 
     <Fact>
     Public Sub SongLeaderListIsPreviewedZoomedAndPrintedOnThePdfPrinter()
-        Using run As New ProgramRun()
+        ' A long title of fewer than five words, with no dash or underscore to cut it at.
+        Dim longTitle As String = "Hallelujah Hallelujah Praise Forevermore"
+        Using run As New ProgramRun(start:=False)
+            ProgramRun.WriteSong(longTitle, "1. Hallelujah")
+            run.Open()
             ProgramRun.AddSongRow("Amazing Grace", "12", "G")
             ProgramRun.AddSongRow("Holy Holy Holy", "3", "Eb")
-            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            ProgramRun.AddSongRow(longTitle, "8", "C")
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy", longTitle)
             run.Home.ReportToolStripMenuItem1.PerformClick()
             run.Home.SongLeaderListToolStripMenuItem.PerformClick()
             Dim report = Application.OpenForms.OfType(Of frmReport)().Single()
-            Assert.Equal(2, Module1._numLines)
+            Assert.Equal(3, Module1._numLines)
             Assert.Equal({"12 - Amazing Grace G-D", "3 - Holy Holy Holy Eb-D"},
                          Enumerable.Range(0, 2).Select(Function(i) Module1._rSongNumber(i) & " - " & Module1._rSong(i) & " " & Module1._rKey(i) & "-" & Module1._rStartNote(i)))
             Dim pages As Integer = 0
@@ -215,12 +220,18 @@ Public Class PlanTests
             report.PrintPreviewControl1.InvalidatePreview()
             ProgramRun.Pump()
             Assert.Equal(1, pages)
+            Assert.Equal(longTitle & "...", Module1._rSong(2))
 
             report.ToolStripButton3.PerformClick()
             Assert.Equal(1.01, report.PrintPreviewControl1.Zoom, 3)
             report.ToolStripButton4.PerformClick()
             report.ToolStripButton4.PerformClick()
             Assert.Equal(0.81, report.PrintPreviewControl1.Zoom, 3)
+            ' Zooming out stops at a tenth.
+            For i = 1 To 10
+                report.ToolStripButton4.PerformClick()
+            Next
+            Assert.Equal(0.1, report.PrintPreviewControl1.Zoom, 3)
 
             Dim jobs = PdfJobs()
             ProgramRun.OnDialog(Sub(f) ProgramRun.Click(f, "OK"))
