@@ -31,11 +31,12 @@ Public Class frmSong
             ff.Delete()
         Else
             Try
-                ' The image is disposed before the stream reference is dropped; any error here is
-                ' swallowed so closing still proceeds.
+                ' The image is disposed and its stream closed before the reference is dropped; any
+                ' error here is swallowed so closing still proceeds.
                 PBKey.Image.Dispose()
                 PBKey.Image = Nothing
                 PBKey.Visible = False
+                If _myFileStream IsNot Nothing Then _myFileStream.Close()
                 _myFileStream = Nothing
             Catch ex As Exception
             End Try
@@ -57,10 +58,6 @@ Public Class frmSong
 
         Dim _theTitle As String
         _theTitle = txtTitle.Text
-        ' Both counts must be whole numbers. The implicit String-to-Integer conversion runs
-        ' outside the Try.
-        _noVerses = txtVerses.Text
-        _noSlides = txtSlides.Text
         ' CheckState converts to False only when Unchecked; Checked (1) and Indeterminate (2) both
         ' give True.
         _useCCLi = chkCCLi.CheckState
@@ -78,6 +75,9 @@ Public Class frmSong
         Dim _stringSQL As String = "INSERT INTO songs (songNumber, songTitle, firstLine, Active, numberSlides, numberVerses, verse1,verse2,verse3,verse4,verse5,verse6,verse7,verse8,verse9,verse10,songkey,startNote,useCCLI,link)VALUES (?,?,?,1,?,?,1,1,1,1,1,1,1,1,1,0,?,?,?,?)"
 
         Try
+            ' Both counts must be whole numbers; an empty or other box is reported below.
+            _noVerses = txtVerses.Text
+            _noSlides = txtSlides.Text
             SQLConn.Open()
             SQLCMD = New OleDbCommand(_stringSQL, SQLConn)
             With SQLCMD.Parameters
@@ -99,6 +99,7 @@ Public Class frmSong
         Catch ex As Exception
             MsgBox("Adding song to Database " + ex.Message)
             SQLConn.Close()
+            Exit Sub
         Finally
         End Try
 
@@ -202,10 +203,10 @@ Public Class frmSong
                 showKey2()
                 loadSlides2()
                 If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key1.jpg") = True Then
-                    ' The stream is closed right after loading so Key1.jpg is not held open.
+                    ' Bitmap.FromStream needs the stream open while the image is shown, so it is
+                    ' closed where the image is disposed (goBack, goFWD, cmdCancel).
                     _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\Key1.jpg", FileMode.Open, FileAccess.Read)
                     PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
-                    _myFileStream.Close()
                     PBKey.Visible = True
                     SlideBox.Visible = True
                     sldLabel.Visible = True
@@ -227,7 +228,6 @@ Public Class frmSong
                 If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key1.jpg") = True Then
                     _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\Key1.jpg", FileMode.Open, FileAccess.Read)
                     PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
-                    _myFileStream.Close()
                     PBKey.Visible = True
                     SlideBox.Visible = True
                 End If
@@ -292,9 +292,8 @@ Public Class frmSong
 
     Private Sub cmdUpdate_Click(sender As System.Object, e As System.EventArgs) Handles cmdUpdate.Click
 
-        ' Same rule as Add: both boxes must hold whole numbers before the Try.
-        Dim _noSlides As Integer = txtSlides.Text
-        Dim _noVerses As Integer = txtVerses.Text
+        Dim _noSlides As Integer
+        Dim _noVerses As Integer
         Dim _useCCLi As Boolean
         _useCCLi = chkCCLi.CheckState
 
@@ -305,6 +304,9 @@ Public Class frmSong
         SQLConn.Close()
 
         Try
+            ' Same rule as Add: both boxes must hold whole numbers.
+            _noSlides = txtSlides.Text
+            _noVerses = txtVerses.Text
             SQLConn.Open()
 
             ' Parameters are positional and must follow the SET column order. songID comes from
@@ -329,6 +331,8 @@ Public Class frmSong
         Catch ex As Exception
             lblMessage.Text = "Error Updating Song Number"
             SQLConn.Close()
+            ' The form stays open on a failure, so the message is seen and the edits kept.
+            Exit Sub
         Finally
             SQLConn.Close()
         End Try
@@ -523,15 +527,17 @@ Public Class frmSong
 
     End Sub
     ''' <summary>
-    ''' Steps back one slide, wrapping from 1 to _totalSlides; with 5 slides, 1 goes to 5.
+    ''' Steps back one slide, wrapping from 1 to _totalSlides; with 5 slides, 1 goes to 5. A count
+    ''' still 0, before any paging, stands for slide 1 and wraps too.
     ''' </summary>
     Private Sub goBack()
         If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & _totalSlideCount.ToString & ".jpg") Then
             PBKey.Image.Dispose()
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
         End If
 
         _totalSlideCount = _totalSlideCount - 1
-        If _totalSlideCount = 0 Then
+        If _totalSlideCount < 1 Then
             _totalSlideCount = _totalSlides
         End If
 
@@ -541,7 +547,6 @@ Public Class frmSong
             PBKey.Visible = True
             SlideBox.Visible = True
         End If
-        _myFileStream.Close()
         sldLabel.Text = "Slide " & _totalSlideCount.ToString
 
     End Sub
@@ -566,6 +571,7 @@ Public Class frmSong
         Dim Cnt As Integer = _totalSlideCount
         If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & Cnt.ToString & ".jpg") Then
             PBKey.Image.Dispose()
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
         End If
 
         If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & _totalSlideCount.ToString & ".jpg") = True Then
@@ -574,7 +580,6 @@ Public Class frmSong
             PBKey.Visible = True
             SlideBox.Visible = True
         End If
-        _myFileStream.Close()
         sldLabel.Text = "Slide " & _totalSlideCount.ToString
     End Sub
 

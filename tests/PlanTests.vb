@@ -357,6 +357,10 @@ Public Class PlanTests
             song.txtNumber.Text = "7"
             song.txtKey.Text = "Eb"
             song.txtNote.Text = "G"
+            song.cmdAdd.PerformClick()
+            ' With the verses and slides boxes empty the song is not added, and no success is told.
+            Assert.StartsWith("Adding song to Database ", run.Shown.Single())
+            Assert.Empty(ProgramRun.Query("SELECT songID FROM songs"))
             song.txtVerses.Text = "2"
             song.txtSlides.Text = "4"
             song.cmdAdd.PerformClick()
@@ -367,6 +371,32 @@ Public Class PlanTests
             run.Home.ComboBox1.SelectedItem = "Be Thou My Vision"
             Assert.Equal("7", run.Home.txtNumber.Text)
             Assert.Equal({"Eb", "G", "2", "4"}, ProgramRun.Query("SELECT songKey, startNote, numberVerses, numberSlides FROM songs WHERE songTitle = 'Be Thou My Vision'").Single().Select(Function(v) v.ToString))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFailedUpdateKeepsTheSongFormOpenAndItsEnlargedViewPagesWithoutSlidePictures()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            run.Home.UpdateSongToolStripMenuItem.PerformClick()
+            Dim song = Application.OpenForms.OfType(Of frmSong)().Single()
+            ' The single-slide preview makes no slide pictures; the keys page the enlarged view all the same.
+            song.SlideShowToolStripMenuItem.PerformClick()
+            For Each press In {Keys.Right, Keys.Left, Keys.Down}
+                ProgramRun.Invoke(song, "OnKeyDown", New KeyEventArgs(press))
+            Next
+            Assert.Equal(550, song.Height)
+
+            Assert.True(song.chkClose.Checked)
+            song.txtVerses.Text = ""
+            song.cmdUpdate.PerformClick()
+            Assert.Equal("Error Updating Song Number", song.lblMessage.Text)
+            Assert.False(song.IsDisposed)
+            song.txtVerses.Text = "3"
+            song.cmdUpdate.PerformClick()
+            Assert.True(song.IsDisposed)
+            Assert.Equal(3L, ProgramRun.Query("SELECT numberVerses FROM songs")(0)(0))
         End Using
     End Sub
 
