@@ -80,20 +80,20 @@ Public Class frmProjector
         End If
         labelEsc.Left = (Me.Width - labelEsc.Width) / 2
 
-        ' Any PowerPoint failure is swallowed. loadSlides2 then shows whatever images already
-        ' exist.
+        ' A PowerPoint failure is shown and PowerPoint is quit. loadSlides2 then shows whatever
+        ' images already exist.
+        Dim oPPApp As PowerPoint.Application = Nothing
         Try
-            Dim oPPApp As PowerPoint.Application = New PowerPoint.Application
+            oPPApp = New PowerPoint.Application
             Dim poObjPresSet As PowerPoint.Presentations = oPPApp.Presentations
             Dim objPres As PowerPoint.Presentation
 
             objPres = poObjPresSet.Open(myPath, Office.MsoTriState.msoFalse, Office.MsoTriState.msoFalse, Office.MsoTriState.msoTrue)
             Dim n As Integer = 1
             Dim t2 As Integer = objPres.Slides.Count
-            ' Both counters start at the last index. The first forward step wraps to 1 and then
-            ' shows Key2, following Key1 shown by loadSlides2.
+            ' loadSlides2 shows Key1, so the count starts at 1 and the first forward step shows Key2.
             _totalSlides = t2
-            _totalSlideCount = t2
+            _totalSlideCount = 1
             oPPApp.WindowState = PowerPoint.PpWindowState.ppWindowMinimized
 
             For n = 1 To t2
@@ -110,7 +110,8 @@ Public Class frmProjector
             oPPApp.Quit()
 
         Catch ex As Exception
-
+            MsgBox("Cannot load the show - " & ex.Message, , "Song Solution")
+            If oPPApp IsNot Nothing Then oPPApp.Quit()
         End Try
 
         loadSlides2()
@@ -430,8 +431,9 @@ Public Class frmProjector
                         SQLCMD.ExecuteNonQuery()
                         SQLConn.Close()
                     Catch ex As Exception
+                        MsgBox("Cannot save the song number - " & ex.Message, , "Song Solution")
                     Finally
-
+                        SQLConn.Close()
                     End Try
                 End If
 
@@ -480,9 +482,9 @@ Public Class frmProjector
             _totalSlideCount = 1
         End If
 
-        ' On the last image the counter wraps to 1 before it is incremented.
+        ' On the last image the counter wraps to 0 before it is incremented, so Key1 is shown.
         If _totalSlideCount = _totalSlides Then
-            _totalSlideCount = 1
+            _totalSlideCount = 0
 
         End If
 
@@ -506,7 +508,7 @@ Public Class frmProjector
                 PBKey.Visible = True
 
             End If
-            _myFileStream.Close()
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
 
             labelEsc.Visible = False
 
@@ -535,7 +537,7 @@ Public Class frmProjector
             PBKey.Visible = True
 
         End If
-        _myFileStream.Close()
+        If _myFileStream IsNot Nothing Then _myFileStream.Close()
 
     End Sub
     Private Sub frmProjector_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown

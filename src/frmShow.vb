@@ -28,6 +28,10 @@ Public Class frmShow
             Dim f As New frmProjector
             f.Show()
             Me.Close()
+        Else
+            ' Cancel brings the form back, with no saved show chosen.
+            _projSaved = False
+            Me.Show()
         End If
 
     End Sub
@@ -88,8 +92,9 @@ Public Class frmShow
             Else
                 _projSaved = False
                 TRY
-                    For i = 0 To selectedSongs.Items.Count
-                        _projSongs(i) = selectedSongs.Items(i).ToString
+                    ' Slots past this date's songs are emptied, so no song of an earlier list is left.
+                    For i = 0 To 50
+                        _projSongs(i) = If(i < selectedSongs.Items.Count, selectedSongs.Items(i).ToString, Nothing)
                     Next
                 Catch
                 End Try
@@ -273,7 +278,7 @@ Public Class frmShow
                     Exit Sub
                 End If
 
-                ' A failed update is ignored, and the entered number is still used for this show.
+                ' A failed update is shown, and the entered number is still used for this show.
                 Try
                     SQLConn.Open()
                     SQLCMD = New OleDb.OleDbCommand("UPDATE songs SET songNumber= ?" & " WHERE songID = ?", SQLConn)
@@ -283,8 +288,9 @@ Public Class frmShow
                     SQLConn.Close()
 
                 Catch ex As Exception
+                    MsgBox("Cannot save the song number - " & ex.Message, , "Song Solution")
                 Finally
-
+                    SQLConn.Close()
                 End Try
 
             End If

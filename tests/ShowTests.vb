@@ -158,8 +158,8 @@ Public Class ShowTests
             steps.Add(Module1._totalSlideCount)
             Raise(form, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 5, 5, -120))
             steps.Add(Module1._totalSlideCount)
-            ' Forward from the last slide wraps to the first and steps on to the second.
-            Assert.Equal({2, 1, 8, 2, 3, 2, 3}, steps)
+            ' Forward from the last slide wraps to the first.
+            Assert.Equal({2, 1, 8, 1, 2, 1, 2}, steps)
 
             Raise(form, "OnKeyDown", New KeyEventArgs(Keys.Escape))
             Assert.Empty(Application.OpenForms.OfType(Of frmProjector)())
