@@ -200,14 +200,19 @@ Public Class PlanTests
 
     <Fact>
     Public Sub SongLeaderListIsPreviewedZoomedAndPrintedOnThePdfPrinter()
-        Using run As New ProgramRun()
+        ' A long title of fewer than five words, with no dash or underscore to cut it at.
+        Dim longTitle As String = "Hallelujah Hallelujah Praise Forevermore"
+        Using run As New ProgramRun(start:=False)
+            ProgramRun.WriteSong(longTitle, "1. Hallelujah")
+            run.Open()
             ProgramRun.AddSongRow("Amazing Grace", "12", "G")
             ProgramRun.AddSongRow("Holy Holy Holy", "3", "Eb")
-            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            ProgramRun.AddSongRow(longTitle, "8", "C")
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy", longTitle)
             run.Home.ReportToolStripMenuItem1.PerformClick()
             run.Home.SongLeaderListToolStripMenuItem.PerformClick()
             Dim report = Application.OpenForms.OfType(Of frmReport)().Single()
-            Assert.Equal(2, Module1._numLines)
+            Assert.Equal(3, Module1._numLines)
             Assert.Equal({"12 - Amazing Grace G-D", "3 - Holy Holy Holy Eb-D"},
                          Enumerable.Range(0, 2).Select(Function(i) Module1._rSongNumber(i) & " - " & Module1._rSong(i) & " " & Module1._rKey(i) & "-" & Module1._rStartNote(i)))
             Dim pages As Integer = 0
@@ -215,12 +220,18 @@ Public Class PlanTests
             report.PrintPreviewControl1.InvalidatePreview()
             ProgramRun.Pump()
             Assert.Equal(1, pages)
+            Assert.Equal(longTitle & "...", Module1._rSong(2))
 
             report.ToolStripButton3.PerformClick()
             Assert.Equal(1.01, report.PrintPreviewControl1.Zoom, 3)
             report.ToolStripButton4.PerformClick()
             report.ToolStripButton4.PerformClick()
             Assert.Equal(0.81, report.PrintPreviewControl1.Zoom, 3)
+            ' Zooming out stops at a tenth.
+            For i = 1 To 10
+                report.ToolStripButton4.PerformClick()
+            Next
+            Assert.Equal(0.1, report.PrintPreviewControl1.Zoom, 3)
 
             Dim jobs = PdfJobs()
             ProgramRun.OnDialog(Sub(f) ProgramRun.Click(f, "OK"))
@@ -346,6 +357,10 @@ Public Class PlanTests
             song.txtNumber.Text = "7"
             song.txtKey.Text = "Eb"
             song.txtNote.Text = "G"
+            song.cmdAdd.PerformClick()
+            ' With the verses and slides boxes empty the song is not added, and no success is told.
+            Assert.StartsWith("Adding song to Database ", run.Shown.Single())
+            Assert.Empty(ProgramRun.Query("SELECT songID FROM songs"))
             song.txtVerses.Text = "2"
             song.txtSlides.Text = "4"
             song.cmdAdd.PerformClick()
@@ -356,6 +371,32 @@ Public Class PlanTests
             run.Home.ComboBox1.SelectedItem = "Be Thou My Vision"
             Assert.Equal("7", run.Home.txtNumber.Text)
             Assert.Equal({"Eb", "G", "2", "4"}, ProgramRun.Query("SELECT songKey, startNote, numberVerses, numberSlides FROM songs WHERE songTitle = 'Be Thou My Vision'").Single().Select(Function(v) v.ToString))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFailedUpdateKeepsTheSongFormOpenAndItsEnlargedViewPagesWithoutSlidePictures()
+        Using run As New ProgramRun()
+            ProgramRun.AddSongRow("Amazing Grace", "12")
+            run.Home.ComboBox1.SelectedItem = "Amazing Grace"
+            run.Home.UpdateSongToolStripMenuItem.PerformClick()
+            Dim song = Application.OpenForms.OfType(Of frmSong)().Single()
+            ' The single-slide preview makes no slide pictures; the keys page the enlarged view all the same.
+            song.SlideShowToolStripMenuItem.PerformClick()
+            For Each press In {Keys.Right, Keys.Left, Keys.Down}
+                ProgramRun.Invoke(song, "OnKeyDown", New KeyEventArgs(press))
+            Next
+            Assert.Equal(550, song.Height)
+
+            Assert.True(song.chkClose.Checked)
+            song.txtVerses.Text = ""
+            song.cmdUpdate.PerformClick()
+            Assert.Equal("Error Updating Song Number", song.lblMessage.Text)
+            Assert.False(song.IsDisposed)
+            song.txtVerses.Text = "3"
+            song.cmdUpdate.PerformClick()
+            Assert.True(song.IsDisposed)
+            Assert.Equal(3L, ProgramRun.Query("SELECT numberVerses FROM songs")(0)(0))
         End Using
     End Sub
 
