@@ -356,14 +356,20 @@ Partial Public Class myHome
                     SQLConn.Open()
                     Dim SQLREADER As OleDb.OleDbDataReader = SQLCMD.ExecuteReader
 
-                    ' If several songs share the title, the last row wins. If none match,
-                    ' songNumber keeps its earlier value, which is 0 on the first theme.
+                    ' If several songs share the title, the last row wins. A song that is not in
+                    ' the database gets no theme.
                     Do While SQLREADER.Read = True
                         songNumber = SQLREADER(0)
                     Loop
+                    If songNumber = 0 Then
+                        MsgBox(songList.SelectedItem.ToString & " is not in your database.", , "Song Not Found")
+                        SQLConn.Close()
+                        Exit Sub
+                    End If
                 Catch ex As Exception
                     MsgBox(ex.ToString)
                     SQLConn.Close()
+                    Exit Sub
                 End Try
                 SQLConn.Close()
 
@@ -389,7 +395,9 @@ Partial Public Class myHome
             Next
 
         Catch ex As Exception
+            MsgBox("Cannot save Theme to Database - " & ex.Message.ToString, , "Song Solution")
             SQLConn.Close()
+            Exit Sub
         End Try
 
 
@@ -452,13 +460,10 @@ Partial Public Class myHome
             End If
 
             If File.Exists(pptloc) = True Then
+                ' The song is opened once, through automation alone, to run its show.
+                Dim SongSolution As PowerPoint.Application = Nothing
                 Try
-                    Process.Start(pptloc)
-                Catch ex As Exception
-                    MsgBox("Cannot open " & pptloc & " - " & ex.Message, , "Song Solution")
-                End Try
-                Try
-                    Dim SongSolution As PowerPoint.Application = New PowerPoint.Application
+                    SongSolution = New PowerPoint.Application
                     SongSolution.Visible = Core.MsoTriState.msoTrue
                     SongSolution.WindowState = PpWindowState.ppWindowMinimized
                     Dim sourcePrez As PowerPoint.Presentation
@@ -489,6 +494,7 @@ Partial Public Class myHome
                     SongSolution = Nothing
                 Catch ex As Exception
                     MsgBox("Difficulty experienced opening full screen preview. You may need to select OPEN then run the slide show from there." & ex.Message.ToString, , "Song Solution Slide Show")
+                    If SongSolution IsNot Nothing Then SongSolution.Quit()
                 End Try
             Else
                 MsgBox(songList.SelectedItem.ToString() & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")

@@ -149,6 +149,16 @@ Public Class BrowseTests
     End Sub
 
     <Fact>
+    Public Sub PreviewSongOfTheThemePanelRunsTheShowAndHandsNothingToTheDesktop()
+        Using run As New ProgramRun()
+            run.Home.AddSongToThemeToolStripMenuItem.PerformClick()
+            run.Home.songList.SelectedItem = "Amazing Grace"
+            run.Home.cmdPreview2.PerformClick()
+            Assert.Empty(run.Shown)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FullSongAndBlankPresentationNeedASongAndReportAFailedOpen()
         Using run As New ProgramRun()
             run.Home.cmdFull.PerformClick()
