@@ -46,23 +46,27 @@ Partial Public Class myHome
                 ' was only needed for Open.
                 _selThemeSong = letterCase
                 getThemeSongID() 'id=0 on first of set
-                ' Theme IDs 350 to 501 are tried one by one, so 152 lookups and slide scans are
-                ' done for every song.
+                ' Theme IDs 350 to 501 are tried one by one, so 152 lookups are done for every
+                ' song.
                 For f = 350 To 501
                     Try
                         Dim SqlString As String = "SELECT themeID, theme FROM themes WHERE themeID = " & f
                         SQLCMD = New OleDbCommand(SqlString, SQLConn)
                         SQLConn.Open()
                         Dim SQLResults As OleDbDataReader = SQLCMD.ExecuteReader
-                        SQLResults.Read()
-                        ' If this lookup fails, _themeID and _selTheme keep the previous
-                        ' iteration's values, and the slide scan below runs with those.
+                        ' An ID with no theme, or a failed lookup, is passed over, so the slide
+                        ' scan below never runs with the previous theme.
+                        If SQLResults.Read() = False Then
+                            SQLConn.Close()
+                            Continue For
+                        End If
                         _themeID = SQLResults.Item(0)
                         _selTheme = SQLResults.Item(1)
                         SQLConn.Close()
                     Catch ex As Exception
                         MsgBox("Cannot find index for " & _selTheme & " Please go to Tools - Add Word To Index to add and save the desired search parameter.-" & ex.Message.ToString, , "Song Solution")
                         SQLConn.Close()
+                        Continue For
                     End Try
                     Label7.Text = _themeID & " - " & _selTheme
                     For Each objslide In ppApp.ActivePresentation.Slides
@@ -126,7 +130,6 @@ Partial Public Class myHome
                         Next
                     Next
                 Next
-                ppApp.Quit()
                 ppPres.Close()
                 ppApp.Quit()
             Catch
@@ -223,7 +226,6 @@ Partial Public Class myHome
                 Next
             Next
 closePresentation:
-            ppApp.Quit()
             ppPres.Close()
             ppApp.Quit()
             MsgBox("Indexing of " & themeComboBox.SelectedItem.ToString & " and " & ComboBox1.SelectedItem.ToString & "completed.", , "Song Solution - Single Song Index Operation")
@@ -280,8 +282,8 @@ closePresentation:
                        "NO to Restart from the beginning of your list", MsgBoxStyle.YesNo, "Song Solution - Previous Deep Indexing Interrupted") = MsgBoxResult.No Then
                     start = 0
                 End If
-                ' Both answers rebuild the index setup before the loop starts.
-                deleteDeepIndex()
+                ' Only a restart clears the index; resuming keeps the songs already indexed.
+                If start = 0 Then deleteDeepIndex()
                 setUpDeepIndex()
             End If
             'start index routine here
@@ -413,6 +415,8 @@ closePresentation:
                         SQLCMD.ExecuteNonQuery()
                         SQLConn.Close()
                     Catch ex As Exception
+                        MsgBox("Cannot save the index of " & ComboBox1.SelectedItem.ToString & " - " & ex.Message, , "Song Solution")
+                        SQLConn.Close()
                     End Try
                     ' Progress is saved after the update and before pres.Close. A song whose Close
                     ' fails is still recorded as finished. The last song ends the run, so it is

@@ -144,9 +144,12 @@ Public Class IndexTests
         Using run As New ProgramRun()
             AddSongRows()
             AddThemes("Holy", "vision")
-            ' saveThemes walks themeIDs 350 to 501, and reports each one missing for every song.
-            AddThemes(Enumerable.Range(1, 150).Select(Function(n) "qq" & n).ToArray())
-            run.Home.FindSongToolStripMenuItem.PerformClick()
+            ' saveThemes walks themeIDs 350 to 501 and passes over those with no theme; a second
+            ' run finds each song already linked.
+            For i = 1 To 2
+                run.Home.FindSongToolStripMenuItem.PerformClick()
+            Next
+            Assert.Empty(run.Shown)
             Assert.Equal({"Be Thou My Vision", "Holy Holy Holy"}, run.Home.selectedSongs.Items.Cast(Of String).ToArray())
             Assert.Equal({"Holy Holy Holy"}, Linked("Holy"))
             Assert.Equal({"Be Thou My Vision"}, Linked("vision"))
@@ -203,6 +206,12 @@ Public Class IndexTests
             Assert.Equal(vbCrLf & " Zion Stands first line" & vbCrLf & "Zion Stands verse one end" & vbCrLf & " Zion Stands second verse" & vbCrLf & "Zion Stands verse two end", Lyrics("Zion Stands"))
             Assert.DoesNotContain("Copyright", Lyrics("Amazing Grace"))
             Assert.Equal(0, settings.lyricsSong)
+            ' A run resumed at the third song keeps the lyrics indexed before it.
+            Dim kept = Lyrics("Amazing Grace")
+            settings.lyricsSong = 2
+            run.Answer("Yes", "Yes")
+            run.Home.AllSongsToolStripMenuItem.PerformClick()
+            Assert.Equal(kept, Lyrics("Amazing Grace"))
 
             run.Home.Close()
             run.Open()
