@@ -91,11 +91,11 @@ Partial Public Class myHome
         Catch ex As Exception
             MsgBox("Failed adding theme '" & _findTheme & "' to database " & ex.Message)
             SQLConn.Close()
+            Exit Sub
         Finally
             SQLConn.Close()
         End Try
-        ' This runs after the Try block whatever its outcome, and _findTheme is cleared for the
-        ' next entry.
+        ' This runs only after a successful insert, and _findTheme is cleared for the next entry.
         MsgBox(_findTheme & " added to your database", MsgBoxStyle.OkOnly, "Successful Theme Entry")
         _findTheme = Nothing
 
@@ -167,6 +167,8 @@ Partial Public Class myHome
             SQLConn.Close()
         Catch ex As Exception
             MsgBox("Cannot find index for " & _selSongTitle + "-" + ex.Message.ToString, MsgBoxStyle.OkOnly, "Song Solution")
+            SQLConn.Close()
+            Exit Sub
         Finally
         End Try
         SQLConn.Close()
@@ -267,7 +269,7 @@ Partial Public Class myHome
 
             ' A number that CInt cannot parse throws here and is swallowed by the outer Catch, so
             ' typing letters or clearing the box leaves the title box empty and runs no query.
-            If _songNum >= 0 <= 5000 Then
+            If _songNum >= 0 AndAlso _songNum <= 5000 Then
                 SQLConn.Close()
                 Try
 
@@ -377,6 +379,7 @@ Partial Public Class myHome
 
         Catch ex As Exception
         End Try
+        lblSongsCounted.Text = ComboBox1.Items.Count & " songs found"
 
         SQLConn.Close()
         ' This keeps the count label near the right edge of the search box, e.g. a 300-wide box
@@ -446,10 +449,13 @@ Partial Public Class myHome
         Dim strFolder As String = ""
         Dim strFName As String = ""
         RTB2.Text = ""
+        If ComboBox1.SelectedItem = "" Then
+            MsgBox("Please select a song.", , "No Song Selected")
+            Exit Sub
+        End If
         strSongTitle = ComboBox1.SelectedItem.ToString
         ' The presentation path is drive\tph_<format>\<first letter>\<title>.ppt, and 16x9 adds a
-        ' suffix, e.g. "Amazing Grace" gives ...\tph_16x9\A\Amazing Grace_16x9.ppt. An empty title
-        ' throws in Substring.
+        ' suffix, e.g. "Amazing Grace" gives ...\tph_16x9\A\Amazing Grace_16x9.ppt.
         strFolder = strSongTitle.Substring(0, 1)
         If _userFormat = "16x9" Then
             _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & strFolder & "/" & strSongTitle & "_" & _userFormat & ".ppt"
@@ -458,6 +464,10 @@ Partial Public Class myHome
         End If
 
         strFName = ""
+        If Not IO.File.Exists(_selThemeSong) Then
+            MsgBox(strSongTitle & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")
+            Exit Sub
+        End If
 
         Dim myApp As New Microsoft.Office.Interop.PowerPoint.Application()
         ' The arguments are ReadOnly = false, Untitled = false and WithWindow = true. The window
@@ -540,6 +550,7 @@ Partial Public Class myHome
         RTB2.Text = RTB2.Text.Replace("c - " & strSongTitle, "")
         RTB2.Text = RTB2.Text.Replace("-", "")
         myPre.Close()
+        myApp.Quit()
         RTB2.SelectionStart = 1
 
     End Sub
@@ -576,6 +587,9 @@ Partial Public Class myHome
             SQLCMD.ExecuteNonQuery()
             SQLConn.Close()
         Catch ex As Exception
+            MsgBox("Cannot save the index - " & ex.Message, , "Song Solution")
+            SQLConn.Close()
+            Exit Sub
         Finally
         End Try
         Me.Label7.Visible = True

@@ -251,6 +251,9 @@ Public Class IndexTests
                 run.Home.btnSearch.PerformClick()
                 Assert.Equal(search.EndsWith("one"), run.Home.ComboBox1.Items.Contains("Zion Stands"))
             Next
+            ' The last search found no song, so Compare has none to extract.
+            run.Home.cmdCompare.PerformClick()
+            Assert.Equal("Please select a song.", run.Shown.Last())
         End Using
     End Sub
 
