@@ -155,19 +155,10 @@ Partial Public Class myHome
 
 
                     'Remove the enumerated links in the list of songs
-                    For i = 0 To 9
-
-                        ' For each digit, its first "d - " and then its first bare occurrence are
-                        ' removed, which strips the song number prefix. "12 - Amazing Grace"
-                        ' becomes "2 - Amazing Grace" at digit 1 and "Amazing Grace" at digit 2.
-                        If InStr(addThis, i) <> 0 Then
-
-                            addThis = Replace(addThis, i & " - ", "", 1, , 1)
-                            addThis = Replace(addThis, i, "", 1, , 1)
-
-                        End If
-
-                    Next
+                    ' Only the number before the first " - " is stripped, so "45 - Psalm 23" keeps
+                    ' the digits of its title.
+                    Dim numbered() As String = Split(addThis, " - ", 2)
+                    If numbered.Length = 2 AndAlso IsNumeric(numbered(0)) Then addThis = numbered(1)
 
                     'Remove the static service plan items
 

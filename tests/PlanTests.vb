@@ -141,25 +141,29 @@ Public Class PlanTests
 
     <Fact>
     Public Sub RecycleTurnsAPastPlanIntoTheWorkingListThatSavesForANewDate()
-        Using run As New ProgramRun()
+        Using run As New ProgramRun(start:=False)
+            ' A title with digits in it is taken up whole.
+            ProgramRun.WriteSong("Psalm 23", "1. The Lord is my shepherd")
+            run.Open()
             ProgramRun.AddSongRow("Amazing Grace", "12")
             ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            ProgramRun.AddSongRow("Psalm 23", "45")
             run.ChooseUser("Ann")
             Dim past = ProgramRun.Sunday.AddDays(-7)
             run.Home.DTP1.Value = past
-            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy", "Psalm 23")
             run.Home.cmdSave.PerformClick()
             run.Home.cmdClear.PerformClick()
             run.Home.DTP1.Value = past.AddDays(-7)
             run.Home.DTP1.Value = past
 
             run.Home.cmdRecycle.PerformClick()
-            Assert.Equal({"Amazing Grace", "Holy Holy Holy"}, run.Home.selectedSongs.Items.Cast(Of String)())
-            Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy"}, run.Home.RTB1.Lines.Where(Function(l) l <> "").ToArray())
+            Assert.Equal({"Amazing Grace", "Holy Holy Holy", "Psalm 23"}, run.Home.selectedSongs.Items.Cast(Of String)())
+            Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy", "45 - Psalm 23"}, run.Home.RTB1.Lines.Where(Function(l) l <> "").ToArray())
             run.Home.DTP1.Value = ProgramRun.Sunday
             run.Home.cmdSave.PerformClick()
             Assert.Equal("Plan Saved for Ann", run.Shown.Last())
-            Assert.Equal(2, ProgramRun.Query("SELECT usedID FROM history WHERE usedDate = ?", Day(ProgramRun.Sunday)).Count)
+            Assert.Equal(3, ProgramRun.Query("SELECT usedID FROM history WHERE usedDate = ?", Day(ProgramRun.Sunday)).Count)
         End Using
     End Sub
 
