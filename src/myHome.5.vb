@@ -878,6 +878,9 @@ TheEnd:
             ' Keeps the moved song selected at its new position.
             selectedSongs.SelectedIndex = z
 
+        Else
+            ' The first song cannot move up, so its plan line stays where it is.
+            Exit Sub
         End If
 
         songLbl.Text = selectedSongs.SelectedItem.ToString

@@ -237,6 +237,13 @@ Public Class BrowseTests
             Assert.Equal("", run.Home.RTB1.Text)
             Assert.Empty(run.Home.selectedSongs.Items)
             Assert.Equal(ProgramRun.Sunday.AddDays(-7), Module1._workingDate)
+
+            ' A plan's only song cannot move up: the plan stays as it is.
+            run.AddToPlan("Amazing Grace")
+            run.Home.selectedSongs.SelectedIndex = 0
+            run.Home.cmdUp.PerformClick()
+            Assert.Equal("12 - Amazing Grace", run.Home.RTB1.Text)
+            Assert.Equal({"Amazing Grace"}, run.Home.selectedSongs.Items.Cast(Of String)())
         End Using
     End Sub
 
