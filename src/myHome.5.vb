@@ -349,7 +349,7 @@ Partial Public Class myHome
                         Dim v_RTB1, v_DTP1 As String
 
                         v_RTB1 = RTB1.Text
-                        v_DTP1 = "#" & DTP1.Value.ToShortDateString & "#"
+                        v_DTP1 = DTP1.Value.ToShortDateString
 
                         SQLConn.Close()
 
