@@ -368,6 +368,9 @@ Partial Public Class myHome
                 While SQLreader.Read
 
                     _songNumber = SQLreader(0)
+                    ' Each song starts with no key or note, so a song without them shows none.
+                    _songKey = Nothing
+                    _startNote = Nothing
                     If IsDBNull((SQLreader(1))) = False Then
                         _songKey = SQLreader(1)
                     End If

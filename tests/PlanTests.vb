@@ -207,13 +207,16 @@ Public Class PlanTests
         Using run As New ProgramRun()
             ProgramRun.AddSongRow("Amazing Grace", "12", "G")
             ProgramRun.AddSongRow("Holy Holy Holy", "3", "Eb")
-            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            ' A song with no key or start note stored gets none, not the song before's.
+            ProgramRun.AddSongRow("Zion Stands", "40", Nothing)
+            ProgramRun.Query("UPDATE songs SET startNote = NULL WHERE songTitle = 'Zion Stands'")
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy", "Zion Stands")
             run.Home.ReportToolStripMenuItem1.PerformClick()
             run.Home.SongLeaderListToolStripMenuItem.PerformClick()
             Dim report = Application.OpenForms.OfType(Of frmReport)().Single()
-            Assert.Equal(2, Module1._numLines)
-            Assert.Equal({"12 - Amazing Grace G-D", "3 - Holy Holy Holy Eb-D"},
-                         Enumerable.Range(0, 2).Select(Function(i) Module1._rSongNumber(i) & " - " & Module1._rSong(i) & " " & Module1._rKey(i) & "-" & Module1._rStartNote(i)))
+            Assert.Equal(3, Module1._numLines)
+            Assert.Equal({"12 - Amazing Grace G-D", "3 - Holy Holy Holy Eb-D", "40 - Zion Stands -"},
+                         Enumerable.Range(0, 3).Select(Function(i) Module1._rSongNumber(i) & " - " & Module1._rSong(i) & " " & Module1._rKey(i) & "-" & Module1._rStartNote(i)))
             Dim pages As Integer = 0
             AddHandler report.PrintDocument1.PrintPage, Sub() pages += 1
             report.PrintPreviewControl1.InvalidatePreview()
