@@ -82,8 +82,13 @@ Partial Public Class myHome
             If slideCount > POP.Slides.Count Then slideCount = POP.Slides.Count
 
             ' SlideStart 1 with SlideEnd -1 inserts every slide of the song file after slide
-            ' slideCount.
+            ' slideCount. A song whose file cannot be inserted is reported and gets no labels.
+            Err.Clear()
             POP.Slides.InsertFromFile(myPath, slideCount, 1, -1)
+            If Err.Number <> 0 Then
+                MsgBox(selectedsong & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")
+                Continue For
+            End If
 
 
             ' sns is the first slide of the song just inserted. sns - 1 is the slide before it,

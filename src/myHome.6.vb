@@ -64,8 +64,13 @@ Partial Public Class myHome
                 ' After the clamp, last always equals the current slide count, so each song is
                 ' appended after everything inserted so far.
                 If last > (multiPresentation.Slides.Count) Then last = multiPresentation.Slides.Count
-                ' From here to the end of the procedure errors are skipped. A missing hymn file or
-                ' a verse range past the file's last slide adds nothing, and the loop carries on.
+                ' A song whose file is missing is reported and gets no labels.
+                If Not System.IO.File.Exists(myPath) Then
+                    MsgBox(t & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")
+                    Continue For
+                End If
+                ' From here to the end of the procedure errors are skipped. A verse range past the
+                ' file's last slide adds nothing, and the loop carries on.
                 On Error Resume Next
                 For v = _songVerses To 1 Step -1
                     ' Verses are inserted from last to first at the same position, so each earlier
@@ -373,6 +378,11 @@ Partial Public Class myHome
                 ' current slide count.
                 es = es + multiPresentation.Slides.Count
                 If es > (multiPresentation.Slides.Count) Then es = multiPresentation.Slides.Count
+                ' A song whose file is missing is reported and gets no labels.
+                If Not System.IO.File.Exists(myPath) Then
+                    MsgBox(t & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")
+                    Continue For
+                End If
                 On Error Resume Next
                 For v = _songVerses To 1 Step -1
                     ' Only the first and the last verse are kept here, whatever the stored choices
