@@ -248,8 +248,8 @@ Partial Public Class myHome
                 End Try
 
 
+                Dim sAdodb As PowerPoint.Application = Nothing
                 Try
-                    Dim sAdodb As PowerPoint.Application
                     sAdodb = New PowerPoint.Application
                     sAdodb.Visible = True
                     sAdodb.WindowState = PowerPoint.PpWindowState.ppWindowMinimized
@@ -281,7 +281,8 @@ Partial Public Class myHome
 
 
                 Catch ex As Exception
-
+                    MsgBox("Cannot open " & _songToOpen & " - " & ex.Message, , "Song Solution")
+                    If sAdodb IsNot Nothing Then sAdodb.Quit()
                 End Try
 
             Else

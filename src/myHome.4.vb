@@ -226,8 +226,8 @@ Partial Public Class myHome
             ' above stay empty.
             While SQLreader.Read
                 ' Columns are read by ordinal and must match the SELECT list order. A DBNull in a
-                ' column read without an IsDBNull check throws, and the outer Catch then skips the
-                ' rest of the method.
+                ' column read without an IsDBNull check throws, and the outer Catch then shows the
+                ' error and skips the rest of the method.
                 _selSongID2 = SQLreader(0)
                 _songNumber = SQLreader(1)
                 _numberSlides = SQLreader(2)
@@ -316,7 +316,7 @@ Partial Public Class myHome
                         SQLConn.Close()
 
                     Catch ex As Exception
-
+                        MsgBox("Saving Song Number " & ex.Message.ToString, , "Song Number Not Saved")
                     Finally
                         SQLConn.Close()
                     End Try
@@ -324,7 +324,8 @@ Partial Public Class myHome
             Else
                 SQLConn.Close()
             End If
-        Catch
+        Catch ex As Exception
+            MsgBox("Getting Song Information " & ex.Message.ToString, , "Song Information")
         End Try
 
 

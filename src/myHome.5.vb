@@ -98,7 +98,8 @@ Partial Public Class myHome
             End If
 
         Catch ex As Exception
-
+            MsgBox("Cannot load the Worship Plan for this date - " & ex.Message.ToString, , "Song Solution")
+            SQLConn.Close()
 
         Finally
 
@@ -647,6 +648,7 @@ TheEnd:
     Sub saveIndex()
 
         Dim v_theme As String = InputBox("Please enter the word you wish to add.", "Enter New Index Term")
+        If v_theme = "" Then Exit Sub
 
         Try
 

@@ -504,6 +504,7 @@ Partial Public Class myHome
             SQLConn.Close()
         Catch ex As Exception
             MsgBox("Updating VERSES " & ex.Message.ToString, 0, "Update VERSE Information")
+            SQLConn.Close()
         Finally
         End Try
         ' Values other than "0" or "1" leave both menu items as they were.
