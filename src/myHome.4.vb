@@ -82,8 +82,13 @@ Partial Public Class myHome
             If slideCount > POP.Slides.Count Then slideCount = POP.Slides.Count
 
             ' SlideStart 1 with SlideEnd -1 inserts every slide of the song file after slide
-            ' slideCount.
+            ' slideCount. A song whose file cannot be inserted is reported and gets no labels.
+            Err.Clear()
             POP.Slides.InsertFromFile(myPath, slideCount, 1, -1)
+            If Err.Number <> 0 Then
+                MsgBox(selectedsong & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")
+                Continue For
+            End If
 
 
             ' sns is the first slide of the song just inserted. sns - 1 is the slide before it,
@@ -226,8 +231,8 @@ Partial Public Class myHome
             ' above stay empty.
             While SQLreader.Read
                 ' Columns are read by ordinal and must match the SELECT list order. A DBNull in a
-                ' column read without an IsDBNull check throws, and the outer Catch then skips the
-                ' rest of the method.
+                ' column read without an IsDBNull check throws, and the outer Catch then shows the
+                ' error and skips the rest of the method.
                 _selSongID2 = SQLreader(0)
                 _songNumber = SQLreader(1)
                 _numberSlides = SQLreader(2)
@@ -316,7 +321,7 @@ Partial Public Class myHome
                         SQLConn.Close()
 
                     Catch ex As Exception
-
+                        MsgBox("Saving Song Number " & ex.Message.ToString, , "Song Number Not Saved")
                     Finally
                         SQLConn.Close()
                     End Try
@@ -324,7 +329,8 @@ Partial Public Class myHome
             Else
                 SQLConn.Close()
             End If
-        Catch
+        Catch ex As Exception
+            MsgBox("Getting Song Information " & ex.Message.ToString, , "Song Information")
         End Try
 
 
@@ -373,6 +379,9 @@ Partial Public Class myHome
                 While SQLreader.Read
 
                     _songNumber = SQLreader(0)
+                    ' Each song starts with no key or note, so a song without them shows none.
+                    _songKey = Nothing
+                    _startNote = Nothing
                     If IsDBNull((SQLreader(1))) = False Then
                         _songKey = SQLreader(1)
                     End If

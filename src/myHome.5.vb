@@ -98,7 +98,8 @@ Partial Public Class myHome
             End If
 
         Catch ex As Exception
-
+            MsgBox("Cannot load the Worship Plan for this date - " & ex.Message.ToString, , "Song Solution")
+            SQLConn.Close()
 
         Finally
 
@@ -155,19 +156,10 @@ Partial Public Class myHome
 
 
                     'Remove the enumerated links in the list of songs
-                    For i = 0 To 9
-
-                        ' For each digit, its first "d - " and then its first bare occurrence are
-                        ' removed, which strips the song number prefix. "12 - Amazing Grace"
-                        ' becomes "2 - Amazing Grace" at digit 1 and "Amazing Grace" at digit 2.
-                        If InStr(addThis, i) <> 0 Then
-
-                            addThis = Replace(addThis, i & " - ", "", 1, , 1)
-                            addThis = Replace(addThis, i, "", 1, , 1)
-
-                        End If
-
-                    Next
+                    ' Only the number before the first " - " is stripped, so "45 - Psalm 23" keeps
+                    ' the digits of its title.
+                    Dim numbered() As String = Split(addThis, " - ", 2)
+                    If numbered.Length = 2 AndAlso IsNumeric(numbered(0)) Then addThis = numbered(1)
 
                     'Remove the static service plan items
 
@@ -358,7 +350,7 @@ Partial Public Class myHome
                         Dim v_RTB1, v_DTP1 As String
 
                         v_RTB1 = RTB1.Text
-                        v_DTP1 = "#" & DTP1.Value.ToShortDateString & "#"
+                        v_DTP1 = DTP1.Value.ToShortDateString
 
                         SQLConn.Close()
 
@@ -656,6 +648,7 @@ TheEnd:
     Sub saveIndex()
 
         Dim v_theme As String = InputBox("Please enter the word you wish to add.", "Enter New Index Term")
+        If v_theme = "" Then Exit Sub
 
         Try
 
@@ -887,6 +880,9 @@ TheEnd:
             ' Keeps the moved song selected at its new position.
             selectedSongs.SelectedIndex = z
 
+        Else
+            ' The first song cannot move up, so its plan line stays where it is.
+            Exit Sub
         End If
 
         songLbl.Text = selectedSongs.SelectedItem.ToString

@@ -141,25 +141,29 @@ Public Class PlanTests
 
     <Fact>
     Public Sub RecycleTurnsAPastPlanIntoTheWorkingListThatSavesForANewDate()
-        Using run As New ProgramRun()
+        Using run As New ProgramRun(start:=False)
+            ' A title with digits in it is taken up whole.
+            ProgramRun.WriteSong("Psalm 23", "1. The Lord is my shepherd")
+            run.Open()
             ProgramRun.AddSongRow("Amazing Grace", "12")
             ProgramRun.AddSongRow("Holy Holy Holy", "3")
+            ProgramRun.AddSongRow("Psalm 23", "45")
             run.ChooseUser("Ann")
             Dim past = ProgramRun.Sunday.AddDays(-7)
             run.Home.DTP1.Value = past
-            run.AddToPlan("Amazing Grace", "Holy Holy Holy")
+            run.AddToPlan("Amazing Grace", "Holy Holy Holy", "Psalm 23")
             run.Home.cmdSave.PerformClick()
             run.Home.cmdClear.PerformClick()
             run.Home.DTP1.Value = past.AddDays(-7)
             run.Home.DTP1.Value = past
 
             run.Home.cmdRecycle.PerformClick()
-            Assert.Equal({"Amazing Grace", "Holy Holy Holy"}, run.Home.selectedSongs.Items.Cast(Of String)())
-            Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy"}, run.Home.RTB1.Lines.Where(Function(l) l <> "").ToArray())
+            Assert.Equal({"Amazing Grace", "Holy Holy Holy", "Psalm 23"}, run.Home.selectedSongs.Items.Cast(Of String)())
+            Assert.Equal({"12 - Amazing Grace", "3 - Holy Holy Holy", "45 - Psalm 23"}, run.Home.RTB1.Lines.Where(Function(l) l <> "").ToArray())
             run.Home.DTP1.Value = ProgramRun.Sunday
             run.Home.cmdSave.PerformClick()
             Assert.Equal("Plan Saved for Ann", run.Shown.Last())
-            Assert.Equal(2, ProgramRun.Query("SELECT usedID FROM history WHERE usedDate = ?", Day(ProgramRun.Sunday)).Count)
+            Assert.Equal(3, ProgramRun.Query("SELECT usedID FROM history WHERE usedDate = ?", Day(ProgramRun.Sunday)).Count)
         End Using
     End Sub
 
@@ -207,14 +211,16 @@ Public Class PlanTests
             run.Open()
             ProgramRun.AddSongRow("Amazing Grace", "12", "G")
             ProgramRun.AddSongRow("Holy Holy Holy", "3", "Eb")
-            ProgramRun.AddSongRow(longTitle, "8", "C")
+            ' No key or start note is stored for it, so it gets none, not the song before's.
+            ProgramRun.AddSongRow(longTitle, "8", Nothing)
+            ProgramRun.Query("UPDATE songs SET startNote = NULL WHERE songTitle = ?", longTitle)
             run.AddToPlan("Amazing Grace", "Holy Holy Holy", longTitle)
             run.Home.ReportToolStripMenuItem1.PerformClick()
             run.Home.SongLeaderListToolStripMenuItem.PerformClick()
             Dim report = Application.OpenForms.OfType(Of frmReport)().Single()
             Assert.Equal(3, Module1._numLines)
-            Assert.Equal({"12 - Amazing Grace G-D", "3 - Holy Holy Holy Eb-D"},
-                         Enumerable.Range(0, 2).Select(Function(i) Module1._rSongNumber(i) & " - " & Module1._rSong(i) & " " & Module1._rKey(i) & "-" & Module1._rStartNote(i)))
+            Assert.Equal({"12 - Amazing Grace G-D", "3 - Holy Holy Holy Eb-D", "8 - " & longTitle & " -"},
+                         Enumerable.Range(0, 3).Select(Function(i) Module1._rSongNumber(i) & " - " & Module1._rSong(i) & " " & Module1._rKey(i) & "-" & Module1._rStartNote(i)))
             Dim pages As Integer = 0
             AddHandler report.PrintDocument1.PrintPage, Sub() pages += 1
             report.PrintPreviewControl1.InvalidatePreview()
