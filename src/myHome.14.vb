@@ -266,10 +266,11 @@ Partial Public Class myHome
             Exit Sub
         End If
         setUpDeepIndex()
-        ' cmdCompare's extraction leaves the song's lyrics, without its credit lines, in RTB2. A
-        ' song whose file is missing has been reported there and gets no index.
+        ' cmdCompare's extraction leaves the song's lyrics, without its credit lines, in RTB2, and
+        ' _selThemeSong holding the title again. A song whose file is missing has been reported
+        ' there, keeps its path in _selThemeSong and gets no index.
         Button4_Click_2(sender, e)
-        If Not IO.File.Exists(_selThemeSong) Then Exit Sub
+        If _selThemeSong <> ComboBox1.SelectedItem.ToString Then Exit Sub
         Try
             SQLConn.Close()
             SQLConn.Open()

@@ -232,6 +232,11 @@ Public Class IndexTests
             run.Home.SelectedSongToolStripMenuItem.PerformClick()
             Assert.Equal("Holy Holy Holy indexed.", run.Shown.Last())
             Assert.Equal(vbCrLf & " Holy Holy Holy first line" & vbCrLf & "Holy Holy Holy verse one end" & vbCrLf & " Holy Holy Holy second verse" & vbCrLf & "Holy Holy Holy verse two end", Lyrics("Holy Holy Holy"))
+            ' A song whose file is missing is reported and keeps the index it has.
+            File.Delete(ProgramRun.Library & "H/Holy Holy Holy.ppt")
+            run.Home.SelectedSongToolStripMenuItem.PerformClick()
+            Assert.StartsWith("Holy Holy Holy not found", run.Shown.Last())
+            Assert.EndsWith("verse two end", Lyrics("Holy Holy Holy"))
 
             ' Load shows btnThemSearch only while an All Songs index run is unfinished.
             ProgramRun.Invoke(run.Home, "btnThemSearch_Click", Nothing, EventArgs.Empty)
