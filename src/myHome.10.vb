@@ -36,7 +36,7 @@ Partial Public Class myHome
                 ' getTheme runs once before the loop; the per-song query then reads _themeID.
                 getThemeID()
 
-                For counter = 0 To comboBoxCount
+                For counter = 0 To comboBoxCount - 1
                     ComboBox1.SelectedIndex = counter
 
                     _selThemeSong = ComboBox1.SelectedItem.ToString
@@ -49,7 +49,7 @@ Partial Public Class myHome
                     ' connection is closed before every Open.
                     SQLConn.Close()
                     Try
-                        getThemeCMD = "SELECT themeID, songID FROM themes WHERE themeID = ? AND songID = ?"
+                        getThemeCMD = "SELECT themeID, songID FROM songsByTheme WHERE themeID = ? AND songID = ?"
                         SQLCMD = New OleDb.OleDbCommand(getThemeCMD, SQLConn)
                         ' OleDb binds ? placeholders by position, not by name, so the Add order
                         ' must match the SQL: themeID, then songID.
@@ -78,7 +78,8 @@ Partial Public Class myHome
                     continueChk = True
                 Next
 
-            Catch
+            Catch ex As Exception
+                MsgBox(ex.Message, , "Song Solution")
             End Try
         Else
             MsgBox("Indexing Action Cancelled", , "Song Solution")
@@ -154,8 +155,9 @@ Partial Public Class myHome
                 SQLCMD.ExecuteNonQuery()
                 SQLConn.Close()
             Catch ex As Exception
-                MsgBox("Failed adding theme '" & _findTheme & "' to database " & ex.Message)
+                MsgBox("Failed adding theme '" & _selTheme & "' to database " & ex.Message)
                 SQLConn.Close()
+                Exit Sub
             Finally
                 SQLConn.Close()
             End Try
@@ -275,7 +277,10 @@ Partial Public Class myHome
                 Button10.Text = txtSearch.Text
                 ComboBox1.Items.Clear()
                 ' An empty theme name ends the whole run, not just this theme.
-                If txtSearch.Text = "" Then Exit Sub
+                If txtSearch.Text = "" Then
+                    SQLConn3.Close()
+                    Exit Sub
+                End If
                 txtSearch.Text = Replace(txtSearch.Text, "'", "")
                 _selTheme = Replace(txtSearch.Text, "'", "")
 
@@ -310,7 +315,7 @@ Partial Public Class myHome
                         SQLCMD.ExecuteNonQuery()
                         SQLConn.Close()
                     Catch ex As Exception
-                        MsgBox("Failed adding theme '" & _findTheme & "' to database " & ex.Message)
+                        MsgBox("Failed adding theme '" & _selTheme & "' to database " & ex.Message)
                         SQLConn.Close()
                     Finally
                         SQLConn.Close()
@@ -389,7 +394,9 @@ Partial Public Class myHome
                     SQLConn.Close()
                 End Try
             Loop
+            ' The reader has given every theme and its connection is closed, so there is no next pass.
             SQLConn3.Close()
+            Exit For
         Next counter
 
     End Sub
@@ -452,6 +459,7 @@ Partial Public Class myHome
                 Next counter
 
             Catch
+                SQLConn.Close()
             End Try
         End If
     End Sub

@@ -131,11 +131,15 @@ Public Class IndexTests
             run.Answer("No")
             run.Home.cmdIndexAll.PerformClick()
             Assert.Equal("Indexing Action Cancelled", run.Shown.Last())
-            For i = 1 To 2
-                run.Answer("Yes")
-                run.Home.IndexAllSongsToWordToolStripMenuItem.PerformClick()
-            Next
+            run.Answer("Yes")
+            run.Home.IndexAllSongsToWordToolStripMenuItem.PerformClick()
             Assert.Equal(ProgramRun.Songs, Linked("second"))
+            ' A second run passes over the songs already linked, without opening them.
+            run.Shown.Clear()
+            run.Answer("Yes")
+            run.Home.IndexAllSongsToWordToolStripMenuItem.PerformClick()
+            Assert.Equal(ProgramRun.Songs, Linked("second"))
+            Assert.DoesNotContain(run.Shown, Function(m) m.StartsWith("Indexing of"))
         End Using
     End Sub
 
