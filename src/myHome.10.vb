@@ -700,7 +700,7 @@ Partial Public Class myHome
     Private Sub txtNumber_KeyDown(sender As Object, e As KeyEventArgs) Handles txtNumber.KeyDown
         ' Enter moves the song list to the next entry.
         If e.KeyCode = Keys.Enter Then
-            ComboBox1.SelectedIndex = ComboBox1.SelectedIndex + 1
+            If ComboBox1.SelectedIndex < ComboBox1.Items.Count - 1 Then ComboBox1.SelectedIndex = ComboBox1.SelectedIndex + 1
 
         End If
     End Sub

@@ -73,6 +73,9 @@ Public Class BrowseTests
             Assert.Equal("Holy Holy Holy", run.Home.ComboBox1.SelectedItem)
             Press(run.Home.txtNumber, Keys.Enter)
             Assert.Equal("Zion Stands", run.Home.ComboBox1.SelectedItem)
+            ' Enter on the last song leaves it chosen.
+            Press(run.Home.txtNumber, Keys.Enter)
+            Assert.Equal("Zion Stands", run.Home.ComboBox1.SelectedItem)
             run.Home.txtNumber.Text = "77"
             Assert.Equal("", run.Home.ComboBox1.Text)
             run.Home.txtNumber.Text = "x"
