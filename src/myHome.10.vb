@@ -508,6 +508,8 @@ Partial Public Class myHome
     End Sub
 
     Private Sub cmdKeySig_Click(sender As Object, e As EventArgs) Handles cmdKeySig.Click
+        ' The slide shown before is replaced, so its stream is closed and its file can be deleted.
+        If _myFileStream IsNot Nothing Then _myFileStream.Close()
         deleteMyFiles()
         If ComboBox1.SelectedItem = "" Then
             MsgBox("Please select a song from the list of available songs.", , "No Song Selected")
@@ -532,10 +534,11 @@ Partial Public Class myHome
                 loadSlides()
                 If System.IO.File.Exists("C:\Program Files (x86)\PHSF\Temp\Key1.jpg") Then
 
-                    ' The file is opened read-only and the stream is closed after loading.
-                    _myFileStream = New System.IO.FileStream("C:\Program Files (x86)\PHSF\Temp\Key1.jpg", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    ' The file is opened read-only; the image needs the stream open while it is
+                    ' shown, so the stream is closed where the image is disposed or replaced. The
+                    ' song form and the projector may write their own slide pictures over it meanwhile.
+                    _myFileStream = New System.IO.FileStream("C:\Program Files (x86)\PHSF\Temp\Key1.jpg", System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                     PBKey.Image = Image.FromStream(_myFileStream)
-                    _myFileStream.Close()
                     PBKey.Visible = True
                     SlideBox.Visible = True
                 End If
@@ -636,6 +639,7 @@ Partial Public Class myHome
         ' into PBKey.
         If SlideBox.Visible = True Then
             PBKey.Image.Dispose()
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
             PBKey.Image = Nothing
         End If
         If _sameSong = False Then

@@ -219,8 +219,11 @@ Partial Public Class myHome
             _totalSlideCount = _totalSlides
         End If
         If System.IO.File.Exists("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg") = True Then
-            ' Bitmap.FromStream needs its stream to stay open for as long as the image is in use.
-            _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read)
+            ' Bitmap.FromStream needs its stream to stay open for as long as the image is in use, so
+            ' the shown image and its stream are let go here, as the next slide replaces them.
+            If PBKey.Image IsNot Nothing Then PBKey.Image.Dispose()
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
+            _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
             PBKey.Visible = True
             SlideBox.Visible = True
@@ -229,23 +232,24 @@ Partial Public Class myHome
 
     Private Sub cmdFwd_Click(sender As Object, e As EventArgs) Handles cmdFwd.Click
         If _totalSlideCount = 0 Then _totalSlideCount = 1
-        If _totalSlideCount = _totalSlides Then _totalSlideCount = 1
         Dim current As Integer = _totalSlideCount
         If System.IO.File.Exists("C:\Program Files (x86)\PHSF\Temp\" & "Key" & current.ToString & ".jpg") = True Then
-            ' The shown image is disposed before the next one is loaded, so the file it came from
-            ' is released.
+            ' The shown image and the stream it needs are let go before the next one is loaded,
+            ' so the file it came from is released.
             PBKey.Image.Dispose()
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
         End If
+        ' Forward from the last slide shows slide 1.
+        If _totalSlideCount = _totalSlides Then _totalSlideCount = 0
         _totalSlideCount = _totalSlideCount + 1
         ' No image is loaded past _totalSlides.
         If _totalSlideCount <= _totalSlides Then
             If System.IO.File.Exists("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg") = True Then
-                _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read)
+                _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
                 PBKey.Visible = True
                 SlideBox.Visible = True
             End If
-            _myFileStream.Close()
         End If
     End Sub
     Private Sub cmdClsPrev_Click(sender As Object, e As EventArgs) Handles cmdClsPrev.Click
@@ -259,10 +263,11 @@ Partial Public Class myHome
             delyi.Delete()
         Else
             PBKey.Visible = True
-            ' In multi-slide mode the image came from a stream, so the image and the stream
-            ' reference are both dropped.
+            ' In multi-slide mode the image came from a stream, so the image is disposed and the
+            ' stream closed.
             PBKey.Image.Dispose()
             PBKey.Image = Nothing
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
             _myFileStream = Nothing
         End If
         PBKey.Visible = False

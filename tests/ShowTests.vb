@@ -229,7 +229,12 @@ Public Class ShowTests
                 button.PerformClick()
                 steps.Add(Module1._totalSlideCount)
             Next
-            Assert.Equal({2, 1, 4, 2}, steps)
+            ' Forward from the last slide shows the first.
+            Assert.Equal({2, 1, 4, 1}, steps)
+            ' The song form's Cancel clears the slide pictures; paging the preview left open finds none.
+            run.Home.UpdateSongToolStripMenuItem.PerformClick()
+            Application.OpenForms.OfType(Of frmSong)().Single().cmdCancel.PerformClick()
+            run.Home.cmdFwd.PerformClick()
             run.Home.cmdClsPrev.PerformClick()
             Assert.False(run.Home.PBKey.Visible)
             Assert.False(run.Home.SlideBox.Visible)
