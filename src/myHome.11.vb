@@ -137,10 +137,9 @@ Partial Public Class myHome
                     System.IO.File.Copy("C:\Program Files (x86)\PHSF\Temp\PHSFCompacted.accdb", "C:\Program Files (x86)\PHSF\PHSF.accdb", True)
                     System.IO.File.Delete("C:\Program Files (x86)\PHSF\Temp\PHSFCompacted.accdb")
                 End If
-                ' Directory.Delete without the recursive flag needs Temp to be empty, which
-                ' includes the Key*.jpg preview images that the slide buttons read from this same
-                ' folder.
-                If Directory.Exists("C:\Program Files (x86)\PHSF\Temp") Then Directory.Delete("C:\Program Files (x86)\PHSF\Temp")
+                ' Temp is removed only when empty: the Key*.jpg preview images that the slide
+                ' buttons read from this same folder stay while a preview may still show them.
+                If Directory.Exists("C:\Program Files (x86)\PHSF\Temp") AndAlso Directory.GetFileSystemEntries("C:\Program Files (x86)\PHSF\Temp").Length = 0 Then Directory.Delete("C:\Program Files (x86)\PHSF\Temp")
                 MsgBox("Database Repair Complete", MsgBoxStyle.Information, "Song Solution Database Repaired")
             Else
                 MsgBox("Action Canceled", MsgBoxStyle.OkOnly, "Song Solution")
@@ -148,11 +147,9 @@ Partial Public Class myHome
             sDateToday = Nothing
         Else  'NETWORK DB update
             SQLConn.Close()
-            ' nPath is everything before the first uppercase P in the database path, so
-            ' "\\Srv\share\PHSF.accdb" gives "\\Srv\share\"; no folder name in the path may
-            ' contain an uppercase P, because Split on a Char is case-sensitive and ignores Option
-            ' Compare Text.
-            Dim nPath As String = My.Settings.dataBase.ToString.Split("P"c)(0)
+            ' nPath is the folder that holds the database, with its closing separator, so
+            ' "\\Srv\Public\PHSF.accdb" gives "\\Srv\Public\".
+            Dim nPath As String = My.Settings.dataBase.ToString.Substring(0, My.Settings.dataBase.ToString.LastIndexOfAny({"\"c, "/"c}) + 1)
             If Not Directory.Exists(nPath & "Temp") Then
                 Directory.CreateDirectory(nPath & "Temp")
             End If

@@ -313,7 +313,7 @@ Public Class IndexTests
             run.Home.UseNetworkDatabaseToolStripMenuItem.PerformClick()
             Assert.Equal("Action Canceled", run.Shown.Last())
 
-            Dim networkFile As String = Path.Combine(run.Folder, "share", "PHSF.accdb")
+            Dim networkFile As String = Path.Combine(run.Folder, "Public", "PHSF.accdb")
             Directory.CreateDirectory(Path.GetDirectoryName(networkFile))
             File.Copy(ProgramRun.Database, networkFile)
             run.Answer("Yes")
@@ -328,6 +328,12 @@ Public Class IndexTests
             Assert.Equal(networkFile, settings.dataBase)
             Assert.Equal("Provider=Microsoft.ACE.OLEDB.15.0;Data Source=" & networkFile, settings.myConnection)
             Assert.True(settings.DBUpdate)
+
+            ' Compact & Repair works beside the network database: the compacted file and a dated backup.
+            run.Answer("Yes")
+            run.Home.CompactAndRepairDatabaseToolStripMenuItem.PerformClick()
+            Assert.Equal("Database Repair Complete", run.Shown.Last())
+            Assert.Equal(2, Directory.GetFiles(Path.GetDirectoryName(networkFile), "PHSF*.accdb").Length)
         End Using
     End Sub
 
