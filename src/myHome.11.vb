@@ -343,7 +343,7 @@ Partial Public Class myHome
     End Sub
 
     Private Sub cmdHx_Click(sender As Object, e As EventArgs) Handles cmdHx.Click
-        If DTPShow.Value = Today Then
+        If DTPShow.Value.Date = Today Then
             MsgBox("Please select a past date, then click this button again!", MsgBoxStyle.OkOnly, "Song Solution")
             Exit Sub
         End If
@@ -368,6 +368,7 @@ Partial Public Class myHome
         Catch ex As Exception
             MsgBox("Cannot find a record on this date." & ex.Message.ToString, MsgBoxStyle.OkOnly, "No Worship Plan Exists")
         Finally
+            SQLConn.Close()
         End Try
         ' When the query throws, the list is empty, so this second message follows the first.
         If selectedSongs.Items.Count = 0 Then
