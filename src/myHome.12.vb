@@ -8,6 +8,9 @@ Partial Public Class myHome
     Inherits System.Windows.Forms.Form
 
     Private Sub myHome_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+        ' The saved window state, centering and dark mode are applied at the first activation
+        ' only, so a window the user has since sized, moved or recoloured stays as it is.
+        Static activatedBefore As Boolean
         Try
             If File.Exists("C:\Program Files (x86)\PHSF\PHSF_Updater.exe") Then
             Else
@@ -42,11 +45,11 @@ Partial Public Class myHome
         Catch ex As Exception
         End Try
 
-        Me.WindowState = My.Settings.userScreen
+        If Not activatedBefore Then Me.WindowState = My.Settings.userScreen
         If My.Settings.userScreen = 0 Then
             FullScreenToolStripMenuItem1.Checked = False
             NormalToolStripMenuItem1.Checked = True
-            Me.CenterToScreen()
+            If Not activatedBefore Then Me.CenterToScreen()
         ElseIf My.Settings.userScreen = 2 Then
             FullScreenToolStripMenuItem1.Checked = True
             NormalToolStripMenuItem1.Checked = False
@@ -69,7 +72,7 @@ Partial Public Class myHome
         End If
 
         If My.Settings.darkMode = True Then
-            DarkMode()
+            If Not activatedBefore Then DarkMode()
             DarkToolStripMenuItem.Checked = True
             LightToolStripMenuItem.Checked = False
         Else
@@ -97,6 +100,7 @@ Partial Public Class myHome
         songUse.Font = selectedSongs.Font
         ComboBox1.Font = selectedSongs.Font
         getDisplaySetting()
+        activatedBefore = True
     End Sub
     Private Sub CloseToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles CloseToolStripMenuItem.Click
         ' End skips the Closing handler, so the item exits the way the Exit button does, which

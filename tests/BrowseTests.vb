@@ -288,6 +288,10 @@ Public Class BrowseTests
             run.Home.NormalToolStripMenuItem1.PerformClick()
             Assert.Equal(0, settings.userScreen)
             Assert.False(run.Home.FullScreenToolStripMenuItem1.Checked)
+            ' A window the user moved keeps its place when the user comes back to it.
+            run.Home.Location = New Point(3, 4)
+            ProgramRun.Invoke(run.Home, "OnActivated", EventArgs.Empty)
+            Assert.Equal(New Point(3, 4), run.Home.Location)
 
             run.AddToPlan("Amazing Grace")
             run.Home.ReportToolStripMenuItem1.PerformClick()
