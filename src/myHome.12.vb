@@ -361,7 +361,7 @@ Partial Public Class myHome
 
                 End If
             Loop
-            _numberOfPages = CInt(totalResults / 45)
+            _numberOfPages = Math.Max(1, CInt(Math.Ceiling(totalResults / 45)))
             RTB2.Text = totalResults.ToString & " Total Selections Counted Since: " & _oldDate & vbNewLine & RTB2.Text
             SQLConn.Close()
         Catch ex As Exception
@@ -445,9 +445,11 @@ Partial Public Class myHome
                     totalResults = totalResults + 1
                 End If
             Loop
-            _numberOfPages = CInt(totalResults / 45)
+            _numberOfPages = Math.Max(1, CInt(Math.Ceiling(totalResults / 45)))
             SQLConn.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
+            Exit Sub
         Finally
             SQLConn.Close()
         End Try
@@ -464,14 +466,14 @@ Partial Public Class myHome
                 End If
             Loop
             RTB2.Text = totalResults.ToString & " Total Selections Counted Since " & tmpData & vbNewLine & RTB2.Text
-            RTB2.Find("Total Selections Counted Since: " & tmpData)
+            RTB2.Find("Total Selections Counted Since " & tmpData)
             'Now redo the font in the RTB
             RTB2.SelectionFont = New Font(RTB2.Font, FontStyle.Bold)
             RTB2.SelectAll()
             RTB2.Copy()
             tmpData = Nothing
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
         totalResults = 0
         SQLConn.Close()
@@ -542,7 +544,7 @@ Partial Public Class myHome
 
             Loop
             If totalResults > 45 Then
-                _numberOfPages = CInt(totalResults / 45)
+                _numberOfPages = CInt(Math.Ceiling(totalResults / 45))
             End If
             _oldDate = Replace(_oldDate, "#", "")
             latestDate = Replace(latestDate, "#", "")

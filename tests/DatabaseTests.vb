@@ -65,11 +65,14 @@ Public Class DatabaseTests
             Assert.Contains("2 Total Selections Counted Since: " & Today.AddMonths(-6).ToShortDateString, Report())
             Assert.Contains("Holy Holy Holy - 2", Report())
             Assert.Contains("Amazing Grace - 1", Report())
+            ' A report shorter than a page still lays out its one page.
+            Assert.Equal(1, Application.OpenForms.OfType(Of frmReport)().Last().PrintPreviewControl1.Rows)
             run.Home.PreviousTwelveMonthsToolStripMenuItem.PerformClick()
             Assert.Contains("Amazing Grace - 2", Report())
             run.Home.AllTimeToolStripMenuItem.PerformClick()
             Assert.Contains("Holy Holy Holy - 3", Report())
             Assert.Contains("Since " & Today.AddMonths(-20).ToShortDateString, Report())
+            Assert.Equal(1, Application.OpenForms.OfType(Of frmReport)().Last().PrintPreviewControl1.Rows)
         End Using
     End Sub
 
