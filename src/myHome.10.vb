@@ -36,7 +36,7 @@ Partial Public Class myHome
                 ' getTheme runs once before the loop; the per-song query then reads _themeID.
                 getThemeID()
 
-                For counter = 0 To comboBoxCount
+                For counter = 0 To comboBoxCount - 1
                     ComboBox1.SelectedIndex = counter
 
                     _selThemeSong = ComboBox1.SelectedItem.ToString
@@ -49,7 +49,7 @@ Partial Public Class myHome
                     ' connection is closed before every Open.
                     SQLConn.Close()
                     Try
-                        getThemeCMD = "SELECT themeID, songID FROM themes WHERE themeID = ? AND songID = ?"
+                        getThemeCMD = "SELECT themeID, songID FROM songsByTheme WHERE themeID = ? AND songID = ?"
                         SQLCMD = New OleDb.OleDbCommand(getThemeCMD, SQLConn)
                         ' OleDb binds ? placeholders by position, not by name, so the Add order
                         ' must match the SQL: themeID, then songID.
@@ -78,7 +78,8 @@ Partial Public Class myHome
                     continueChk = True
                 Next
 
-            Catch
+            Catch ex As Exception
+                MsgBox(ex.Message, , "Song Solution")
             End Try
         Else
             MsgBox("Indexing Action Cancelled", , "Song Solution")
@@ -154,8 +155,9 @@ Partial Public Class myHome
                 SQLCMD.ExecuteNonQuery()
                 SQLConn.Close()
             Catch ex As Exception
-                MsgBox("Failed adding theme '" & _findTheme & "' to database " & ex.Message)
+                MsgBox("Failed adding theme '" & _selTheme & "' to database " & ex.Message)
                 SQLConn.Close()
+                Exit Sub
             Finally
                 SQLConn.Close()
             End Try
@@ -275,7 +277,10 @@ Partial Public Class myHome
                 Button10.Text = txtSearch.Text
                 ComboBox1.Items.Clear()
                 ' An empty theme name ends the whole run, not just this theme.
-                If txtSearch.Text = "" Then Exit Sub
+                If txtSearch.Text = "" Then
+                    SQLConn3.Close()
+                    Exit Sub
+                End If
                 txtSearch.Text = Replace(txtSearch.Text, "'", "")
                 _selTheme = Replace(txtSearch.Text, "'", "")
 
@@ -310,7 +315,7 @@ Partial Public Class myHome
                         SQLCMD.ExecuteNonQuery()
                         SQLConn.Close()
                     Catch ex As Exception
-                        MsgBox("Failed adding theme '" & _findTheme & "' to database " & ex.Message)
+                        MsgBox("Failed adding theme '" & _selTheme & "' to database " & ex.Message)
                         SQLConn.Close()
                     Finally
                         SQLConn.Close()
@@ -389,7 +394,9 @@ Partial Public Class myHome
                     SQLConn.Close()
                 End Try
             Loop
+            ' The reader has given every theme and its connection is closed, so there is no next pass.
             SQLConn3.Close()
+            Exit For
         Next counter
 
     End Sub
@@ -452,6 +459,7 @@ Partial Public Class myHome
                 Next counter
 
             Catch
+                SQLConn.Close()
             End Try
         End If
     End Sub
@@ -500,6 +508,8 @@ Partial Public Class myHome
     End Sub
 
     Private Sub cmdKeySig_Click(sender As Object, e As EventArgs) Handles cmdKeySig.Click
+        ' The slide shown before is replaced, so its stream is closed and its file can be deleted.
+        If _myFileStream IsNot Nothing Then _myFileStream.Close()
         deleteMyFiles()
         If ComboBox1.SelectedItem = "" Then
             MsgBox("Please select a song from the list of available songs.", , "No Song Selected")
@@ -524,10 +534,11 @@ Partial Public Class myHome
                 loadSlides()
                 If System.IO.File.Exists("C:\Program Files (x86)\PHSF\Temp\Key1.jpg") Then
 
-                    ' The file is opened read-only and the stream is closed after loading.
-                    _myFileStream = New System.IO.FileStream("C:\Program Files (x86)\PHSF\Temp\Key1.jpg", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                    ' The file is opened read-only; the image needs the stream open while it is
+                    ' shown, so the stream is closed where the image is disposed or replaced. The
+                    ' song form and the projector may write their own slide pictures over it meanwhile.
+                    _myFileStream = New System.IO.FileStream("C:\Program Files (x86)\PHSF\Temp\Key1.jpg", System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                     PBKey.Image = Image.FromStream(_myFileStream)
-                    _myFileStream.Close()
                     PBKey.Visible = True
                     SlideBox.Visible = True
                 End If
@@ -628,6 +639,7 @@ Partial Public Class myHome
         ' into PBKey.
         If SlideBox.Visible = True Then
             PBKey.Image.Dispose()
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
             PBKey.Image = Nothing
         End If
         If _sameSong = False Then
@@ -692,7 +704,7 @@ Partial Public Class myHome
     Private Sub txtNumber_KeyDown(sender As Object, e As KeyEventArgs) Handles txtNumber.KeyDown
         ' Enter moves the song list to the next entry.
         If e.KeyCode = Keys.Enter Then
-            ComboBox1.SelectedIndex = ComboBox1.SelectedIndex + 1
+            If ComboBox1.SelectedIndex < ComboBox1.Items.Count - 1 Then ComboBox1.SelectedIndex = ComboBox1.SelectedIndex + 1
 
         End If
     End Sub

@@ -137,10 +137,9 @@ Partial Public Class myHome
                     System.IO.File.Copy("C:\Program Files (x86)\PHSF\Temp\PHSFCompacted.accdb", "C:\Program Files (x86)\PHSF\PHSF.accdb", True)
                     System.IO.File.Delete("C:\Program Files (x86)\PHSF\Temp\PHSFCompacted.accdb")
                 End If
-                ' Directory.Delete without the recursive flag needs Temp to be empty, which
-                ' includes the Key*.jpg preview images that the slide buttons read from this same
-                ' folder.
-                If Directory.Exists("C:\Program Files (x86)\PHSF\Temp") Then Directory.Delete("C:\Program Files (x86)\PHSF\Temp")
+                ' Temp is removed only when empty: the Key*.jpg preview images that the slide
+                ' buttons read from this same folder stay while a preview may still show them.
+                If Directory.Exists("C:\Program Files (x86)\PHSF\Temp") AndAlso Directory.GetFileSystemEntries("C:\Program Files (x86)\PHSF\Temp").Length = 0 Then Directory.Delete("C:\Program Files (x86)\PHSF\Temp")
                 MsgBox("Database Repair Complete", MsgBoxStyle.Information, "Song Solution Database Repaired")
             Else
                 MsgBox("Action Canceled", MsgBoxStyle.OkOnly, "Song Solution")
@@ -148,11 +147,9 @@ Partial Public Class myHome
             sDateToday = Nothing
         Else  'NETWORK DB update
             SQLConn.Close()
-            ' nPath is everything before the first uppercase P in the database path, so
-            ' "\\Srv\share\PHSF.accdb" gives "\\Srv\share\"; no folder name in the path may
-            ' contain an uppercase P, because Split on a Char is case-sensitive and ignores Option
-            ' Compare Text.
-            Dim nPath As String = My.Settings.dataBase.ToString.Split("P"c)(0)
+            ' nPath is the folder that holds the database, with its closing separator, so
+            ' "\\Srv\Public\PHSF.accdb" gives "\\Srv\Public\".
+            Dim nPath As String = My.Settings.dataBase.ToString.Substring(0, My.Settings.dataBase.ToString.LastIndexOfAny({"\"c, "/"c}) + 1)
             If Not Directory.Exists(nPath & "Temp") Then
                 Directory.CreateDirectory(nPath & "Temp")
             End If
@@ -219,8 +216,11 @@ Partial Public Class myHome
             _totalSlideCount = _totalSlides
         End If
         If System.IO.File.Exists("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg") = True Then
-            ' Bitmap.FromStream needs its stream to stay open for as long as the image is in use.
-            _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read)
+            ' Bitmap.FromStream needs its stream to stay open for as long as the image is in use, so
+            ' the shown image and its stream are let go here, as the next slide replaces them.
+            If PBKey.Image IsNot Nothing Then PBKey.Image.Dispose()
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
+            _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
             PBKey.Visible = True
             SlideBox.Visible = True
@@ -229,23 +229,24 @@ Partial Public Class myHome
 
     Private Sub cmdFwd_Click(sender As Object, e As EventArgs) Handles cmdFwd.Click
         If _totalSlideCount = 0 Then _totalSlideCount = 1
-        If _totalSlideCount = _totalSlides Then _totalSlideCount = 1
         Dim current As Integer = _totalSlideCount
         If System.IO.File.Exists("C:\Program Files (x86)\PHSF\Temp\" & "Key" & current.ToString & ".jpg") = True Then
-            ' The shown image is disposed before the next one is loaded, so the file it came from
-            ' is released.
+            ' The shown image and the stream it needs are let go before the next one is loaded,
+            ' so the file it came from is released.
             PBKey.Image.Dispose()
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
         End If
+        ' Forward from the last slide shows slide 1.
+        If _totalSlideCount = _totalSlides Then _totalSlideCount = 0
         _totalSlideCount = _totalSlideCount + 1
         ' No image is loaded past _totalSlides.
         If _totalSlideCount <= _totalSlides Then
             If System.IO.File.Exists("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg") = True Then
-                _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read)
+                _myFileStream = New FileStream("C:\Program Files (x86)\PHSF\Temp\" & "Key" & _totalSlideCount.ToString & ".jpg", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 PBKey.Image = System.Drawing.Bitmap.FromStream(_myFileStream)
                 PBKey.Visible = True
                 SlideBox.Visible = True
             End If
-            _myFileStream.Close()
         End If
     End Sub
     Private Sub cmdClsPrev_Click(sender As Object, e As EventArgs) Handles cmdClsPrev.Click
@@ -259,10 +260,11 @@ Partial Public Class myHome
             delyi.Delete()
         Else
             PBKey.Visible = True
-            ' In multi-slide mode the image came from a stream, so the image and the stream
-            ' reference are both dropped.
+            ' In multi-slide mode the image came from a stream, so the image is disposed and the
+            ' stream closed.
             PBKey.Image.Dispose()
             PBKey.Image = Nothing
+            If _myFileStream IsNot Nothing Then _myFileStream.Close()
             _myFileStream = Nothing
         End If
         PBKey.Visible = False
@@ -341,7 +343,7 @@ Partial Public Class myHome
     End Sub
 
     Private Sub cmdHx_Click(sender As Object, e As EventArgs) Handles cmdHx.Click
-        If DTPShow.Value = Today Then
+        If DTPShow.Value.Date = Today Then
             MsgBox("Please select a past date, then click this button again!", MsgBoxStyle.OkOnly, "Song Solution")
             Exit Sub
         End If
@@ -366,6 +368,7 @@ Partial Public Class myHome
         Catch ex As Exception
             MsgBox("Cannot find a record on this date." & ex.Message.ToString, MsgBoxStyle.OkOnly, "No Worship Plan Exists")
         Finally
+            SQLConn.Close()
         End Try
         ' When the query throws, the list is empty, so this second message follows the first.
         If selectedSongs.Items.Count = 0 Then

@@ -73,6 +73,9 @@ Public Class BrowseTests
             Assert.Equal("Holy Holy Holy", run.Home.ComboBox1.SelectedItem)
             Press(run.Home.txtNumber, Keys.Enter)
             Assert.Equal("Zion Stands", run.Home.ComboBox1.SelectedItem)
+            ' Enter on the last song leaves it chosen.
+            Press(run.Home.txtNumber, Keys.Enter)
+            Assert.Equal("Zion Stands", run.Home.ComboBox1.SelectedItem)
             run.Home.txtNumber.Text = "77"
             Assert.Equal("", run.Home.ComboBox1.Text)
             run.Home.txtNumber.Text = "x"
@@ -302,6 +305,10 @@ Public Class BrowseTests
             run.Home.NormalToolStripMenuItem1.PerformClick()
             Assert.Equal(0, settings.userScreen)
             Assert.False(run.Home.FullScreenToolStripMenuItem1.Checked)
+            ' A window the user moved keeps its place when the user comes back to it.
+            run.Home.Location = New Point(3, 4)
+            ProgramRun.Invoke(run.Home, "OnActivated", EventArgs.Empty)
+            Assert.Equal(New Point(3, 4), run.Home.Location)
 
             run.AddToPlan("Amazing Grace")
             run.Home.ReportToolStripMenuItem1.PerformClick()

@@ -131,11 +131,15 @@ Public Class IndexTests
             run.Answer("No")
             run.Home.cmdIndexAll.PerformClick()
             Assert.Equal("Indexing Action Cancelled", run.Shown.Last())
-            For i = 1 To 2
-                run.Answer("Yes")
-                run.Home.IndexAllSongsToWordToolStripMenuItem.PerformClick()
-            Next
+            run.Answer("Yes")
+            run.Home.IndexAllSongsToWordToolStripMenuItem.PerformClick()
             Assert.Equal(ProgramRun.Songs, Linked("second"))
+            ' A second run passes over the songs already linked, without opening them.
+            run.Shown.Clear()
+            run.Answer("Yes")
+            run.Home.IndexAllSongsToWordToolStripMenuItem.PerformClick()
+            Assert.Equal(ProgramRun.Songs, Linked("second"))
+            Assert.DoesNotContain(run.Shown, Function(m) m.StartsWith("Indexing of"))
         End Using
     End Sub
 
@@ -326,7 +330,7 @@ Public Class IndexTests
             run.Home.UseNetworkDatabaseToolStripMenuItem.PerformClick()
             Assert.Equal("Action Canceled", run.Shown.Last())
 
-            Dim networkFile As String = Path.Combine(run.Folder, "share", "PHSF.accdb")
+            Dim networkFile As String = Path.Combine(run.Folder, "Public", "PHSF.accdb")
             Directory.CreateDirectory(Path.GetDirectoryName(networkFile))
             File.Copy(ProgramRun.Database, networkFile)
             run.Answer("Yes")
@@ -341,6 +345,12 @@ Public Class IndexTests
             Assert.Equal(networkFile, settings.dataBase)
             Assert.Equal("Provider=Microsoft.ACE.OLEDB.15.0;Data Source=" & networkFile, settings.myConnection)
             Assert.True(settings.DBUpdate)
+
+            ' Compact & Repair works beside the network database: the compacted file and a dated backup.
+            run.Answer("Yes")
+            run.Home.CompactAndRepairDatabaseToolStripMenuItem.PerformClick()
+            Assert.Equal("Database Repair Complete", run.Shown.Last())
+            Assert.Equal(2, Directory.GetFiles(Path.GetDirectoryName(networkFile), "PHSF*.accdb").Length)
         End Using
     End Sub
 
