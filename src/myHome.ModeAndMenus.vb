@@ -54,7 +54,7 @@ Partial Public Class myHome
     End Sub
 
     Private Sub FillColorToolStripMenuItems_Click(sender As Object, e As EventArgs) Handles RedToolStripMenuItem.Click, GreenToolStripMenuItem.Click, BlueToolStripMenuItem.Click, BlackToolStripMenuItem.Click, WhiteToolStripMenuItem.Click, YellowToolStripMenuItem.Click, BlueGreenToolStripMenuItem.Click, OrangeToolStripMenuItem.Click
-        ' The same colour values as the outline colours in myHome.7.vb.
+        ' The same colour values as the outline colours in myHome.DesignMenuAndThemes.vb.
         Dim fillColors As New Dictionary(Of Object, Integer) From {
             {RedToolStripMenuItem, &HFF}, {GreenToolStripMenuItem, &H8000}, {BlueToolStripMenuItem, &HFF0000},
             {BlackToolStripMenuItem, &H0}, {WhiteToolStripMenuItem, &HFFFFFF}, {YellowToolStripMenuItem, &HFFFF},
