@@ -8,7 +8,7 @@ Partial Public Class myHome
 
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub myHome_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         ''Checks version and warns if you are out of date
 
@@ -248,16 +248,16 @@ Partial Public Class myHome
                 End Try
 
 
-                Dim sAdodb As PowerPoint.Application = Nothing
+                Dim ppApp As PowerPoint.Application = Nothing
                 Try
-                    sAdodb = New PowerPoint.Application
-                    sAdodb.Visible = True
-                    sAdodb.WindowState = PowerPoint.PpWindowState.ppWindowMinimized
+                    ppApp = New PowerPoint.Application
+                    ppApp.Visible = True
+                    ppApp.WindowState = PowerPoint.PpWindowState.ppWindowMinimized
 
                     Dim myPre As PowerPoint.Presentation
                     ' Presentations.Open arguments are ReadOnly, Untitled and WithWindow, in that
                     ' order.
-                    myPre = sAdodb.Presentations.Open(_songToOpen, MsoTriState.msoFalse, MsoTriState.msoFalse, MsoTriState.msoTrue)
+                    myPre = ppApp.Presentations.Open(_songToOpen, MsoTriState.msoFalse, MsoTriState.msoFalse, MsoTriState.msoTrue)
                     _slideCount = myPre.Slides.Count
                     With myPre.SlideShowSettings
                         ' Runs the whole show, from slide 1 to the last slide.
@@ -268,7 +268,7 @@ Partial Public Class myHome
 
                     ' Busy-waits, pumping messages so the form stays responsive, until every slide
                     ' show window has closed.
-                    While sAdodb.SlideShowWindows.Count >= 1
+                    While ppApp.SlideShowWindows.Count >= 1
                         Application.DoEvents()
                     End While
 
@@ -276,13 +276,13 @@ Partial Public Class myHome
                     myPre.Saved = True
                     myPre.Close()
                     myPre = Nothing
-                    sAdodb.Quit()
-                    sAdodb = Nothing
+                    ppApp.Quit()
+                    ppApp = Nothing
 
 
                 Catch ex As Exception
                     MsgBox("Cannot open " & _songToOpen & " - " & ex.Message, , "Song Solution")
-                    If sAdodb IsNot Nothing Then sAdodb.Quit()
+                    If ppApp IsNot Nothing Then ppApp.Quit()
                 End Try
 
             Else
@@ -302,7 +302,6 @@ Partial Public Class myHome
         'get song number
         Try
 
-            Dim mySel As Integer = ComboBox1.SelectedIndex
             Dim mySongTitle = ComboBox1.SelectedItem.ToString
 
             Dim myFolder As String
@@ -323,7 +322,7 @@ Partial Public Class myHome
             End If
         Catch ex As Exception
 
-            MsgBox("Full Song Not Found In This Collection - " & ex.Message.ToString, , "Song Not Found")
+            MsgBox("Full Song Not Found In This Collection - " & ex.Message, , "Song Not Found")
 
         End Try
     End Sub
@@ -382,8 +381,7 @@ Partial Public Class myHome
             alphanum = "ZYWVUTSRPONMLKJIHGFEDCB".ToCharArray()
 
             For Each c As Char In alphanum
-                Dim sp1 As String = CStr(c)
-                i = sp1
+                i = CStr(c)
                 On Error Resume Next
                 For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/").OrderByDescending(Function(f) f, StringComparer.OrdinalIgnoreCase)
                     ' ".ppt".Contains(".pptx") is False, so only .ppt files are listed here.
@@ -492,8 +490,7 @@ Partial Public Class myHome
             alphanum = "BCDEFGHIJKLMNOPRSTUVWYZ".ToCharArray()
 
             For Each c As Char In alphanum
-                Dim sp1 As String = CStr(c)
-                i = sp1
+                i = CStr(c)
                 On Error Resume Next
                 For Each j As String In Directory.GetFiles(s & _userFormat2 & i & "/").OrderBy(Function(f) f, StringComparer.OrdinalIgnoreCase)
                     Dim line As String
@@ -540,7 +537,7 @@ ERRHNXT:
             End If
         Catch ex As Exception
 
-            MsgBox("Check your installation path.  Make sure you have a blank Powerpoint Presentation in the folder named Blank_Presentation with the extention of ppt." & ex.Message.ToString, , "Song Solution")
+            MsgBox("Check your installation path.  Make sure you have a blank Powerpoint Presentation in the folder named Blank_Presentation with the extention of ppt." & ex.Message, , "Song Solution")
 
         End Try
     End Sub

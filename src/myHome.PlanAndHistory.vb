@@ -12,9 +12,9 @@ Partial Public Class myHome
         'Used to change the view when the Absense calendar is being used
         'Save the current setlist
         'Save the emergency setlist
-        Dim v_dto, newText As String
+        Dim dateText, newText As String
 
-        v_dto = DTP1.Value.ToShortDateString
+        dateText = DTP1.Value.ToShortDateString
         newText = ""
 
         ' OldText is taken only while no past plan is being viewed, as in the song-use view, so
@@ -54,7 +54,7 @@ Partial Public Class myHome
             SQLConn.Close()
 
             SQLCMD = New OleDb.OleDbCommand( _
-            "SELECT userID, svcPlan, usedDate, serviceID FROM servicePlan WHERE usedDate = #" & v_dto & "# AND AM = " & bAM, SQLConn)
+            "SELECT userID, svcPlan, usedDate, serviceID FROM servicePlan WHERE usedDate = #" & dateText & "# AND AM = " & bAM, SQLConn)
             SQLConn.Open()
 
             Dim r As OleDbDataReader
@@ -90,15 +90,15 @@ Partial Public Class myHome
 
             If _userNameHx <> "" Then
 
-                ' Only the first "hxText" placeholder is replaced, ignoring case.
-                RTB1.Text = Replace(RTB1.Text, "hxText", _userNameHx, 1, , 1)
+                ' Every "hxText" placeholder is replaced, ignoring case.
+                RTB1.Text = Replace(RTB1.Text, "hxText", _userNameHx, 1, , CompareMethod.Text)
                 RTB1.SelectionStart = RTB1.TextLength
                 RTB1.ScrollToCaret()
 
             End If
 
         Catch ex As Exception
-            MsgBox("Cannot load the Worship Plan for this date - " & ex.Message.ToString, , "Song Solution")
+            MsgBox("Cannot load the Worship Plan for this date - " & ex.Message, , "Song Solution")
             SQLConn.Close()
 
         Finally
@@ -195,7 +195,7 @@ Partial Public Class myHome
                     'Sermon
                     If InStr(addThis, "Sermon" & " - " & "Sermon", CompareMethod.Text) <> 0 Then
 
-                        addThis = Replace(addThis, " - " & "Sermon", "", 1, , 1)
+                        addThis = Replace(addThis, " - " & "Sermon", "", 1, , CompareMethod.Text)
 
 
                     End If
@@ -306,7 +306,7 @@ Partial Public Class myHome
 
         ' DayOfWeek 0 is Sunday. On a Sunday checkDate stays 0, which is not MsgBoxResult.No, so
         ' the save goes ahead without asking.
-        If Not DTP1.Value.DayOfWeek = 0 Then
+        If Not DTP1.Value.DayOfWeek = DayOfWeek.Sunday Then
 
             checkDate = MsgBox("The Date you have selected Is Not a SUNDAY.  Is this what you want to do?", MsgBoxStyle.YesNo, "Song Solution - Day Of Week Chosen Is Not Sunday")
 
@@ -347,10 +347,7 @@ Partial Public Class myHome
                             bAM = False
                         End If
 
-                        Dim v_RTB1, v_DTP1 As String
 
-                        v_RTB1 = RTB1.Text
-                        v_DTP1 = DTP1.Value.ToShortDateString
 
                         SQLConn.Close()
 
@@ -361,8 +358,8 @@ Partial Public Class myHome
                         SQLCMD = New OleDbCommand(insertQuery, SQLConn)
                         With SQLCMD.Parameters
                             .Add("@userID", OleDbType.VarChar).Value = _userID
-                            .Add("@svcPlan", OleDbType.VarChar).Value = v_RTB1
-                            .Add("@svcDate", OleDbType.Date).Value = v_DTP1
+                            .Add("@svcPlan", OleDbType.VarChar).Value = RTB1.Text
+                            .Add("@svcDate", OleDbType.Date).Value = DTP1.Value.ToShortDateString
                             .Add("@AM", OleDbType.Boolean).Value = bAM
                         End With
 
@@ -370,14 +367,14 @@ Partial Public Class myHome
                         SQLConn.Close()
 
                         ''Tells the user that they have been added
-                        MsgBox("Plan Saved for " & ComboBox2.Text.ToString, , "Song Solution")
+                        MsgBox("Plan Saved for " & ComboBox2.Text, , "Song Solution")
 
                     End If
                 End If
 
             Catch ex As Exception
 
-                MsgBox("Cannot save Service Plan to Database - " & ex.Message.ToString, , "Song Solution")
+                MsgBox("Cannot save Service Plan to Database - " & ex.Message, , "Song Solution")
 
             Finally
 
@@ -443,17 +440,17 @@ TheEnd:
 
                     selectedSongs.FindString(_songTitle)
                     selectedSongs.Items.Remove(_songTitle)
-                    RTB1.Text = Replace(RTB1.Text, rmvStr, "", 1, , 1)
+                    RTB1.Text = Replace(RTB1.Text, rmvStr, "", 1, , CompareMethod.Text)
 
                 Else
 
                     rmvStr = _songNumber & " - " & ComboBox1.SelectedItem.ToString & vbLf
                     selectedSongs.FindString(_songTitle)
                     selectedSongs.Items.Remove(_songTitle)
-                    RTB1.Text = Replace(RTB1.Text, rmvStr, "", 1, , 1)
+                    RTB1.Text = Replace(RTB1.Text, rmvStr, "", 1, , CompareMethod.Text)
 
                     rmvStr = _songNumber & " - " & ComboBox1.SelectedItem.ToString
-                    RTB1.Text = Replace(RTB1.Text, rmvStr, "", 1, , 1)
+                    RTB1.Text = Replace(RTB1.Text, rmvStr, "", 1, , CompareMethod.Text)
 
                 End If
 
@@ -472,12 +469,11 @@ TheEnd:
     Sub getSongID()
 
         Dim listCount As Integer = selectedSongs.Items.Count
-        Dim z As Integer = listCount - 1
-        Dim aSgSng As String
+        Dim songTitle As String
 
 
         For i = 0 To listCount - 1
-            aSgSng = selectedSongs.Items(i).ToString
+            songTitle = selectedSongs.Items(i).ToString
 
             Try
 
@@ -485,7 +481,7 @@ TheEnd:
 
                 Dim srchStmt As String = "SELECT songID FROM songs WHERE songTitle = ?"
                 SQLCMD = New OleDb.OleDbCommand(srchStmt, SQLConn)
-                SQLCMD.Parameters.Add("@songTitle", OleDbType.VarChar).Value = aSgSng
+                SQLCMD.Parameters.Add("@songTitle", OleDbType.VarChar).Value = songTitle
                 SQLConn.Open()
                 Dim r As OleDbDataReader
                 r = SQLCMD.ExecuteReader()
@@ -511,12 +507,12 @@ TheEnd:
 
     Sub getLyrics()
         'Get Lyrics from the currently selected song
-        Dim chord As String
+        Dim songTitle As String
         Dim ret As String
 
         ret = ""
 
-        chord = ComboBox1.SelectedItem.ToString
+        songTitle = ComboBox1.SelectedItem.ToString
 
         Try
 
@@ -526,7 +522,7 @@ TheEnd:
             SQLConn.Close()
 
             SQLCMD = New OleDb.OleDbCommand(myLyricQuery, SQLConn)
-            SQLCMD.Parameters.Add("@songTitle", OleDbType.VarChar).Value = chord
+            SQLCMD.Parameters.Add("@songTitle", OleDbType.VarChar).Value = songTitle
             SQLConn.Open()
             Dim r As OleDbDataReader
             r = SQLCMD.ExecuteReader()
@@ -573,10 +569,10 @@ TheEnd:
         RTB2.Text = RTB2.Text.Replace("8", "")
         RTB2.Text = RTB2.Text.Replace("9", "")
         RTB2.Text = RTB2.Text.Replace("10", "")
-        RTB2.Text = RTB2.Text.Replace("c - " & chord, "")
+        RTB2.Text = RTB2.Text.Replace("c - " & songTitle, "")
         RTB2.Text = RTB2.Text.Replace("-", "")
-        RTB2.Text = RTB2.Text.Replace("C " & chord, "")
-        RTB2.Text = RTB2.Text.Replace("c " & chord, "")
+        RTB2.Text = RTB2.Text.Replace("C " & songTitle, "")
+        RTB2.Text = RTB2.Text.Replace("c " & songTitle, "")
 
         Try
 
@@ -604,14 +600,14 @@ TheEnd:
     Sub saveHx()
         'Save the songs that are put into the list
 
-        Dim v_dto As String
+        Dim dateText As String
         Dim saveAMPMHx As Integer
 
         'Actually saving to the history list 
 
         'Service Date and Time
 
-        v_dto = DTP1.Value.ToShortDateString
+        dateText = DTP1.Value.ToShortDateString
 
         If RBAM.Checked Then
             ' The history table takes the AM flag as 1 or 0.
@@ -624,7 +620,7 @@ TheEnd:
 
             'Actually saving to the history list
             Dim saveHxList As String = "INSERT INTO history (songID, usedDate, userID, AM) VALUES (" & _
-                _selSongID & ", '" & v_dto & "', " & _
+                _selSongID & ", '" & dateText & "', " & _
                 _userID & ", " & saveAMPMHx & ")"
 
             SQLConn.Open()
@@ -636,7 +632,7 @@ TheEnd:
         Catch ex As Exception
 
             ''Tells the user that they have been added
-            MsgBox("Could not save song use history. - " & ex.Message.ToString, , "Song Solution")
+            MsgBox("Could not save song use history. - " & ex.Message, , "Song Solution")
 
         Finally
 
@@ -647,8 +643,8 @@ TheEnd:
 
     Sub saveIndex()
 
-        Dim v_theme As String = InputBox("Please enter the word you wish to add.", "Enter New Index Term")
-        If v_theme = "" Then Exit Sub
+        Dim indexWord As String = InputBox("Please enter the word you wish to add.", "Enter New Index Term")
+        If indexWord = "" Then Exit Sub
 
         Try
 
@@ -658,14 +654,14 @@ TheEnd:
 
             SQLConn.Open()
             SQLCMD = New OleDbCommand(insertQuery, SQLConn)
-            SQLCMD.Parameters.Add("@theme", OleDbType.VarChar).Value = v_theme
+            SQLCMD.Parameters.Add("@theme", OleDbType.VarChar).Value = indexWord
             SQLCMD.ExecuteNonQuery()
             SQLConn.Close()
 
         Catch ex As Exception
 
             ''Tells the user that they have been added
-            MsgBox("Could not save index word. - " & ex.Message.ToString, , "Song Solution")
+            MsgBox("Could not save index word. - " & ex.Message, , "Song Solution")
 
         Finally
             SQLConn.Close()
@@ -799,7 +795,7 @@ TheEnd:
             & vbNewLine & vbNewLine & newText & vbNewLine & vbNewLine & "Do NOT make changes if you plan to Recycle!"
 
         Catch ex As Exception
-            MsgBox("Cannot find a record on this date." & ex.Message.ToString, , "No Worship Plan Exists")
+            MsgBox("Cannot find a record on this date." & ex.Message, , "No Worship Plan Exists")
             SQLConn.Close()
         End Try
 
@@ -861,9 +857,9 @@ TheEnd:
     Private Sub cmdUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUp.Click
         ' move the selected song in the selected list box up one
 
-        Dim newOneNC, secOldOneNC, newOneNCN, secOldOneNCN As String
+        Dim movedSong, pushedSong As String
 
-        ' newOneNC is the name of the first song in the Presentation Songs list.  _songTitle is the second song in the list.
+        ' movedSong is the name of the first song in the Presentation Songs list.  _songTitle is the second song in the list.
 
         If selectedSongs.SelectedItem = "" Then
             MsgBox("Please select a song from the Presentation Songs to move.", , "No song selected.")
@@ -886,8 +882,8 @@ TheEnd:
         End If
 
         songLbl.Text = selectedSongs.SelectedItem.ToString
-        newOneNC = selectedSongs.SelectedItem.ToString
-        _songTitle = newOneNC
+        movedSong = selectedSongs.SelectedItem.ToString
+        _songTitle = movedSong
         getSongNumber()
         ' Missing or zero song numbers appear as "000" in the plan text, so the line built here
         ' must match.
@@ -897,13 +893,13 @@ TheEnd:
         If _songNumber = "0" Then
             _songNumber = "000"
         End If
-        newOneNC = _songNumber & " - " & _songTitle
+        movedSong = _songNumber & " - " & _songTitle
         _songNumber = " "
         ' The song just pushed down is selected to build its plan line, and the selection goes
         ' back to the moved song afterwards.
         selectedSongs.SelectedIndex = selectedSongs.SelectedIndex + 1
-        secOldOneNC = selectedSongs.SelectedItem.ToString
-        _songTitle = secOldOneNC
+        pushedSong = selectedSongs.SelectedItem.ToString
+        _songTitle = pushedSong
         getSongNumber()
         If _songNumber = "" Then
             _songNumber = "000"
@@ -911,19 +907,17 @@ TheEnd:
         If _songNumber = "0" Then
             _songNumber = "000"
         End If
-        secOldOneNC = _songNumber & " - " & _songTitle
-        newOneNCN = newOneNC
-        secOldOneNCN = secOldOneNC
-        ' secOldOneNC is the song that sat above the moved one in the plan. Its line is blanked to
+        pushedSong = _songNumber & " - " & _songTitle
+        ' pushedSong is the song that sat above the moved one in the plan. Its line is blanked to
         ' a bare line feed, then the moved song's line is rewritten as itself followed by that
         ' song, so the two lines swap. The double line feed left behind is then removed.
-        ' String.Replace is case-sensitive and replaces every occurrence, unlike the VB Replace
-        ' calls that pass a count of 1. The line ends are first made LF, as Windows' RichTextBox
+        ' String.Replace is case-sensitive, unlike the VB Replace calls that pass
+        ' CompareMethod.Text. The line ends are first made LF, as Windows' RichTextBox
         ' gives them and Mono's does not.
         RTB1.Text = RTB1.Text.Replace(vbCrLf, vbLf)
-        RTB1.Text = RTB1.Text.Replace(secOldOneNCN, vbLf)
-        RTB1.Text = RTB1.Text.Replace(newOneNC, "New Text" & vbCrLf & secOldOneNCN)
-        RTB1.Text = RTB1.Text.Replace("New Text", newOneNC)
+        RTB1.Text = RTB1.Text.Replace(pushedSong, vbLf)
+        RTB1.Text = RTB1.Text.Replace(movedSong, "New Text" & vbCrLf & pushedSong)
+        RTB1.Text = RTB1.Text.Replace("New Text", movedSong)
         RTB1.Text = RTB1.Text.Replace(vbLf & vbLf, "")
         selectedSongs.SelectedIndex = selectedSongs.SelectedIndex - 1
 

@@ -20,10 +20,10 @@ Partial Public Class myHome
     Private Sub generateShow()
         Dim j As Integer
         Dim num As Integer = 0
-        Dim sns As Integer = 1
+        Dim firstSlide As Integer = 1
 
-        Dim numSongs As Integer = 0  ' number of selected songs
-        numSongs = selectedSongs.Items.Count - 1
+        Dim lastSong As Integer = 0  ' index of the last selected song
+        lastSong = selectedSongs.Items.Count - 1
 
         If File.Exists(_installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt") = True Then
         Else
@@ -34,11 +34,11 @@ Partial Public Class myHome
 
         Dim fn As String = _installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt"
 
-        Dim OPT As Microsoft.Office.Interop.PowerPoint.Application = New Microsoft.Office.Interop.PowerPoint.Application
+        Dim ppApp As Microsoft.Office.Interop.PowerPoint.Application = New Microsoft.Office.Interop.PowerPoint.Application
 
 
         ' Arguments: not read-only, not untitled, with a window.
-        Dim POP As Microsoft.Office.Interop.PowerPoint.Presentation = OPT.Presentations.Open(fn,
+        Dim ppPres As Microsoft.Office.Interop.PowerPoint.Presentation = ppApp.Presentations.Open(fn,
                     Microsoft.Office.Core.MsoTriState.msoFalse,
                    Microsoft.Office.Core.MsoTriState.msoFalse,
                    Microsoft.Office.Core.MsoTriState.msoTrue)
@@ -49,9 +49,9 @@ Partial Public Class myHome
         ' From here on any runtime error moves on to the next statement, so a missing song file or
         ' a bad slide index does not stop the remaining songs.
         On Error Resume Next
-        _numSongs = numSongs + 1
+        _numSongs = lastSong + 1
 
-        For j = 0 To numSongs
+        For j = 0 To lastSong
             ' Setting SelectedIndex moves the visible selection, and the last song stays selected
             ' afterwards.
             selectedSongs.SelectedIndex = j
@@ -72,53 +72,53 @@ Partial Public Class myHome
             Else
                 myPath = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & selectedsong & ".ppt"
             End If
-            OPT.Visible = MsoTriState.msoTrue
-            OPT.WindowState = PpWindowState.ppWindowMaximized
-            slideCount = slideCount + POP.Slides.Count
+            ppApp.Visible = MsoTriState.msoTrue
+            ppApp.WindowState = PpWindowState.ppWindowMaximized
+            slideCount = slideCount + ppPres.Slides.Count
             ' After the first pass this clamp makes slideCount equal the current slide count, so
             ' each song goes in after the last slide. For example, a blank file has 1 slide, so
             ' pass 1 gives 0+1=1. After a 4-slide song there are 5 slides, and 1+5=6 is clamped to
             ' 5.
-            If slideCount > POP.Slides.Count Then slideCount = POP.Slides.Count
+            If slideCount > ppPres.Slides.Count Then slideCount = ppPres.Slides.Count
 
             ' SlideStart 1 with SlideEnd -1 inserts every slide of the song file after slide
             ' slideCount. A song whose file cannot be inserted is reported and gets no labels.
             Err.Clear()
-            POP.Slides.InsertFromFile(myPath, slideCount, 1, -1)
+            ppPres.Slides.InsertFromFile(myPath, slideCount, 1, -1)
             If Err.Number <> 0 Then
                 MsgBox(selectedsong & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")
                 Continue For
             End If
 
 
-            ' sns is the first slide of the song just inserted. sns - 1 is the slide before it,
+            ' firstSlide is the first slide of the song just inserted. firstSlide - 1 is the slide before it,
             ' which gets the "Next" label for this song; on the first pass that is the blank slide
             ' 1.
-            sns = slideCount + 1
+            firstSlide = slideCount + 1
             If prevSongNumber <> _songNumber Then    ' need to add a page number for next
                 prevSongNumber = _songNumber
             End If
             ' Numbers longer than 4 characters use the shorter "Next:" prefix.
             If Len(_songNumber) > 4 Then
 
-                POP.Slides(sns - 1).Shapes.AddLabel(MsoTextOrientation.msoTextOrientationHorizontal, _nextSongNumberLeft,
+                ppPres.Slides(firstSlide - 1).Shapes.AddLabel(MsoTextOrientation.msoTextOrientationHorizontal, _nextSongNumberLeft,
                                             485.0F, 60.0F, 40.0F).TextFrame.TextRange.Text = "Next: " & _songNumber
 
             Else
 
-                POP.Slides(sns - 1).Shapes.AddLabel(MsoTextOrientation.msoTextOrientationHorizontal, _nextSongNumberLeft,
+                ppPres.Slides(firstSlide - 1).Shapes.AddLabel(MsoTextOrientation.msoTextOrientationHorizontal, _nextSongNumberLeft,
                                             485.0F, 60.0F, 40.0F).TextFrame.TextRange.Text = "Next Song: " & _songNumber
 
             End If
 
 
             ' AddLabel appends, so the label just added is the last shape on the slide.
-            Dim intShapes As Integer = POP.Slides(sns - 1).Shapes.Count
-            Dim withShape As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns - 1).Shapes(intShapes)
-            withShape.TextFrame2.TextRange.Font.Size = _nextSongNumberFont
+            Dim intShapes As Integer = ppPres.Slides(firstSlide - 1).Shapes.Count
+            Dim nextLabel As Microsoft.Office.Interop.PowerPoint.Shape = ppPres.Slides(firstSlide - 1).Shapes(intShapes)
+            nextLabel.TextFrame2.TextRange.Font.Size = _nextSongNumberFont
 
 
-            With POP.Slides(sns)
+            With ppPres.Slides(firstSlide)
                 .Shapes.AddLabel(MsoTextOrientation.msoTextOrientationHorizontal, _songNumberLeft,
                                  15.0F, 60.0F, 40.0F).TextFrame.TextRange.Text = _songNumber
                 If _useCCLi = True Then
@@ -142,45 +142,45 @@ Partial Public Class myHome
             ' The sizes below pick shapes by counting back from the end of the collection, so they
             ' depend on exactly which labels the With block appended and in what order. Adding or
             ' reordering a label there shifts every index.
-            intShapes = POP.Slides(sns).Shapes.Count
+            intShapes = ppPres.Slides(firstSlide).Shapes.Count
             ' The blank label stands last and keeps its size, so intShapes is the label before it.
             If _key = False And Len(_songNumber) <= 4 Then intShapes = intShapes - 1
 
             If _key = True And Len(_songNumber) <= 4 Then
 
-                Dim withShape1 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes)
-                withShape1.TextFrame2.TextRange.Font.Size = _songNumberFont - 5
+                Dim keyLabel As Microsoft.Office.Interop.PowerPoint.Shape = ppPres.Slides(firstSlide).Shapes(intShapes)
+                keyLabel.TextFrame2.TextRange.Font.Size = _songNumberFont - 5
 
                 If _useCCLi = True Then
 
-                    Dim withShape2 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes - 1)
-                    withShape2.TextFrame2.TextRange.Font.Size = 18
+                    Dim ccliLabel As Microsoft.Office.Interop.PowerPoint.Shape = ppPres.Slides(firstSlide).Shapes(intShapes - 1)
+                    ccliLabel.TextFrame2.TextRange.Font.Size = 18
 
-                    Dim withShape3 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes - 2)
-                    withShape3.TextFrame2.TextRange.Font.Size = _songNumberFont
+                    Dim numberLabel As Microsoft.Office.Interop.PowerPoint.Shape = ppPres.Slides(firstSlide).Shapes(intShapes - 2)
+                    numberLabel.TextFrame2.TextRange.Font.Size = _songNumberFont
 
                 Else   ' no CCLI
 
-                    Dim withShape2 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes - 1)
-                    withShape2.TextFrame2.TextRange.Font.Size = _songNumberFont
+                    Dim numberLabel As Microsoft.Office.Interop.PowerPoint.Shape = ppPres.Slides(firstSlide).Shapes(intShapes - 1)
+                    numberLabel.TextFrame2.TextRange.Font.Size = _songNumberFont
                 End If
             Else    'key = False
 
                 If _useCCLi = True Then
-                    Dim withShape2 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes)
-                    withShape2.TextFrame2.TextRange.Font.Size = 18
+                    Dim ccliLabel As Microsoft.Office.Interop.PowerPoint.Shape = ppPres.Slides(firstSlide).Shapes(intShapes)
+                    ccliLabel.TextFrame2.TextRange.Font.Size = 18
                     intShapes = intShapes - 1
                 End If
 
-                Dim withShape4 As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(sns).Shapes(intShapes)
-                withShape4.TextFrame2.TextRange.Font.Size = _songNumberFont
+                Dim numberLabel As Microsoft.Office.Interop.PowerPoint.Shape = ppPres.Slides(firstSlide).Shapes(intShapes)
+                numberLabel.TextFrame2.TextRange.Font.Size = _songNumberFont
 
 
             End If
 
             ' slideCount is the slide before this song, so each song's preceding slide gets the
             ' decoration shape (the blank slide on the first pass).
-            Dim newShape As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(slideCount).Shapes.AddShape(_userShape, _
+            Dim newShape As Microsoft.Office.Interop.PowerPoint.Shape = ppPres.Slides(slideCount).Shapes.AddShape(_userShape, _
                               _shapeLeft, _shapeTop, _shapeWidth, _shapeHeight)
             newShape.Fill.ForeColor.RGB = _userFillColor
             newShape.Line.ForeColor.RGB = _userLineColor
@@ -188,9 +188,9 @@ Partial Public Class myHome
         Next
 
         ' The loop never decorates the final slide, so it gets the shape here.
-        num = num + POP.Slides.Count
+        num = num + ppPres.Slides.Count
 
-        Dim lastnewShape As Microsoft.Office.Interop.PowerPoint.Shape = POP.Slides(num).Shapes.AddShape(_userShape, _
+        Dim lastnewShape As Microsoft.Office.Interop.PowerPoint.Shape = ppPres.Slides(num).Shapes.AddShape(_userShape, _
                            _shapeLeft, _shapeTop, _shapeWidth, _shapeHeight)
         lastnewShape.Fill.ForeColor.RGB = _userFillColor
         lastnewShape.Line.ForeColor.RGB = _userLineColor
@@ -198,7 +198,7 @@ Partial Public Class myHome
 
         ' Slide 1 is the blank anchor from Blank_Presentation.ppt, and its "Next" label and shape
         ' go with it. It is deleted only now so the slide indexes used in the loop stay valid.
-        POP.Slides(1).Delete()
+        ppPres.Slides(1).Delete()
     End Sub
 
 
@@ -321,7 +321,7 @@ Partial Public Class myHome
                         SQLConn.Close()
 
                     Catch ex As Exception
-                        MsgBox("Saving Song Number " & ex.Message.ToString, , "Song Number Not Saved")
+                        MsgBox("Saving Song Number " & ex.Message, , "Song Number Not Saved")
                     Finally
                         SQLConn.Close()
                     End Try
@@ -330,7 +330,7 @@ Partial Public Class myHome
                 SQLConn.Close()
             End If
         Catch ex As Exception
-            MsgBox("Getting Song Information " & ex.Message.ToString, , "Song Information")
+            MsgBox("Getting Song Information " & ex.Message, , "Song Information")
         End Try
 
 
@@ -359,9 +359,9 @@ Partial Public Class myHome
 
             ' _mySongLeaderList is appended to and never reset here; printMe sets it to Nothing
             ' after use.
-            Dim numSongs As Integer = _
+            Dim lastSong As Integer = _
                 selectedSongs.Items.Count - 1
-            For rsong = 0 To numSongs
+            For rsong = 0 To lastSong
                 SQLConn.Close()
                 selectedSongs.SelectedIndex = rsong
                 _songTitle = selectedSongs.SelectedItem.ToString
@@ -425,7 +425,7 @@ Partial Public Class myHome
                 End While
 
             Next
-            ' After a full loop, rsong is one past numSongs, which is the item count: 5 items give
+            ' After a full loop, rsong is one past lastSong, which is the item count: 5 items give
             ' 5. An exception skips this line.
             _numLines = rsong
             rsong = 0
@@ -469,9 +469,8 @@ Partial Public Class myHome
             ' message.
             Dim myWordApp As Microsoft.Office.Interop.Word.Application = CreateObject("Word.Application")
             myWordApp.Visible = True
-            Dim wD As Microsoft.Office.Interop.Word.Documents = myWordApp.Documents
 
-            Dim WD1 As Microsoft.Office.Interop.Word.Document = wD.Add
+            Dim WD1 As Microsoft.Office.Interop.Word.Document = myWordApp.Documents.Add
             If _Report = False Then
                 With WD1.Shapes
                     ' The text box takes its size from RTB1's pixel size used as points: 400x300
@@ -500,7 +499,6 @@ Partial Public Class myHome
         If ComboBox1.SelectedItem = "" Then
             Exit Sub
         End If
-        Dim k As Integer = ComboBox1.SelectedIndex
         Dim selectedsong As String = ComboBox1.SelectedItem.ToString
         ' Uses the same path rule as generateShow, so keep both in step.
         Dim folderLetter As String = selectedsong.Substring(0, 1)
@@ -550,7 +548,7 @@ Partial Public Class myHome
             Me.InstallFolderToolStripMenuItem.Text = "Song Files Installed on " & _installedDrive
 
         Catch ex As Exception
-            MsgBox("Getting Settings " & ex.Message.ToString, , "Getting Path Information")
+            MsgBox("Getting Settings " & ex.Message, , "Getting Path Information")
         Finally
         End Try
 
@@ -587,7 +585,7 @@ Partial Public Class myHome
             _userName = My.Settings.lastUser
             SQLConn.Close()
         Catch ex As Exception
-            MsgBox("Getting Users " & ex.Message.ToString, , "Getting User names")
+            MsgBox("Getting Users " & ex.Message, , "Getting User names")
         Finally
             SQLConn.Close()
         End Try
@@ -595,7 +593,6 @@ Partial Public Class myHome
     End Sub
 
     Private Sub InstallFolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InstallFolderToolStripMenuItem.Click
-        Dim existingPath As String = _userPath
 
 
         Dim MyFolder As New FolderBrowserDialog()
@@ -608,12 +605,11 @@ Partial Public Class myHome
         Else
             _userPath = MyFolder.SelectedPath
         End If
-        Dim words As String = _userPath.ToString
         Dim separators() As Char = {"\"c}
         ' Only the text before the first backslash is kept: "D:\tph_4x3" and "C:\Users\x\tph_4x3"
         ' both become the drive. Song files must therefore sit in tph_<format> at the root of that
         ' drive. A path with no backslash, as on Linux, keeps the folder that holds tph_<format>.
-        Dim thewords() As String = words.Split(separators)
+        Dim thewords() As String = _userPath.Split(separators)
         _userPath = thewords(0)
         If Path.GetFileName(_userPath).StartsWith("tph_") Then _userPath = Path.GetDirectoryName(_userPath)
         ' Now non-empty, this setting wins over the database value when getUserPath runs below.
@@ -632,7 +628,7 @@ Partial Public Class myHome
             SQLConn.Close()
 
         Catch ex As Exception
-            MsgBox("Updating Settings " & ex.Message.ToString, , "Update Path Information")
+            MsgBox("Updating Settings " & ex.Message, , "Update Path Information")
 
         Finally
         End Try

@@ -1,9 +1,6 @@
 Partial Public Class myHome
     Inherits System.Windows.Forms.Form
 
-#Region "Variables"
-#End Region
-
     Sub saveSongList()
         ' Button6 puts these titles back and stops at the first empty slot.
         For i = 0 To 100
