@@ -334,7 +334,7 @@ Partial Public Class myHome
         End If
         ' The connection is closed first because Open fails on a connection that is already open.
         SQLConn.Close()
-        Dim songNumber As Integer
+        Dim songID As Integer
 
         Try
 
@@ -359,9 +359,9 @@ Partial Public Class myHome
                     ' If several songs share the title, the last row wins. A song that is not in
                     ' the database gets no theme.
                     Do While SQLREADER.Read = True
-                        songNumber = SQLREADER(0)
+                        songID = SQLREADER(0)
                     Loop
-                    If songNumber = 0 Then
+                    If songID = 0 Then
                         MsgBox(songList.SelectedItem.ToString & " is not in your database.", , "Song Not Found")
                         SQLConn.Close()
                         Exit Sub
@@ -380,7 +380,7 @@ Partial Public Class myHome
                     SQLConn.Open()
                     SQLCMD = New OleDb.OleDbCommand(sql, SQLConn)
                     With SQLCMD.Parameters
-                        .Add("@songID", OleDb.OleDbType.VarChar).Value = songNumber
+                        .Add("@songID", OleDb.OleDbType.VarChar).Value = songID
                         .Add("@themeID", OleDb.OleDbType.VarChar).Value = _themeID
                     End With
 
@@ -388,14 +388,14 @@ Partial Public Class myHome
                     SQLConn.Close()
 
                 Catch ex As Exception
-                    MsgBox("Cannot save Theme to Database - " & ex.Message.ToString, , "Song Solution")
+                    MsgBox("Cannot save Theme to Database - " & ex.Message, , "Song Solution")
                     SQLConn.Close()
                 End Try
 
             Next
 
         Catch ex As Exception
-            MsgBox("Cannot save Theme to Database - " & ex.Message.ToString, , "Song Solution")
+            MsgBox("Cannot save Theme to Database - " & ex.Message, , "Song Solution")
             SQLConn.Close()
             Exit Sub
         End Try
@@ -442,38 +442,36 @@ Partial Public Class myHome
             MsgBox("Please select a song.", , "No Song Selected")
             Exit Sub
         Else
-            Dim item As Integer = songList.SelectedIndex
-            Dim Text As String = songList.SelectedItem.ToString()
+            Dim songTitle As String = songList.SelectedItem.ToString()
             Dim pptloc As String
             ' The first character picks the sub-folder. The empty-selection check above keeps
             ' Substring from failing on an empty title.
-            Dim songFirstChar As String = Text.Substring(0, 1)
+            Dim songFirstChar As String = songTitle.Substring(0, 1)
 
 
             ' Only the 16x9 format adds the format to the file name. For example, drive "C:",
             ' format "16x9" and song "Amazing Grace" give C:\tph_16x9\A\Amazing Grace_16x9.ppt,
             ' while other formats end in "Amazing Grace.ppt".
             If _userFormat = "16x9" Then
-                pptloc = _installedDrive & "/tph_" & _userFormat & "/" & songFirstChar & "/" & Text & "_" & _userFormat & ".ppt"
+                pptloc = _installedDrive & "/tph_" & _userFormat & "/" & songFirstChar & "/" & songTitle & "_" & _userFormat & ".ppt"
             Else
-                pptloc = _installedDrive & "/tph_" & _userFormat & "/" & songFirstChar & "/" & Text & ".ppt"
+                pptloc = _installedDrive & "/tph_" & _userFormat & "/" & songFirstChar & "/" & songTitle & ".ppt"
             End If
 
             If File.Exists(pptloc) = True Then
                 ' The song is opened once, through automation alone, to run its show.
-                Dim SongSolution As PowerPoint.Application = Nothing
+                Dim ppApp As PowerPoint.Application = Nothing
                 Try
-                    SongSolution = New PowerPoint.Application
-                    SongSolution.Visible = Core.MsoTriState.msoTrue
-                    SongSolution.WindowState = PpWindowState.ppWindowMinimized
+                    ppApp = New PowerPoint.Application
+                    ppApp.Visible = Core.MsoTriState.msoTrue
+                    ppApp.WindowState = PpWindowState.ppWindowMinimized
                     Dim sourcePrez As PowerPoint.Presentation
                     ' The arguments are ReadOnly false, Untitled false and WithWindow true.
-                    sourcePrez = SongSolution.Presentations.Open(pptloc, Core.MsoTriState.msoFalse, Core.MsoTriState.msoFalse, Core.MsoTriState.msoTrue)
+                    sourcePrez = ppApp.Presentations.Open(pptloc, Core.MsoTriState.msoFalse, Core.MsoTriState.msoFalse, Core.MsoTriState.msoTrue)
 
                     _slideCount = sourcePrez.Slides.Count
-                    Dim currentSongSettings As SlideShowSettings = sourcePrez.SlideShowSettings
 
-                    With currentSongSettings
+                    With sourcePrez.SlideShowSettings
                         .StartingSlide = 1
                         .EndingSlide = _slideCount
                         .Run()
@@ -481,7 +479,7 @@ Partial Public Class myHome
 
                     ' This blocks here until the slide show window is closed, pumping Windows
                     ' messages so the form still repaints meanwhile.
-                    While SongSolution.SlideShowWindows.Count >= 1
+                    While ppApp.SlideShowWindows.Count >= 1
                         System.Windows.Forms.Application.DoEvents()
                     End While
 
@@ -490,11 +488,11 @@ Partial Public Class myHome
                     sourcePrez.Saved = Core.MsoTriState.msoTrue
                     sourcePrez.Close()
                     sourcePrez = Nothing
-                    SongSolution.Quit()
-                    SongSolution = Nothing
+                    ppApp.Quit()
+                    ppApp = Nothing
                 Catch ex As Exception
-                    MsgBox("Difficulty experienced opening full screen preview. You may need to select OPEN then run the slide show from there." & ex.Message.ToString, , "Song Solution Slide Show")
-                    If SongSolution IsNot Nothing Then SongSolution.Quit()
+                    MsgBox("Difficulty experienced opening full screen preview. You may need to select OPEN then run the slide show from there." & ex.Message, , "Song Solution Slide Show")
+                    If ppApp IsNot Nothing Then ppApp.Quit()
                 End Try
             Else
                 MsgBox(songList.SelectedItem.ToString() & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")

@@ -269,7 +269,7 @@ Partial Public Class myHome
         ' cmdCompare's extraction leaves the song's lyrics, without its credit lines, in RTB2, and
         ' _selThemeSong holding the title again. A song whose file is missing has been reported
         ' there, keeps its path in _selThemeSong and gets no index.
-        Button4_Click_2(sender, e)
+        cmdCompare_Click(sender, e)
         If _selThemeSong <> ComboBox1.SelectedItem.ToString Then Exit Sub
         Try
             SQLConn.Close()

@@ -15,26 +15,26 @@ Partial Public Class myHome
     Inherits System.Windows.Forms.Form
 
     Sub saveThemes()
-        Dim start As Integer = ComboBox1.Items.Count
+        Dim songCount As Integer = ComboBox1.Items.Count
         Dim f As Integer
-        Dim e As Integer
+        Dim i As Integer
         selectedSongs.Items.Clear()
-        For e = 0 To start - 1
+        For i = 0 To songCount - 1
             ' Moving the selection is what makes SelectedItem return this song, and it also raises
             ' the combo's selection-change events once per song.
-            ComboBox1.SelectedIndex = e
-            Dim letterCase As String = ComboBox1.SelectedItem.ToString
+            ComboBox1.SelectedIndex = i
+            Dim songTitle As String = ComboBox1.SelectedItem.ToString
             ' An empty song name makes Substring throw here, outside the Try, which ends the whole
             ' pass rather than skipping one song.
-            Dim sub1 As String = letterCase.Substring(0, 1)
+            Dim folderLetter As String = songTitle.Substring(0, 1)
             If _userFormat = "16x9" Then
                 ' The path is the install drive, a tph_ folder per format, then a folder named by
                 ' the song's first letter. With "16x9" the format is also added to the file name,
                 ' e.g. X:\tph_16x9\A\Amazing Grace_16x9.ppt. Any other format gives
                 ' X:\tph_4x3\A\Amazing Grace.ppt.
-                _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & sub1 & "/" & letterCase & "_" & _userFormat & ".ppt"
+                _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & songTitle & "_" & _userFormat & ".ppt"
             Else
-                _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & sub1 & "/" & letterCase & ".ppt"
+                _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & songTitle & ".ppt"
             End If
             Try
                 Dim ppApp As PowerPoint.Application = New PowerPoint.Application
@@ -44,7 +44,7 @@ Partial Public Class myHome
                 ppApp.WindowState = PowerPoint.PpWindowState.ppWindowMinimized
                 ' From here _selThemeSong holds the bare song name, not the file path. The path
                 ' was only needed for Open.
-                _selThemeSong = letterCase
+                _selThemeSong = songTitle
                 getThemeSongID() 'id=0 on first of set
                 ' Theme IDs 350 to 501 are tried one by one, so 152 lookups are done for every
                 ' song.
@@ -64,7 +64,7 @@ Partial Public Class myHome
                         _selTheme = SQLResults.Item(1)
                         SQLConn.Close()
                     Catch ex As Exception
-                        MsgBox("Cannot find index for " & _selTheme & " Please go to Tools - Add Word To Index to add and save the desired search parameter.-" & ex.Message.ToString, , "Song Solution")
+                        MsgBox("Cannot find index for " & _selTheme & " Please go to Tools - Add Word To Index to add and save the desired search parameter.-" & ex.Message, , "Song Solution")
                         SQLConn.Close()
                         Continue For
                     End Try
@@ -115,7 +115,7 @@ Partial Public Class myHome
                                         SQLCMD.ExecuteNonQuery()
                                         SQLConn.Close()
                                     Catch ex As Exception
-                                        MsgBox("Cannot save Theme by Song to Database - " & ex.Message.ToString, , "Song Solution")
+                                        MsgBox("Cannot save Theme by Song to Database - " & ex.Message, , "Song Solution")
                                         SQLConn.Close()
                                     End Try
                                     Dim title As String = Replace(ppApp.ActivePresentation.Name, ".ppt", "")
@@ -138,13 +138,13 @@ Partial Public Class myHome
         Next
     End Sub
     Sub saveOneTheme()
-        Dim letterCase As String = ComboBox1.SelectedItem.ToString
-        Dim sub1 As String = letterCase.Substring(0, 1)
+        Dim songTitle As String = ComboBox1.SelectedItem.ToString
+        Dim folderLetter As String = songTitle.Substring(0, 1)
         Dim done As Boolean = True
         If _userFormat = "16x9" Then
-            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & sub1 & "/" & letterCase & "_" & _userFormat & ".ppt"
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & songTitle & "_" & _userFormat & ".ppt"
         Else
-            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & sub1 & "/" & letterCase & ".ppt"
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & songTitle & ".ppt"
         End If
         Try
             Dim ppApp As PowerPoint.Application = New PowerPoint.Application
@@ -152,7 +152,7 @@ Partial Public Class myHome
             ppPres = ppApp.Presentations.Open(_selThemeSong, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoFalse, Microsoft.Office.Core.MsoTriState.msoTrue)
             ppApp.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
             ppApp.WindowState = PowerPoint.PpWindowState.ppWindowMinimized
-            _selThemeSong = letterCase
+            _selThemeSong = songTitle
             getThemeSongID() 'id=0 on first of set
             _selTheme = themeComboBox.SelectedItem.ToString
             ' The row is read back by _themeID so the search uses the theme text exactly as stored
@@ -169,7 +169,7 @@ Partial Public Class myHome
                 _selTheme = SQLResults.Item(1)
                 SQLConn.Close()
             Catch ex As Exception
-                MsgBox("Cannot find index for " & _selTheme & " Please go to Edit - Add Theme to add And save the desired search parameter.-" & ex.Message.ToString, , "Song Solution")
+                MsgBox("Cannot find index for " & _selTheme & " Please go to Edit - Add Theme to add And save the desired search parameter.-" & ex.Message, , "Song Solution")
                 SQLConn.Close()
             End Try
 
@@ -216,7 +216,7 @@ Partial Public Class myHome
                                     SQLCMD.ExecuteNonQuery()
                                     SQLConn.Close()
                                 Catch ex As Exception
-                                    MsgBox("Cannot save Theme by Song to Database - " & ex.Message.ToString, , "Song Solution")
+                                    MsgBox("Cannot save Theme by Song to Database - " & ex.Message, , "Song Solution")
                                     SQLConn.Close()
                                 End Try
                                 done = True

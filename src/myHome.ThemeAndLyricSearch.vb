@@ -12,11 +12,11 @@ Partial Public Class myHome
     Inherits System.Windows.Forms.Form
 
     Public Sub getThemeSongID()
-        Dim _selThemeSongID As String
+        Dim sql As String
         Try
-            _selThemeSongID = "SELECT songID FROM songs WHERE songTitle = ?"
+            sql = "SELECT songID FROM songs WHERE songTitle = ?"
             SQLConn.Close()
-            SQLCMD = New OleDbCommand(_selThemeSongID, SQLConn)
+            SQLCMD = New OleDbCommand(sql, SQLConn)
             ' _selThemeSong must hold a title before this is called. If no song matches, Item
             ' throws and _selSongID is set to 0, which no song has, with no message.
             SQLCMD.Parameters.Add("@songTitle", OleDbType.VarChar).Value = _selThemeSong
@@ -32,13 +32,13 @@ Partial Public Class myHome
         End Try
     End Sub
     Private Sub getThemeID()
-        Dim _selThemeID As String
+        Dim sql As String
 
 
         Try
             SQLConn.Close()
-            _selThemeID = "SELECT themeID FROM themes WHERE theme = ?"
-            SQLCMD = New OleDbCommand(_selThemeID, SQLConn)
+            sql = "SELECT themeID FROM themes WHERE theme = ?"
+            SQLCMD = New OleDbCommand(sql, SQLConn)
             SQLCMD.Parameters.Add("@theme", OleDbType.VarChar).Value = _selTheme
             SQLConn.Open()
             Dim RDR = SQLCMD.ExecuteReader()
@@ -48,19 +48,19 @@ Partial Public Class myHome
             _themeID = RDR.Item(0)
             SQLConn.Close()
         Catch ex As Exception
-            MsgBox("Cannot find index for " & _selTheme & " Please go to Edit - Add Theme to add and save the desired search parameter." & "-" + ex.Message.ToString, MsgBoxStyle.OkOnly, "Song Solution")
+            MsgBox("Cannot find index for " & _selTheme & " Please go to Edit - Add Theme to add and save the desired search parameter." & "-" + ex.Message, MsgBoxStyle.OkOnly, "Song Solution")
             SQLConn.Close()
         Finally
         End Try
 
     End Sub
     Private Sub getThemes()
-        Dim _selThemes As String
+        Dim sql As String
         themeComboBox.Items.Clear()
         Try
-            _selThemes = "SELECT * FROM themes ORDER BY theme ASC"
+            sql = "SELECT * FROM themes ORDER BY theme ASC"
             SQLConn.Close()
-            SQLCMD = New OleDbCommand(_selThemes, SQLConn)
+            SQLCMD = New OleDbCommand(sql, SQLConn)
             SQLConn.Open()
             Dim RDR = SQLCMD.ExecuteReader()
             While RDR.Read()
@@ -71,20 +71,20 @@ Partial Public Class myHome
 
             SQLConn.Close()
         Catch ex As Exception
-            MsgBox("Cannot find index for " & _selTheme & " Please go to Edit - Add Theme to add and save the desired search parameter." & "-" + ex.Message.ToString, MsgBoxStyle.OkOnly, "Song Solution")
+            MsgBox("Cannot find index for " & _selTheme & " Please go to Edit - Add Theme to add and save the desired search parameter." & "-" + ex.Message, MsgBoxStyle.OkOnly, "Song Solution")
             SQLConn.Close()
         Finally
         End Try
     End Sub
 
     Public Sub addNewTheme()
-        Dim _newTheme As String
+        Dim sql As String
 
-        _newTheme = "INSERT INTO themes (theme) VALUES (?)"
+        sql = "INSERT INTO themes (theme) VALUES (?)"
         SQLConn.Close()
         Try
             SQLConn.Open()
-            SQLCMD = New OleDbCommand(_newTheme, SQLConn)
+            SQLCMD = New OleDbCommand(sql, SQLConn)
             SQLCMD.Parameters.Add("@theme", OleDbType.VarChar).Value = _findTheme
             SQLCMD.ExecuteNonQuery()
             SQLConn.Close()
@@ -105,21 +105,21 @@ Partial Public Class myHome
         ' Apostrophes are removed before both the duplicate check and the insert, so a stored
         ' theme never contains one.
         _findTheme = Strings.Replace(_findTheme, "'", "")
-        Dim _newTheme As String
-        Dim _checkTheme As String
-        _checkTheme = "SELECT theme FROM themes WHERE theme = ?"
+        Dim storedTheme As String
+        Dim sql As String
+        sql = "SELECT theme FROM themes WHERE theme = ?"
         Try
             SQLConn.Close()
-            SQLCMD = New OleDbCommand(_checkTheme, SQLConn)
+            SQLCMD = New OleDbCommand(sql, SQLConn)
             SQLCMD.Parameters.Add("@theme", OleDbType.VarChar).Value = _findTheme
             SQLConn.Open()
             Dim RDR = SQLCMD.ExecuteReader()
             While RDR.Read
-                _newTheme = CStr(RDR.Item(0))
+                storedTheme = CStr(RDR.Item(0))
                 ' Under Option Compare Text this comparison ignores case, so "Grace" and "grace"
                 ' count as the same theme.
-                If _newTheme = _findTheme Then
-                    MsgBox(_newTheme & " is already in your list.", MsgBoxStyle.OkOnly, "Song Solution - Checking For Index Item")
+                If storedTheme = _findTheme Then
+                    MsgBox(storedTheme & " is already in your list.", MsgBoxStyle.OkOnly, "Song Solution - Checking For Index Item")
                     SQLConn.Close()
                     ' Leaving here skips addNewTheme. If the lookup itself throws, the Catch falls
                     ' through and the insert is still attempted.
@@ -166,7 +166,7 @@ Partial Public Class myHome
             _selSongID = RDR.Item(0)
             SQLConn.Close()
         Catch ex As Exception
-            MsgBox("Cannot find index for " & _selSongTitle + "-" + ex.Message.ToString, MsgBoxStyle.OkOnly, "Song Solution")
+            MsgBox("Cannot find index for " & _selSongTitle + "-" + ex.Message, MsgBoxStyle.OkOnly, "Song Solution")
             SQLConn.Close()
             Exit Sub
         Finally
@@ -275,12 +275,12 @@ Partial Public Class myHome
 
                     SQLConn.Close()
 
-                    Dim _searchNum As String
+                    Dim sql As String
                     ' songNumber is matched as text, so 12 is looked up as '12'. If no row
                     ' matches, Item throws and the title box stays empty, but getSongUse below
                     ' still runs.
-                    _searchNum = "SELECT songTitle FROM songs WHERE songNumber = '" & _songNum.ToString & "'"
-                    SQLCMD = New OleDbCommand(_searchNum, SQLConn)
+                    sql = "SELECT songTitle FROM songs WHERE songNumber = '" & _songNum.ToString & "'"
+                    SQLCMD = New OleDbCommand(sql, SQLConn)
                     SQLConn.Open()
                     Dim RDR = SQLCMD.ExecuteReader()
                     RDR.Read()
@@ -444,10 +444,9 @@ Partial Public Class myHome
         txtSearch.Text = ""
     End Sub
 
-    Private Sub Button4_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCompare.Click
+    Private Sub cmdCompare_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCompare.Click
         Dim strSongTitle As String = ""
         Dim strFolder As String = ""
-        Dim strFName As String = ""
         RTB2.Text = ""
         If ComboBox1.SelectedItem = "" Then
             MsgBox("Please select a song.", , "No Song Selected")
@@ -463,7 +462,6 @@ Partial Public Class myHome
             _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & strFolder & "/" & strSongTitle & ".ppt"
         End If
 
-        strFName = ""
         If Not IO.File.Exists(_selThemeSong) Then
             MsgBox(strSongTitle & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")
             Exit Sub
@@ -478,33 +476,31 @@ Partial Public Class myHome
         ' _selThemeSong held the file path only for the Open call; from here on it holds the song
         ' title again.
         _selThemeSong = ComboBox1.SelectedItem.ToString
-        Dim SldNts As Slide
-        Dim SldNt As Microsoft.Office.Interop.PowerPoint.Shape
-        Dim strRpw As String
-        strRpw = ""
+        Dim objSlide As Slide
+        Dim objShape As Microsoft.Office.Interop.PowerPoint.Shape
+        Dim lyrics As String
+        lyrics = ""
         ' These title suffixes are removed so the title matches the "C - <title>" credit line that
         ' is filtered out below.
         strSongTitle = Strings.Replace(strSongTitle, "-SFP", "")
         strSongTitle = Strings.Replace(strSongTitle, "-GSC", "")
         strSongTitle = Strings.Replace(strSongTitle, "-Pftl", "")
         Try
-            For Each SldNts In myApp.ActivePresentation.Slides
-                For Each SldNt In SldNts.Shapes
+            For Each objSlide In myApp.ActivePresentation.Slides
+                For Each objShape In objSlide.Shapes
 
-                    If SldNt.HasTextFrame Then
-                        If SldNt.TextFrame.HasText Then
-                            Dim pRange As TextRange
-                            pRange = SldNt.TextFrame.TextRange
-                            If InStr(SldNt.TextFrame.TextRange.Text, "SollaLin.com", CompareMethod.Text) = 0 Then
-                                If InStr(SldNt.TextFrame.TextRange.Text, "Words and Music by", CompareMethod.Text) = 0 Then
-                                    If InStr(SldNt.TextFrame.TextRange.Text, "Words & Music by", CompareMethod.Text) = 0 Then
-                                        If InStr(SldNt.TextFrame.TextRange.Text, "Words by", CompareMethod.Text) = 0 Then
-                                            If InStr(SldNt.TextFrame.TextRange.Text, "Words:", CompareMethod.Text) = 0 Then
-                                                If InStr(SldNt.TextFrame.TextRange.Text, "c - " & strSongTitle, CompareMethod.Text) = 0 Then
-                                                    If InStr(SldNt.TextFrame.TextRange.Text, "C - " & strSongTitle, CompareMethod.Text) = 0 Then
-                                                        If InStr(SldNt.TextFrame.TextRange.Text, "copyright", CompareMethod.Text) = 0 Then
-                                                            If InStr(SldNt.TextFrame.TextRange.Text, "Copyright", CompareMethod.Text) = 0 Then
-                                                                strRpw = strRpw & vbNewLine & SldNt.TextFrame.TextRange.Text
+                    If objShape.HasTextFrame Then
+                        If objShape.TextFrame.HasText Then
+                            If InStr(objShape.TextFrame.TextRange.Text, "SollaLin.com", CompareMethod.Text) = 0 Then
+                                If InStr(objShape.TextFrame.TextRange.Text, "Words and Music by", CompareMethod.Text) = 0 Then
+                                    If InStr(objShape.TextFrame.TextRange.Text, "Words & Music by", CompareMethod.Text) = 0 Then
+                                        If InStr(objShape.TextFrame.TextRange.Text, "Words by", CompareMethod.Text) = 0 Then
+                                            If InStr(objShape.TextFrame.TextRange.Text, "Words:", CompareMethod.Text) = 0 Then
+                                                If InStr(objShape.TextFrame.TextRange.Text, "c - " & strSongTitle, CompareMethod.Text) = 0 Then
+                                                    If InStr(objShape.TextFrame.TextRange.Text, "C - " & strSongTitle, CompareMethod.Text) = 0 Then
+                                                        If InStr(objShape.TextFrame.TextRange.Text, "copyright", CompareMethod.Text) = 0 Then
+                                                            If InStr(objShape.TextFrame.TextRange.Text, "Copyright", CompareMethod.Text) = 0 Then
+                                                                lyrics = lyrics & vbNewLine & objShape.TextFrame.TextRange.Text
                                                             End If
                                                         End If
                                                     End If
@@ -526,17 +522,17 @@ Partial Public Class myHome
 
         ' Verse markers and then single digits and hyphens are removed, so the index keeps words
         ' only.
-        strRpw = Strings.Replace(strRpw, "1.", "")
-        strRpw = Strings.Replace(strRpw, "2.", "")
-        strRpw = Strings.Replace(strRpw, "3.", "")
-        strRpw = Strings.Replace(strRpw, "4.", "")
-        strRpw = Strings.Replace(strRpw, "5.", "")
-        strRpw = Strings.Replace(strRpw, "6.", "")
-        strRpw = Strings.Replace(strRpw, "7.", "")
-        strRpw = Strings.Replace(strRpw, "C - " & strSongTitle, "")
-        strRpw = Strings.Replace(strRpw, "'", "")
-        strRpw = Strings.Replace(strRpw, "''", "")
-        RTB2.Text = strRpw
+        lyrics = Strings.Replace(lyrics, "1.", "")
+        lyrics = Strings.Replace(lyrics, "2.", "")
+        lyrics = Strings.Replace(lyrics, "3.", "")
+        lyrics = Strings.Replace(lyrics, "4.", "")
+        lyrics = Strings.Replace(lyrics, "5.", "")
+        lyrics = Strings.Replace(lyrics, "6.", "")
+        lyrics = Strings.Replace(lyrics, "7.", "")
+        lyrics = Strings.Replace(lyrics, "C - " & strSongTitle, "")
+        lyrics = Strings.Replace(lyrics, "'", "")
+        lyrics = Strings.Replace(lyrics, "''", "")
+        RTB2.Text = lyrics
         RTB2.Text = RTB2.Text.Replace("1", "")
         RTB2.Text = RTB2.Text.Replace("2", "")
         RTB2.Text = RTB2.Text.Replace("3", "")
@@ -569,7 +565,7 @@ Partial Public Class myHome
             _selSongID = RDR.Item(0)
             SQLConn.Close()
         Catch ex As Exception
-            MsgBox("Cannot find index for " & _selSongTitle + "-" + ex.Message.ToString, MsgBoxStyle.OkOnly, "Song Solution")
+            MsgBox("Cannot find index for " & _selSongTitle + "-" + ex.Message, MsgBoxStyle.OkOnly, "Song Solution")
             SQLConn.Close()
             Exit Sub
         Finally
@@ -597,7 +593,7 @@ Partial Public Class myHome
     End Sub
 
     Private Sub btnLyrics_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLyrics.Click
-        Button4_Click_2(sender, e)
+        cmdCompare_Click(sender, e)
     End Sub
 
     Private Sub cmdWordSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWordSearch.Click

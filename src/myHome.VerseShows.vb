@@ -16,7 +16,7 @@ Partial Public Class myHome
         Call getPositions()
 
         If selectedSongs.Items.Count = 0 Then
-            MsgBox("No Songs Have Been Selected!", 0, "Song Solution")
+            MsgBox("No Songs Have Been Selected!", MsgBoxStyle.OkOnly, "Song Solution")
             ComboBox1.Focus()
 
         Else
@@ -276,7 +276,7 @@ Partial Public Class myHome
                 SQLCMD.ExecuteNonQuery()
                 SQLConn.Close()
             Catch ex As Exception
-                MsgBox("Updating VERSES " & ex.Message.ToString, 0, "Update VERSE Information")
+                MsgBox("Updating VERSES " & ex.Message, MsgBoxStyle.OkOnly, "Update VERSE Information")
                 SQLConn.Close()
             Finally
             End Try
@@ -317,7 +317,7 @@ Partial Public Class myHome
                 SQLCMD.ExecuteNonQuery()
                 SQLConn.Close()
             Catch ex As Exception
-                MsgBox("Updating VERSES " & ex.Message.ToString, 0, "Update VERSE Information")
+                MsgBox("Updating VERSES " & ex.Message, MsgBoxStyle.OkOnly, "Update VERSE Information")
                 SQLConn.Close()
             Finally
             End Try
@@ -336,7 +336,7 @@ Partial Public Class myHome
         Call getPositions()
 
         If selectedSongs.Items.Count = 0 Then
-            MsgBox("No Songs Have Been Selected!", 0, "Song Solution")
+            MsgBox("No Songs Have Been Selected!", MsgBoxStyle.OkOnly, "Song Solution")
             ComboBox1.Focus()
 
         Else
@@ -355,7 +355,7 @@ Partial Public Class myHome
             Dim pptApplication As New PowerPoint.Application()
             Dim multiPresentation As PowerPoint.Presentation = pptApplication.Presentations.Open(BlankPresentation, MsoTriState.msoFalse, MsoTriState.msoFalse, MsoTriState.msoTrue)
             Dim lastNumber As String = _songNumber
-            Dim es As Integer = 0
+            Dim last As Integer = 0
             Dim i As Integer
             j = selectedSongs.Items.Count - 1
             _numSongs = j + 1
@@ -375,10 +375,10 @@ Partial Public Class myHome
 
                 pptApplication.Visible = MsoTriState.msoTrue
                 pptApplication.WindowState = PowerPoint.PpWindowState.ppWindowMaximized
-                ' es does the same job as last in cmdMarked_Click: after the clamp it equals the
+                ' last does the same job as in cmdMarked_Click: after the clamp it equals the
                 ' current slide count.
-                es = es + multiPresentation.Slides.Count
-                If es > (multiPresentation.Slides.Count) Then es = multiPresentation.Slides.Count
+                last = last + multiPresentation.Slides.Count
+                If last > (multiPresentation.Slides.Count) Then last = multiPresentation.Slides.Count
                 ' A song whose file is missing is reported and gets no labels.
                 If Not System.IO.File.Exists(myPath) Then
                     MsgBox(t & " not found in your song files or cannot be opened.  You may need to install your PowerPoint slides on your local hard drive.", , "Song Not Found")
@@ -394,10 +394,10 @@ Partial Public Class myHome
 
 
 
-                    If _vs(v) Then multiPresentation.Slides.InsertFromFile(myPath, es, _slidesPerVerse * (v - 1) + 1, _slidesPerVerse * v)
+                    If _vs(v) Then multiPresentation.Slides.InsertFromFile(myPath, last, _slidesPerVerse * (v - 1) + 1, _slidesPerVerse * v)
 
                 Next
-                sld = es + 1
+                sld = last + 1
 
                 If lastNumber <> _songNumber Then
                     lastNumber = _songNumber
@@ -476,7 +476,7 @@ Partial Public Class myHome
 
 
                 Dim shpe As PowerPoint.Shape
-                shpe = multiPresentation.Slides(es).Shapes.AddShape(_userShape, _shapeLeft, _shapeTop, _shapeWidth, _shapeHeight)
+                shpe = multiPresentation.Slides(last).Shapes.AddShape(_userShape, _shapeLeft, _shapeTop, _shapeWidth, _shapeHeight)
                 shpe.Fill.ForeColor.RGB = _userFillColor
                 shpe.Line.ForeColor.RGB = _userLineColor
 
@@ -506,7 +506,7 @@ Partial Public Class myHome
             SQLCMD.ExecuteNonQuery()
             SQLConn.Close()
         Catch ex As Exception
-            MsgBox("Updating VERSES " & ex.Message.ToString, 0, "Update VERSE Information")
+            MsgBox("Updating VERSES " & ex.Message, MsgBoxStyle.OkOnly, "Update VERSE Information")
             SQLConn.Close()
         Finally
         End Try
