@@ -8,8 +8,7 @@ Partial Public Class myHome
         ' The whole build is skipped when C:\tph_4x3 exists, even if C:\tph_16x9 is missing.
         If Directory.Exists("C:/tph_4x3") = False Then
             Dim buildFolders As Integer = MsgBox("Your computer does Not have the correct folders e.g  C:\tph_4x3 Or C:\tph_16x9!  Will you allow the program to build them?  These are needed for the program to function.", MsgBoxStyle.YesNo, "Song Solution Required Folders Missing")
-            ' 6 is the MsgBox value for Yes.
-            If buildFolders = 6 Then
+            If buildFolders = MsgBoxResult.Yes Then
                 Directory.CreateDirectory("C:/tph_4x3")
                 Dim sFolder As String
                 ' Folders are made only for the letters in this string. getSongToOpen takes the
@@ -112,10 +111,10 @@ Partial Public Class myHome
                                         sDateToday & ".accdb (today's date stamp) and PHSF_Copy.accdb then repairing the database.  " & _
                                         "You should rarely have to do this." & vbCrLf & vbCrLf & _
                                         "Is this what you want to do?", MsgBoxStyle.YesNo, "Compact & Repair Database?")
-            If ans = 6 Then
+            If ans = MsgBoxResult.Yes Then
                 If System.IO.File.Exists("C:\Program Files (x86)\PHSF\PHSF_Copy.accdb") = True Then
-                    Dim ach As MsgBoxResult = MsgBox("A previous repair has created a PHSF_Copy.accdb  It should be safe to delete it. If not it will be renamed and saved.  Delete this file?", MsgBoxStyle.YesNo, "Song Solution Backup Databse Exists")
-                    If ach = 6 Then
+                    Dim deleteCopy As MsgBoxResult = MsgBox("A previous repair has created a PHSF_Copy.accdb  It should be safe to delete it. If not it will be renamed and saved.  Delete this file?", MsgBoxStyle.YesNo, "Song Solution Backup Databse Exists")
+                    If deleteCopy = MsgBoxResult.Yes Then
                         System.IO.File.Delete("C:\Program Files (x86)\PHSF\PHSF_Copy.accdb")
                     Else
                         Rename("C:\Program Files (x86)\PHSF\PHSF_Copy.accdb", "C:\Program Files (x86)\PHSF\PHSF_Copy" & sDateToday & ".accdb")
@@ -123,11 +122,11 @@ Partial Public Class myHome
                 End If
                 Dim dbOLD As String = "C:\Program Files (x86)\PHSF\PHSF.accdb"
                 Dim dbNEW As String = "C:\Program Files (x86)\PHSF\Temp\PHSFCompacted.accdb"
-                Dim objJRO As New Microsoft.Office.Interop.Access.Dao.DBEngine
+                Dim daoEngine As New Microsoft.Office.Interop.Access.Dao.DBEngine
                 ' DAO CompactDatabase writes a new file and fails if dbNEW already exists, so the
                 ' compacted copy goes into the freshly created Temp folder and is deleted after it
                 ' is copied back.
-                objJRO.CompactDatabase(dbOLD, dbNEW, , , ";pwd=YOUR_DB_PASSWORD")
+                daoEngine.CompactDatabase(dbOLD, dbNEW, , , ";pwd=YOUR_DB_PASSWORD")
                 If System.IO.File.Exists("C:\Program Files (x86)\PHSF\PHSF.accdb") = True Then
                     ' The original is renamed to the stamped name before the compacted copy is
                     ' written over PHSF.accdb, so the uncompacted file survives as the backup.
@@ -149,7 +148,7 @@ Partial Public Class myHome
             SQLConn.Close()
             ' nPath is the folder that holds the database, with its closing separator, so
             ' "\\Srv\Public\PHSF.accdb" gives "\\Srv\Public\".
-            Dim nPath As String = My.Settings.dataBase.ToString.Substring(0, My.Settings.dataBase.ToString.LastIndexOfAny({"\"c, "/"c}) + 1)
+            Dim nPath As String = My.Settings.dataBase.Substring(0, My.Settings.dataBase.LastIndexOfAny({"\"c, "/"c}) + 1)
             If Not Directory.Exists(nPath & "Temp") Then
                 Directory.CreateDirectory(nPath & "Temp")
             End If
@@ -162,10 +161,10 @@ Partial Public Class myHome
                                         sDateToday & ".accdb (today's date stamp) and PHSF_Copy.accdb then repairing the database.  " & _
                                         "You should rarely have to do this." & vbCrLf & vbCrLf & _
                                         "Is this what you want to do?", MsgBoxStyle.YesNo, "Compact & Repair Database?")
-            If ans = 6 Then
+            If ans = MsgBoxResult.Yes Then
                 If System.IO.File.Exists(nPath & "PHSF_Copy.accdb") = True Then
-                    Dim ach As MsgBoxResult = MsgBox("A previous repair has created a PHSF_Copy.accdb  It should be safe to delete it. If not it will be renamed and saved.  Delete this file?", MsgBoxStyle.YesNo, "Song Solution Backup Databse Exists")
-                    If ach = 6 Then
+                    Dim deleteCopy As MsgBoxResult = MsgBox("A previous repair has created a PHSF_Copy.accdb  It should be safe to delete it. If not it will be renamed and saved.  Delete this file?", MsgBoxStyle.YesNo, "Song Solution Backup Databse Exists")
+                    If deleteCopy = MsgBoxResult.Yes Then
                         System.IO.File.Delete(nPath & "PHSF_Copy.accdb")
                     Else
                         Rename(nPath & "PHSF_Copy.accdb", nPath & "PHSF_Copy" & sDateToday & ".accdb")
@@ -173,8 +172,8 @@ Partial Public Class myHome
                 End If
                 Dim dbOLD As String = nPath & "PHSF.accdb"
                 Dim dbNEW As String = nPath & "Temp\PHSFCompacted.accdb"
-                Dim objJRO As New Microsoft.Office.Interop.Access.Dao.DBEngine
-                objJRO.CompactDatabase(dbOLD, dbNEW, , , ";pwd=YOUR_DB_PASSWORD")
+                Dim daoEngine As New Microsoft.Office.Interop.Access.Dao.DBEngine
+                daoEngine.CompactDatabase(dbOLD, dbNEW, , , ";pwd=YOUR_DB_PASSWORD")
                 If System.IO.File.Exists(nPath & "PHSF.accdb") = True Then
                     Rename(nPath & "PHSF.accdb", nPath & "PHSF" & sDateToday & ".accdb")
                 End If
@@ -256,8 +255,8 @@ Partial Public Class myHome
             ' The image is disposed first because the bitmap holds Key.jpg open, and the file
             ' could not be deleted while it is open.
             If System.IO.File.Exists("C:\Program Files (x86)\PHSF\Key.jpg") Then PBKey.Image.Dispose()
-            Dim delyi As New System.IO.FileInfo("C:\Program Files (x86)\PHSF\Key.jpg")
-            delyi.Delete()
+            Dim keyFile As New System.IO.FileInfo("C:\Program Files (x86)\PHSF\Key.jpg")
+            keyFile.Delete()
         Else
             PBKey.Visible = True
             ' In multi-slide mode the image came from a stream, so the image is disposed and the
@@ -309,7 +308,7 @@ Partial Public Class myHome
         ' Cancel leaves _projectorSong and the panel unchanged.
         If result = DialogResult.Cancel Then
         Else
-            _projectorSong = shows.FileName.ToString
+            _projectorSong = shows.FileName
             GB4Show.Visible = False
             getMyProjector()
         End If
@@ -366,7 +365,7 @@ Partial Public Class myHome
             End While
             SQLConn.Close() 'Close db connection
         Catch ex As Exception
-            MsgBox("Cannot find a record on this date." & ex.Message.ToString, MsgBoxStyle.OkOnly, "No Worship Plan Exists")
+            MsgBox("Cannot find a record on this date." & ex.Message, MsgBoxStyle.OkOnly, "No Worship Plan Exists")
         Finally
             SQLConn.Close()
         End Try
@@ -391,7 +390,7 @@ Partial Public Class myHome
         End If
     End Sub
     Private Sub UseNetworkDatabaseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UseNetworkDatabaseToolStripMenuItem.Click
-        Dim propera As MsgBoxResult = MsgBox("This action may require closure then reopening of the program." & vbCrLf + vbCrLf + _
+        Dim proceed As MsgBoxResult = MsgBox("This action may require closure then reopening of the program." & vbCrLf + vbCrLf + _
                     "Making this change requires that you understand Network Mapping and Sharing of Files! " & _
                     "The advantage of using this modality is that you have everything on one database." & vbCrLf + vbCrLf + _
                     "You will need to copy the database found at:" & vbCrLf + vbCrLf + _
@@ -399,8 +398,7 @@ Partial Public Class myHome
                     "Copy 'PHSF.accdb' then place it in the network shared folder. " & vbCrLf + vbCrLf + _
                     "You may reverse this process by clicking 'Use Local Database' ." & vbCrLf + vbCrLf & _
                     "Do you wish to proceed?", MsgBoxStyle.YesNo, "Song Solution Database Change to Network")
-        ' 7 is the MsgBox value for No.
-        If propera = 7 Then
+        If proceed = MsgBoxResult.No Then
             MsgBox("Action Canceled", MsgBoxStyle.OkOnly, "Song Solution Action Canceled")
             Exit Sub
         End If
@@ -452,19 +450,19 @@ Partial Public Class myHome
     End Sub
 
     Private Sub ColorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ColorToolStripMenuItem.Click
-        Dim thatColort As New ColorDialog
-        thatColort.Color = RTB1.ForeColor
+        Dim thatColor As New ColorDialog
+        thatColor.Color = RTB1.ForeColor
         ' The dialog result is ignored, so Cancel applies RTB1's current ForeColor to the
         ' selection.
-        thatColort.ShowDialog()
-        RTB1.SelectionColor = thatColort.Color
+        thatColor.ShowDialog()
+        RTB1.SelectionColor = thatColor.Color
     End Sub
     Private Sub SelectedTextToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelectedTextToolStripMenuItem.Click
-        Dim thatFonts As New FontDialog
-        thatFonts.Font = RTB1.Font
+        Dim thatFont As New FontDialog
+        thatFont.Font = RTB1.Font
         ' Cancel applies RTB1's whole font to the selection.
-        thatFonts.ShowDialog()
-        RTB1.SelectionFont = thatFonts.Font
+        thatFont.ShowDialog()
+        RTB1.SelectionFont = thatFont.Font
     End Sub
     Private Sub MyChoiceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MyChoiceToolStripMenuItem.Click
         Dim thatFont As New FontDialog

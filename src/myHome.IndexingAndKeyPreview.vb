@@ -195,8 +195,8 @@ Partial Public Class myHome
 
                 _selSongID = SQLDR.Item("songID")
 
-                Dim foundTheme As String = SQLDR.Item("songTitle")
-                ComboBox1.Items.Add(foundTheme)
+                Dim foundTitle As String = SQLDR.Item("songTitle")
+                ComboBox1.Items.Add(foundTitle)
                 ' SQLConn is holding the open search reader, so the link check and insert use
                 ' SQLConn2.
                 SQLConn2.Close()
@@ -243,7 +243,7 @@ Partial Public Class myHome
                         SQLConn2.Close()
                         _selThemeExists = True
                     Catch ex As Exception
-                        MsgBox("Cannot save Theme by Song to Database - " & ex.Message.ToString, , "Song Solution")
+                        MsgBox("Cannot save Theme by Song to Database - " & ex.Message, , "Song Solution")
                         SQLConn2.Close()
                     Finally
                     End Try
@@ -342,8 +342,8 @@ Partial Public Class myHome
 
                         _selSongID = SQLDR2.Item("songID")
 
-                        Dim foundTheme As String = SQLDR2.Item("songTitle")
-                        ComboBox1.Items.Add(foundTheme)
+                        Dim foundTitle As String = SQLDR2.Item("songTitle")
+                        ComboBox1.Items.Add(foundTitle)
                         SQLConn2.Close()
                         Try
 
@@ -384,7 +384,7 @@ Partial Public Class myHome
                                 SQLConn2.Close()
                                 _selThemeExists = True
                             Catch ex As Exception
-                                MsgBox("Cannot save Theme by Song to Database - " & ex.Message.ToString, , "Song Solution")
+                                MsgBox("Cannot save Theme by Song to Database - " & ex.Message, , "Song Solution")
                                 SQLConn2.Close()
                             Finally
                             End Try
@@ -430,7 +430,7 @@ Partial Public Class myHome
         cmdIndexAll.PerformClick()
     End Sub
 
-    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles keyBox.SelectedIndexChanged
+    Private Sub keyBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles keyBox.SelectedIndexChanged
         ComboBox1.Items.Clear()
         ' "Key" is the placeholder entry; choosing it reloads the full A-Z list instead of
         ' filtering.

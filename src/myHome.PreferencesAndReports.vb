@@ -46,11 +46,11 @@ Partial Public Class myHome
         End Try
 
         If Not activatedBefore Then Me.WindowState = My.Settings.userScreen
-        If My.Settings.userScreen = 0 Then
+        If My.Settings.userScreen = FormWindowState.Normal Then
             FullScreenToolStripMenuItem1.Checked = False
             NormalToolStripMenuItem1.Checked = True
             If Not activatedBefore Then Me.CenterToScreen()
-        ElseIf My.Settings.userScreen = 2 Then
+        ElseIf My.Settings.userScreen = FormWindowState.Maximized Then
             FullScreenToolStripMenuItem1.Checked = True
             NormalToolStripMenuItem1.Checked = False
         End If
@@ -113,14 +113,14 @@ Partial Public Class myHome
     End Sub
 
     Private Sub NormalToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles NormalToolStripMenuItem1.Click
-        My.Settings.userScreen = 0
+        My.Settings.userScreen = FormWindowState.Normal
         My.Settings.Save()
         FullScreenToolStripMenuItem1.Checked = False
         NormalToolStripMenuItem1.Checked = True
     End Sub
 
     Private Sub FullScreenToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles FullScreenToolStripMenuItem1.Click
-        My.Settings.userScreen = 2
+        My.Settings.userScreen = FormWindowState.Maximized
         My.Settings.Save()
         FullScreenToolStripMenuItem1.Checked = True
         NormalToolStripMenuItem1.Checked = False
@@ -210,7 +210,7 @@ Partial Public Class myHome
             _userFormat = userFormat
             MsgBox("Settings Update to 4x3 Slide Format Successful", , "Song Solution")
         Catch ex As Exception
-            MsgBox("Updating Settings " & ex.Message.ToString, , "Update Format Information")
+            MsgBox("Updating Settings " & ex.Message, , "Update Format Information")
         Finally
 
         End Try
@@ -230,7 +230,7 @@ Partial Public Class myHome
             _userFormat = userFormat
             MsgBox("Settings Update to 16x9 Slide Format Successful", , "Song Solution")
         Catch ex As Exception
-            MsgBox("Updating Settings " & ex.Message.ToString, , "Update Format Information")
+            MsgBox("Updating Settings " & ex.Message, , "Update Format Information")
         Finally
 
         End Try
@@ -497,18 +497,18 @@ Partial Public Class myHome
         _numberOfPages = 1
         _Report = True
 
-        Dim OldMsg As String = "Enter Beginning Date For CCLi Report"
-        Dim userMsg As String = "Song Solution - CCLi Report Beginning Date"
-        Dim beginInput As String = InputBox(OldMsg, userMsg, Today.AddYears(-1).ToShortDateString, -1, -1)
+        Dim beginPrompt As String = "Enter Beginning Date For CCLi Report"
+        Dim beginTitle As String = "Song Solution - CCLi Report Beginning Date"
+        Dim beginInput As String = InputBox(beginPrompt, beginTitle, Today.AddYears(-1).ToShortDateString, -1, -1)
         If Not IsDate(beginInput) Then
             MsgBox("Please check your Date entry.  Format should be mm\dd\yyyy ", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Song Solution - Date Input Error")
             Exit Sub
         End If
         _oldDate = beginInput
 
-        Dim newMsg As String = "Enter Ending Date For CCLi Report"
-        Dim endMsg As String = "Song Solution - CCLi Report Ending Date"
-        Dim endInput As String = InputBox(newMsg, endMsg, Today.ToShortDateString, -1, -1)
+        Dim endPrompt As String = "Enter Ending Date For CCLi Report"
+        Dim endTitle As String = "Song Solution - CCLi Report Ending Date"
+        Dim endInput As String = InputBox(endPrompt, endTitle, Today.ToShortDateString, -1, -1)
         If Not IsDate(endInput) Then
             MsgBox("Please check your Date entry.  Format should be mm\dd\yyyy ", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Song Solution - Date Input Error")
             Exit Sub
@@ -529,9 +529,8 @@ Partial Public Class myHome
             SQLConn.Open()
             SQLCMD = New OleDbCommand(mySelect, SQLConn)
 
-            Dim cmdParam1 As OleDbParameterCollection = SQLCMD.Parameters
-            cmdParam1.Add("@oldDate", OleDbType.DBDate).Value = _oldDate
-            cmdParam1.Add("@newDate", OleDbType.DBDate).Value = latestDate
+            SQLCMD.Parameters.Add("@oldDate", OleDbType.DBDate).Value = _oldDate
+            SQLCMD.Parameters.Add("@newDate", OleDbType.DBDate).Value = latestDate
             OldText = RTB1.Text
             RTB2.Text = ""
 
