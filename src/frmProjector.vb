@@ -85,23 +85,22 @@ Public Class frmProjector
         Dim oPPApp As PowerPoint.Application = Nothing
         Try
             oPPApp = New PowerPoint.Application
-            Dim poObjPresSet As PowerPoint.Presentations = oPPApp.Presentations
             Dim objPres As PowerPoint.Presentation
 
-            objPres = poObjPresSet.Open(myPath, Office.MsoTriState.msoFalse, Office.MsoTriState.msoFalse, Office.MsoTriState.msoTrue)
+            objPres = oPPApp.Presentations.Open(myPath, Office.MsoTriState.msoFalse, Office.MsoTriState.msoFalse, Office.MsoTriState.msoTrue)
             Dim n As Integer = 1
-            Dim t2 As Integer = objPres.Slides.Count
+            Dim slideTotal As Integer = objPres.Slides.Count
             ' loadSlides2 shows Key1, so the count starts at 1 and the first forward step shows Key2.
-            _totalSlides = t2
+            _totalSlides = slideTotal
             _totalSlideCount = 1
             oPPApp.WindowState = PowerPoint.PpWindowState.ppWindowMinimized
 
-            For n = 1 To t2
+            For n = 1 To slideTotal
                 ' Images are named Key1 to KeyN after their 1-based slide index. goFWD, goBack and
                 ' loadSlides2 find them by these names.
-                objPres.Slides(n).Export("C:\Program Files (x86)\PHSF\Temp\Key" + (n).ToString + ".jpg", "jpg", My.Settings.slideWidth, My.Settings.slideHeight)
+                objPres.Slides(n).Export("C:\Program Files (x86)\PHSF\Temp\Key" + n.ToString + ".jpg", "jpg", My.Settings.slideWidth, My.Settings.slideHeight)
 
-                labelEsc.Text = "Loading Show: " + (n).ToString + " of " + t2.ToString + "...Press Esc to Exit After Load Completes"
+                labelEsc.Text = "Loading Show: " + n.ToString + " of " + slideTotal.ToString + "...Press Esc to Exit After Load Completes"
                 ' labelEsc is AutoSize, so it is re-centred after every text change.
                 labelEsc.Left = (Me.Width - labelEsc.Width) / 2
             Next
@@ -142,10 +141,9 @@ Public Class frmProjector
         pptFileName = _installedDrive + "/tph_" + _userFormat + "/Blank_Presentation.ppt"
 
         Dim oPPApp As PowerPoint.Application = New PowerPoint.Application
-        Dim poObjPresSet As PowerPoint.Presentations = oPPApp.Presentations
         Dim objPres As PowerPoint.Presentation
 
-        objPres = poObjPresSet.Open(pptFileName, Office.MsoTriState.msoFalse, Office.MsoTriState.msoFalse, Office.MsoTriState.msoTrue)
+        objPres = oPPApp.Presentations.Open(pptFileName, Office.MsoTriState.msoFalse, Office.MsoTriState.msoFalse, Office.MsoTriState.msoTrue)
 
         Dim lastSlide As Integer = 0
         Dim lastSong2 As String = _songNumber
@@ -168,21 +166,21 @@ Public Class frmProjector
 
             getSongNumber2()
 
-            Dim intial As String = selSong2.Substring(0, 1)
+            Dim folderLetter As String = selSong2.Substring(0, 1)
 
 
             ' Under Option Compare Text this match ignores case.
-            If _userFormat = ("16x9") Then
-                myPath = _installedDrive + "/tph_" + _userFormat + "/" + intial + "/" + selSong2 + "_" + _userFormat + ".ppt"
+            If _userFormat = "16x9" Then
+                myPath = _installedDrive + "/tph_" + _userFormat + "/" + folderLetter + "/" + selSong2 + "_" + _userFormat + ".ppt"
             Else
-                myPath = _installedDrive + "/tph_" + _userFormat + "/" + intial + "/" + selSong2 + ".ppt"
+                myPath = _installedDrive + "/tph_" + _userFormat + "/" + folderLetter + "/" + selSong2 + ".ppt"
 
             End If
 
 
             oPPApp.Visible = Office.MsoTriState.msoTrue
 
-            labelEsc.Text = "Getting   '" + selSong2.ToString + "'    Total Slides = " + objPres.Slides.Count.ToString
+            labelEsc.Text = "Getting   '" + selSong2 + "'    Total Slides = " + objPres.Slides.Count.ToString
             labelEsc.Left = (Me.Width - labelEsc.Width) / 2
             lastSlide = lastSlide + objPres.Slides.Count
 
@@ -329,7 +327,7 @@ Public Class frmProjector
             shape4 = Nothing
 
 
-            objPres.Slides(i).Export("C:\Program Files (x86)\PHSF\Temp\Key" + (i).ToString + ".jpg", "jpg", My.Settings.slideWidth, My.Settings.slideHeight)
+            objPres.Slides(i).Export("C:\Program Files (x86)\PHSF\Temp\Key" + i.ToString + ".jpg", "jpg", My.Settings.slideWidth, My.Settings.slideHeight)
 
 
         Next
@@ -490,10 +488,8 @@ Public Class frmProjector
 
         End If
 
-        Dim t As Integer
-        t = _totalSlideCount
 
-        If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" + t.ToString + ".jpg") Then
+        If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" + _totalSlideCount.ToString + ".jpg") Then
             ' The shown image is disposed before it is replaced, so its GDI+ resources are freed.
             PBKey.Image.Dispose()
         End If

@@ -23,7 +23,7 @@ Public Class frmReport
     Const SB_ENDSCROLL = &H8
 
     Private documentContents As String       
-    Private stringToPrint As [String]       
+    Private stringToPrint As String
 
     Private Sub frmReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -52,9 +52,9 @@ Public Class frmReport
     ''' </summary>
     Private Sub Print_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim fontCount As Font = New Font("MS Sans Serif", 12, FontStyle.Bold)
-        Dim fontSongNumber As Font = New Font("MS Sans Serif", 12, FontStyle.Regular)
+        Dim fontKey As Font = New Font("MS Sans Serif", 12, FontStyle.Regular)
         Dim fontRTB As Font = New Font("MS Sans Serif", 16, FontStyle.Underline)
-        Dim sCPH As Font = New Font("Me SByte Sans Serif", 12, FontStyle.Italic)
+        Dim fontTitle As Font = New Font("MS Sans Serif", 12, FontStyle.Italic)
         Dim l As Integer = 0
         If _Report = False Then
             stringToPrint = ""
@@ -67,7 +67,7 @@ Public Class frmReport
                 e.Graphics.DrawRectangle(Pens.Black, 40, 100, 400, _numLines * 30)
             End If
 
-            Dim Lines As Integer = 115
+            Dim y As Integer = 115
 
             Dim titles As String()
             For l = 0 To _numLines - 1
@@ -77,38 +77,38 @@ Public Class frmReport
                 ' to at most five words plus "...". _rSong is overwritten, so later passes see the
                 ' shortened title.
                 If (Len(_rSong(l)) > 32) Then
-                    titles = _rSong(l).ToString.Split("-"c)
-                    _rSong(l) = titles(0).ToString
+                    titles = _rSong(l).Split("-"c)
+                    _rSong(l) = titles(0)
 
                 End If
                 If (Len(_rSong(l)) > 32) Then
-                    titles = _rSong(l).ToString.Split("_"c)
-                    _rSong(l) = titles(0).ToString
+                    titles = _rSong(l).Split("_"c)
+                    _rSong(l) = titles(0)
 
                 End If
                 If (Len(_rSong(l)) > 32) Then
-                    titles = _rSong(l).ToString.Split(" "c)
+                    titles = _rSong(l).Split(" "c)
                     _rSong(l) = String.Join(" ", titles, 0, Math.Min(5, titles.Length)) & "..."
 
                 End If
                 ' Option Compare Text makes these title comparisons case-insensitive.
                 If _rSong(l) = "Welcome and Announcements" Then
-                    Lines = Lines + 10
-                    e.Graphics.DrawString(_rSong(l), fontCount, Brushes.Black, 40, Lines)
+                    y = y + 10
+                    e.Graphics.DrawString(_rSong(l), fontCount, Brushes.Black, 40, y)
                 Else
-                    e.Graphics.DrawString(_rSongNumber(l), fontCount, Brushes.Black, 40, Lines)
+                    e.Graphics.DrawString(_rSongNumber(l), fontCount, Brushes.Black, 40, y)
                     ' These service items print only the number column, with no title or key.
                     If _rSong(l) <> "Prayer" Then
                         If _rSong(l) <> "Collection" Then
                             If _rSong(l) <> "Sermon" Then
                                 If _rSong(l) <> "Lords Supper" Then
                                     If _rSong(l) <> "Scripture Reading" Then
-                                        e.Graphics.DrawString(" - " & _rSong(l), sCPH, Brushes.Black, 80, Lines)
+                                        e.Graphics.DrawString(" - " & _rSong(l), fontTitle, Brushes.Black, 80, y)
 
                                         ' Key and start note sit at x=385, inside the 400-wide box
                                         ' that starts at x=40.
                                         If _key = True Then
-                                            e.Graphics.DrawString(_rKey(l) & "-" & _rStartNote(l), fontSongNumber, Brushes.Black, 385, Lines)
+                                            e.Graphics.DrawString(_rKey(l) & "-" & _rStartNote(l), fontKey, Brushes.Black, 385, y)
                                         End If
                                     End If
 
@@ -118,7 +118,7 @@ Public Class frmReport
                     End If
                 End If
 
-                Lines = Lines + 25
+                y = y + 25
             Next
             titles = Nothing
 
@@ -151,9 +151,9 @@ Public Class frmReport
 
         End Try
         fontCount.Dispose()
-        fontSongNumber.Dispose()
+        fontKey.Dispose()
         fontRTB.Dispose()
-        sCPH.Dispose()
+        fontTitle.Dispose()
     End Sub
 
     ''' <summary>

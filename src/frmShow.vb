@@ -24,7 +24,7 @@ Public Class frmShow
         Dim myOpen As New OpenFileDialog
         myOpen.Filter = "ppt files (*.ppt)|*.ppt|pptx files (*.pptx)|*.pptx|All files (*.*)|*.*"
         If myOpen.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
-            _projectorSong = myOpen.FileName.ToString
+            _projectorSong = myOpen.FileName
             Dim f As New frmProjector
             f.Show()
             Me.Close()
@@ -82,7 +82,7 @@ Public Class frmShow
                 Loop
                 SQLConn.Close()
             Catch ex As Exception
-                MsgBox("Cannot find a record on this date." & ex.Message.ToString, , "No Worship Plan Exists")
+                MsgBox("Cannot find a record on this date." & ex.Message, , "No Worship Plan Exists")
             Finally
 
             End Try
@@ -91,7 +91,7 @@ Public Class frmShow
                 MsgBox("No songs were saved for this date!", MsgBoxStyle.Information, "Song Solution")
             Else
                 _projSaved = False
-                TRY
+                Try
                     ' Slots past this date's songs are emptied, so no song of an earlier list is left.
                     For i = 0 To 50
                         _projSongs(i) = If(i < selectedSongs.Items.Count, selectedSongs.Items(i).ToString, Nothing)
@@ -116,18 +116,18 @@ Public Class frmShow
 
     Private Sub generateFullShow()
         Dim i As Integer
-        Dim prevSlides As Integer = 0
-        Dim RecPresSlides As Integer = 1
+        Dim totalSlides As Integer = 0
+        Dim firstSlide As Integer = 1
         Dim lastSong As Integer = Me.selectedSongs.Items.Count - 1
         Dim blankPath As String = _installedDrive & "/tph_" & _userFormat & "/Blank_Presentation.ppt"
         Dim objPPT As New Microsoft.Office.Interop.PowerPoint.Application()
         ' Opening it as untitled means saving cannot overwrite the blank template.
         Dim objPres As Microsoft.Office.Interop.PowerPoint.Presentation = objPPT.Presentations.Open(blankPath, , , MsoTriState.msoTrue)
-        Dim songTitleCount As Integer = 0
+        Dim lastSlide As Integer = 0
         Dim prevNumber = _songNumber
 
 
-        Dim songFileDelim As String
+        Dim folderLetter As String
         ' Any failing PowerPoint or path call is skipped and the loop goes on to the next song.
         On Error Resume Next
         _numSongs = lastSong + 1
@@ -136,34 +136,34 @@ Public Class frmShow
             selectedSongs.SelectedIndex = i
             _songTitle = selectedSongs.SelectedItem.ToString
             Call getSongNumber2()
-            songFileDelim = _songTitle.Substring(0, 1)
+            folderLetter = _songTitle.Substring(0, 1)
 
             If _userFormat = "16x9" Then
                 ' For example, "Amazing Grace" in 16x9 becomes <drive>\tph_16x9\A\Amazing
                 ' Grace_16x9.ppt.
-                myPath = _installedDrive & "/tph_" & _userFormat & "/" & songFileDelim & "/" & _songTitle & "_" & _userFormat & ".ppt"
+                myPath = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & _songTitle & "_" & _userFormat & ".ppt"
 
             Else
-                myPath = _installedDrive & "/tph_" & _userFormat & "/" & songFileDelim & "/" & _songTitle & ".ppt"
+                myPath = _installedDrive & "/tph_" & _userFormat & "/" & folderLetter & "/" & _songTitle & ".ppt"
             End If
             objPPT.Visible = MsoTriState.msoTrue
             ' Adding the slide count and then clamping to it always gives the current last slide,
             ' so each song is appended at the end. The blank template's first slide makes the
             ' first song go after slide 1.
-            songTitleCount = songTitleCount + objPres.Slides.Count
-            If songTitleCount > objPres.Slides.Count Then
-                songTitleCount = objPres.Slides.Count
+            lastSlide = lastSlide + objPres.Slides.Count
+            If lastSlide > objPres.Slides.Count Then
+                lastSlide = objPres.Slides.Count
             End If
-            objPres.Slides.InsertFromFile(myPath, songTitleCount, 1)
-            ' RecPresSlides is this song's first slide, and RecPresSlides - 1 is the previous
+            objPres.Slides.InsertFromFile(myPath, lastSlide, 1)
+            ' firstSlide is this song's first slide, and firstSlide - 1 is the previous
             ' song's last slide, or the blank slide for the first song.
-            RecPresSlides = songTitleCount + 1
+            firstSlide = lastSlide + 1
             If prevNumber <> _songNumber Then
                 prevNumber = _songNumber
             End If
 
-            objPres.Slides(RecPresSlides - 1).Shapes.AddLabel(MsoTextOrientation.msoTextOrientationHorizontal, _nextSongNumberLeft, 485, 60, 40).TextFrame.TextRange.Text = "Next Song: " & _songNumber
-            With objPres.Slides(RecPresSlides - 1)
+            objPres.Slides(firstSlide - 1).Shapes.AddLabel(MsoTextOrientation.msoTextOrientationHorizontal, _nextSongNumberLeft, 485, 60, 40).TextFrame.TextRange.Text = "Next Song: " & _songNumber
+            With objPres.Slides(firstSlide - 1)
                 ' The label added just above is the newest shape, so Shapes.Count addresses it.
                 Dim iLastShape As Integer = .Shapes.Count
                 With .Shapes(iLastShape)
@@ -173,13 +173,13 @@ Public Class frmShow
                     End With
                 End With
             End With
-            With objPres.Slides(RecPresSlides)
+            With objPres.Slides(firstSlide)
                 .Shapes.AddLabel(MsoTextOrientation.msoTextOrientationHorizontal, _songNumberLeft, 15, 60, 40).TextFrame.TextRange.Text = _songNumber
                 If _key Then
                     .Shapes.AddLabel(MsoTextOrientation.msoTextOrientationHorizontal, _songNumberLeft - 200, 15, 60, 40).TextFrame.TextRange.Text = _songKey & "/" & _startNote
                 End If
             End With
-            With objPres.Slides(RecPresSlides)
+            With objPres.Slides(firstSlide)
                 If _key Then
                     ' The key label was added last, just after the number label.
                     With .Shapes(.Shapes.Count)
@@ -189,24 +189,24 @@ Public Class frmShow
                     End With
                 End If
             End With
-            With objPres.Slides(RecPresSlides)
+            With objPres.Slides(firstSlide)
                 With .Shapes(If(_key, .Shapes.Count - 1, .Shapes.Count))
                     With .TextFrame2.TextRange.Font
                         .Size = _songNumberFont
                     End With
                 End With
             End With
-            With objPres.Slides(songTitleCount).Shapes.AddShape(_userShape, _shapeLeft, _shapeTop, _shapeWidth, _shapeHeight)
+            With objPres.Slides(lastSlide).Shapes.AddShape(_userShape, _shapeLeft, _shapeTop, _shapeWidth, _shapeHeight)
                 .Fill.ForeColor.RGB = _userFillColor
                 .Line.ForeColor.RGB = _userLineColor
             End With
             objPres.Slides(i).Export("C:\Program Files (x86)\PHSF\Temp\Key" & i.ToString & ".jpg", "jpg", My.Settings.slideWidth, My.Settings.slideHeight)
 
         Next
-        prevSlides = (prevSlides + objPres.Slides.Count)
+        totalSlides = totalSlides + objPres.Slides.Count
 
         ' The loop marks each song's preceding slide, so the final slide is marked here.
-        With objPres.Slides(prevSlides).Shapes.AddShape(_userShape, _shapeLeft, _shapeTop, _shapeWidth, _shapeHeight)
+        With objPres.Slides(totalSlides).Shapes.AddShape(_userShape, _shapeLeft, _shapeTop, _shapeWidth, _shapeHeight)
             .Fill.ForeColor.RGB = _userFillColor
             .Line.ForeColor.RGB = _userLineColor
         End With

@@ -54,13 +54,13 @@ Public Class frmSong
         Dim _noVerses As Integer
         Dim _noSlides As Integer
 
-        Dim _useCCLi As Boolean
+        Dim useCCLi As Boolean
 
         Dim _theTitle As String
         _theTitle = txtTitle.Text
         ' CheckState converts to False only when Unchecked; Checked (1) and Indeterminate (2) both
         ' give True.
-        _useCCLi = chkCCLi.CheckState
+        useCCLi = chkCCLi.CheckState
         ' Apostrophes are removed, so the stored title never contains one. A later lookup by title
         ' must use the same stripped form.
         _theTitle = Replace(_theTitle, "'", "")
@@ -89,7 +89,7 @@ Public Class frmSong
                 .Add("@noVerses", OleDbType.Integer).Value = _noVerses
                 .Add("@songKey", OleDbType.VarChar).Value = txtKey.Text
                 .Add("@startNote", OleDbType.VarChar).Value = txtNote.Text
-                .Add("@useCCLI", OleDbType.Boolean).Value = _useCCLi
+                .Add("@useCCLI", OleDbType.Boolean).Value = useCCLi
                 .Add("@link", OleDbType.VarChar).Value = txtLink.Text
             End With
 
@@ -242,7 +242,7 @@ Public Class frmSong
         ' whichever one is shown.
         If _chgFirstLine = True Then
             Me.Label1.Visible = True
-            Me.Label1.Text = ("First Line")
+            Me.Label1.Text = "First Line"
             Me.txtFirst.Visible = True
             Me.LinkLabel1.Visible = False
             Me.txtLink.Visible = False
@@ -252,7 +252,7 @@ Public Class frmSong
                 Me.txtFirst.Visible = False
                 Me.txtLink.Visible = False
                 Me.LinkLabel1.Visible = True
-                Me.Label1.Text = ("Link")
+                Me.Label1.Text = "Link"
                 Me.AddLinkToolStripMenuItem.Visible = True
             End If
         End If
@@ -294,8 +294,8 @@ Public Class frmSong
 
         Dim _noSlides As Integer
         Dim _noVerses As Integer
-        Dim _useCCLi As Boolean
-        _useCCLi = chkCCLi.CheckState
+        Dim useCCLi As Boolean
+        useCCLi = chkCCLi.CheckState
 
         If txtLink.Text = "" Then
             txtLink.Text = "none"
@@ -320,7 +320,7 @@ Public Class frmSong
                 .Add("@songKey", OleDbType.VarChar).Value = txtKey.Text
                 .Add("@startNote", OleDbType.VarChar).Value = txtNote.Text
                 .Add("@songNumber", OleDbType.VarChar).Value = txtNumber.Text
-                .Add("@useCCLI", OleDbType.Boolean).Value = _useCCLi
+                .Add("@useCCLI", OleDbType.Boolean).Value = useCCLi
                 .Add("@link", OleDbType.VarChar).Value = txtLink.Text
             End With
 
@@ -409,19 +409,19 @@ Public Class frmSong
     ''' throws.
     ''' </summary>
     Sub getFirstLine()
-        Dim sourceLine As String = ""
+        Dim title As String = ""
         Dim firstChar As String = ""
-        Dim sourceLine2 As String = ""
-        sourceLine = Me.txtTitle.Text
-        firstChar = sourceLine.Substring(0, 1)
+        Dim lyrics As String = ""
+        title = Me.txtTitle.Text
+        firstChar = title.Substring(0, 1)
 
         If _userFormat = "16x9" Then
-            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & firstChar & "/" & sourceLine & "_" & _userFormat & ".ppt" 'title plus format
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & firstChar & "/" & title & "_" & _userFormat & ".ppt" 'title plus format
         Else
-            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & firstChar & "/" & sourceLine & ".ppt"
+            _selThemeSong = _installedDrive & "/tph_" & _userFormat & "/" & firstChar & "/" & title & ".ppt"
         End If
 
-        sourceLine2 = ""
+        lyrics = ""
 
         Dim objApp As New Microsoft.Office.Interop.PowerPoint.Application
         Dim objPres As Microsoft.Office.Interop.PowerPoint.Presentation
@@ -431,14 +431,14 @@ Public Class frmSong
         End If
         objApp.Visible = Microsoft.Office.Core.MsoTriState.msoTrue
         objApp.WindowState = PowerPoint.PpWindowState.ppWindowMinimized
-        _selThemeSong = txtTitle.Text.ToString 'Song title
-        sourceLine2 = ""
+        _selThemeSong = txtTitle.Text 'Song title
+        lyrics = ""
 
         Try
             'loop through the Silds collection.
             Dim objSlide As PowerPoint.Slide
             ' Reads ActivePresentation, not objPres. If nothing was opened, this throws and the
-            ' Catch leaves sourceLine2 empty.
+            ' Catch leaves lyrics empty.
             For Each objSlide In objApp.ActivePresentation.Slides
                 'loop through the Shapes collection.
                 Dim objShape As Microsoft.Office.Interop.PowerPoint.Shape
@@ -446,16 +446,14 @@ Public Class frmSong
 
                     If objShape.HasTextFrame Then
                         If objShape.TextFrame.HasText Then
-                            Dim objTextRange As PowerPoint.TextRange
-                            objTextRange = objShape.TextFrame.TextRange
 
                             If InStr(objShape.TextFrame.TextRange.Text, "SollaLin.com", CompareMethod.Text) = 0 AndAlso
                                 InStr(objShape.TextFrame.TextRange.Text, "Words and Music by", CompareMethod.Text) = 0 AndAlso
                                 InStr(objShape.TextFrame.TextRange.Text, "Words & Music by", CompareMethod.Text) = 0 AndAlso
                                 InStr(objShape.TextFrame.TextRange.Text, "Words by", CompareMethod.Text) = 0 AndAlso
                                 InStr(objShape.TextFrame.TextRange.Text, "Words:", CompareMethod.Text) = 0 AndAlso
-                                InStr(objShape.TextFrame.TextRange.Text, "c - " & sourceLine, CompareMethod.Text) = 0 AndAlso
-                                InStr(objShape.TextFrame.TextRange.Text, "C - " & sourceLine, CompareMethod.Text) = 0 AndAlso
+                                InStr(objShape.TextFrame.TextRange.Text, "c - " & title, CompareMethod.Text) = 0 AndAlso
+                                InStr(objShape.TextFrame.TextRange.Text, "C - " & title, CompareMethod.Text) = 0 AndAlso
                                 InStr(objShape.TextFrame.TextRange.Text, "copyright", CompareMethod.Text) = 0 AndAlso
                                 InStr(objShape.TextFrame.TextRange.Text, "Copyright", CompareMethod.Text) = 0 AndAlso
                                 InStr(objShape.TextFrame.TextRange.Text, "1 - ", CompareMethod.Text) = 0 AndAlso
@@ -468,7 +466,7 @@ Public Class frmSong
                                 InStr(objShape.TextFrame.TextRange.Text, "8 - ", CompareMethod.Text) = 0 AndAlso
                                 InStr(objShape.TextFrame.TextRange.Text, "9 - ", CompareMethod.Text) = 0 AndAlso
                                 InStr(objShape.TextFrame.TextRange.Text, "10 - ", CompareMethod.Text) = 0 Then
-                                sourceLine2 = sourceLine2 & vbCrLf & objShape.TextFrame.TextRange.Text
+                                lyrics = lyrics & vbCrLf & objShape.TextFrame.TextRange.Text
                             End If
                         End If
                     End If
@@ -477,34 +475,34 @@ Public Class frmSong
         Catch
 
         End Try
-        sourceLine2 = Replace(sourceLine2, "c - " & sourceLine, "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "1 - " & sourceLine, "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "2 - " & sourceLine, "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "3 - " & sourceLine, "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "4 - " & sourceLine, "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "5 - " & sourceLine, "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "6 - " & sourceLine, "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "7 - " & sourceLine, "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "c - " & title, "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "1 - " & title, "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "2 - " & title, "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "3 - " & title, "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "4 - " & title, "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "5 - " & title, "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "6 - " & title, "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "7 - " & title, "", Compare:=CompareMethod.Text)
         ' These removals apply anywhere in the lyrics, not only at line starts: "verse 21."
         ' becomes "verse 2".
-        sourceLine2 = Replace(sourceLine2, "1.", "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "2.", "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "3.", "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "4.", "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "5.", "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "6.", "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "7.", "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "C - " & sourceLine, "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "'", "", Compare:=CompareMethod.Text)
-        sourceLine2 = Replace(sourceLine2, "''", "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "1.", "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "2.", "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "3.", "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "4.", "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "5.", "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "6.", "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "7.", "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "C - " & title, "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "'", "", Compare:=CompareMethod.Text)
+        lyrics = Replace(lyrics, "''", "", Compare:=CompareMethod.Text)
 
         ' The text keeps its leading CRLF, so a 40-character cut shows at most 38 lyric
         ' characters.
-        If Len(sourceLine2) > 0 Then
-            If Len(sourceLine2) < 40 Then
-                txtFirst.Text = sourceLine2.Substring(0, Len(sourceLine2))
+        If Len(lyrics) > 0 Then
+            If Len(lyrics) < 40 Then
+                txtFirst.Text = lyrics.Substring(0, Len(lyrics))
             Else
-                txtFirst.Text = sourceLine2.Substring(0, 40)
+                txtFirst.Text = lyrics.Substring(0, 40)
             End If
         End If
         Try
@@ -515,7 +513,7 @@ Public Class frmSong
             MsgBox("No first line data available!", MsgBoxStyle.Information, "Song Solution")
         End Try
 
-        sourceLine2 = ""
+        lyrics = ""
     End Sub
     Private Sub GetFirstLineToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles GetFirstLineToolStripMenuItem1.Click
         getFirstLine()
@@ -568,8 +566,7 @@ Public Class frmSong
         Else
             _totalSlideCount = _totalSlideCount + 1
         End If
-        Dim Cnt As Integer = _totalSlideCount
-        If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & Cnt.ToString & ".jpg") Then
+        If File.Exists("C:\Program Files (x86)\PHSF\Temp\Key" & _totalSlideCount.ToString & ".jpg") Then
             PBKey.Image.Dispose()
             If _myFileStream IsNot Nothing Then _myFileStream.Close()
         End If
@@ -755,7 +752,7 @@ Public Class frmSong
         If dlgOpen.ShowDialog = Windows.Forms.DialogResult.Cancel Then
 
         Else
-            txtLink.Text = dlgOpen.FileName.ToString
+            txtLink.Text = dlgOpen.FileName
         End If
     End Sub
 
