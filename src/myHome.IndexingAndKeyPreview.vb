@@ -418,13 +418,13 @@ Partial Public Class myHome
         getThemes()
     End Sub
 
-    Private Sub IndexSelectedSongToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles IndexSelectedSongToolStripMenuItem.Click
+    Private Sub IndexSelectedSongToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IndexSelectedSongToolStripMenuItem.Click
         ' The menu item reuses the button handler, so the license check and confirmation apply
         ' here too.
         cmdIndexSingle.PerformClick()
     End Sub
 
-    Private Sub IndexAllSongsToWordToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles IndexAllSongsToWordToolStripMenuItem.Click
+    Private Sub IndexAllSongsToWordToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IndexAllSongsToWordToolStripMenuItem.Click
         ' The menu item reuses the button handler, so the license check, warning and confirmation
         ' apply here too.
         cmdIndexAll.PerformClick()

@@ -592,7 +592,7 @@ Partial Public Class myHome
         Me.Label7.Text = "Update Complete"
     End Sub
 
-    Private Sub btnLyrics_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLyrics.Click
+    Private Sub btnLyrics_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLyrics.Click
         cmdCompare_Click(sender, e)
     End Sub
 

@@ -5,7 +5,6 @@ Imports System.IO
 
 Imports Microsoft.Office.Core
 Imports Microsoft.Office.Interop
-Imports Microsoft.Office.Interop.Excel
 Partial Public Class myHome
     Inherits System.Windows.Forms.Form
 
